@@ -1,0 +1,69 @@
+Namespace Financeiro.NET
+Partial Class frmPagamento
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents ToolStripEx1 As ToolStripEx
+    Friend WithEvents BttNovo As System.Windows.Forms.ToolStripButton
+    Friend WithEvents BttSalvar As System.Windows.Forms.ToolStripButton
+    Friend WithEvents BttExcluir As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents BttLocalizar As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator4 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents BttContabilizacao As System.Windows.Forms.ToolStripButton
+    Friend WithEvents BttFecha As System.Windows.Forms.ToolStripButton
+    Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+    Friend WithEvents cmbTipoPagamento As System.Windows.Forms.ComboBox
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents txtNChequeDoc As System.Windows.Forms.TextBox
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents txtCodigoBanco As System.Windows.Forms.TextBox
+    Friend WithEvents lblBancoOrigem As System.Windows.Forms.Label
+    Friend WithEvents dtpData As System.Windows.Forms.DateTimePicker
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents btLimparFavorecido As System.Windows.Forms.Button
+    Friend WithEvents txtDescricaoFavorecido As System.Windows.Forms.TextBox
+    Friend WithEvents btnPesqFavorecido As System.Windows.Forms.Button
+    Friend WithEvents txtCodFavorecido As System.Windows.Forms.TextBox
+    Friend WithEvents lblFavorecido As System.Windows.Forms.Label
+    Friend WithEvents txtCodigoPrincipal As System.Windows.Forms.TextBox
+    Friend WithEvents Label11 As System.Windows.Forms.Label
+    Friend WithEvents Label10 As System.Windows.Forms.Label
+    Friend WithEvents txtCodigo As System.Windows.Forms.TextBox
+    Friend WithEvents Label12 As System.Windows.Forms.Label
+    Friend WithEvents txtValorTotPagto As System.Windows.Forms.TextBox
+    Friend WithEvents lblTotal As System.Windows.Forms.Label
+    Friend WithEvents btLimparCC As System.Windows.Forms.Button
+    Friend WithEvents btPesqContaCorrente As System.Windows.Forms.Button
+    Friend WithEvents txtAgencia As System.Windows.Forms.TextBox
+    Friend WithEvents txtContaCorrente As System.Windows.Forms.TextBox
+    Friend WithEvents txtContaContabilFor As System.Windows.Forms.TextBox
+    Friend WithEvents txtContaContabilBanco As System.Windows.Forms.TextBox
+    Friend WithEvents TabControl1 As System.Windows.Forms.TabControl
+    Friend WithEvents TabPage1 As System.Windows.Forms.TabPage
+    Friend WithEvents lvItem As System.Windows.Forms.ListView
+    Friend WithEvents col_IdLanc As System.Windows.Forms.ColumnHeader
+    Friend WithEvents col_IdVenc As System.Windows.Forms.ColumnHeader
+    Friend WithEvents col_Vencimento As System.Windows.Forms.ColumnHeader
+    Friend WithEvents col_Documento As System.Windows.Forms.ColumnHeader
+    Friend WithEvents col_descricao As System.Windows.Forms.ColumnHeader
+    Friend WithEvents col_Valor As System.Windows.Forms.ColumnHeader
+    Friend WithEvents TabPage2 As System.Windows.Forms.TabPage
+    Friend WithEvents lvRastreamento As System.Windows.Forms.ListView
+    Friend WithEvents ColumnHeader2 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader3 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader8 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents GroupBox5 As System.Windows.Forms.GroupBox
+    Friend WithEvents LblStatus As System.Windows.Forms.Label
+    Friend WithEvents col_Valor_nf As System.Windows.Forms.ColumnHeader
+    Friend WithEvents col_Juros As System.Windows.Forms.ColumnHeader
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents txtIdLan As System.Windows.Forms.TextBox
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents txtDoc As System.Windows.Forms.TextBox
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents txtValorLanc As System.Windows.Forms.TextBox
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents txtVenc As System.Windows.Forms.TextBox
+    Friend WithEvents Label8 As System.Windows.Forms.Label
+End Class
+End Namespace
