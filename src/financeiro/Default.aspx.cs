@@ -176,7 +176,7 @@ namespace Financeiro
 
                 DataTable dt = new DataTable();
 
-                dt = _cadastro.ConsultaListaContas();
+                dt = drpPesquisa.SelectedValue == "0" ? _cadastro.ConsultaListaContas() : _cadastro.ConsultaListaContasUsuario(Convert.ToInt32(drpPesquisa.SelectedValue));
                 
                 return dt;
             }
