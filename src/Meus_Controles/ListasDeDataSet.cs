@@ -1,0 +1,82 @@
+// Meus_Controles.ListasDeDataSet: two differences of Mono's data binding that the base forms undo before
+// their controls bind, so that the designers' bindings give what they give on .NET:
+// - a list control whose DisplayMember is "table.column" over a DataSet lists the DataSet's tables instead
+//   of that table's rows;
+// - a BindingSource given a DataSet still in BeginInit (a designer-made DataSet, whose tables are added at
+//   EndInit) drops its DataMember; it gets back the table that holds the columns bound to it.
+using System.Collections.Generic;
+using System.Data;
+using System.Linq;
+using System.Reflection;
+using System.Windows.Forms;
+
+namespace Meus_Controles
+{
+    internal static class ListasDeDataSet
+    {
+        public static void AjustaForm(Form form)
+        {
+            var fontes = form.GetType().GetFields(BindingFlags.Instance | BindingFlags.Public | BindingFlags.NonPublic)
+                .Where(f => typeof(BindingSource).IsAssignableFrom(f.FieldType))
+                .Select(f => f.GetValue(form) as BindingSource)
+                .Where(b => b != null && b.DataSource is DataSet && string.IsNullOrEmpty(b.DataMember))
+                .ToList();
+            if (fontes.Count > 0)
+            {
+                var colunas = new Dictionary<BindingSource, List<string>>();
+                foreach (var b in fontes) colunas[b] = new List<string>();
+                ColunasLigadas(form, colunas);
+                foreach (var b in fontes)
+                {
+                    var ds = (DataSet)b.DataSource;
+                    DataTable tabela = ds.Tables.Cast<DataTable>()
+                        .FirstOrDefault(t => colunas[b].Count > 0 && colunas[b].All(c => t.Columns.Contains(c)));
+                    if (tabela == null && ds.Tables.Count == 1) tabela = ds.Tables[0];
+                    if (tabela != null) b.DataMember = tabela.TableName;
+                }
+            }
+            Ajusta(form);
+        }
+
+        private static void ColunasLigadas(Control pai, Dictionary<BindingSource, List<string>> colunas)
+        {
+            foreach (Control c in pai.Controls)
+            {
+                foreach (Binding b in c.DataBindings)
+                {
+                    var fonte = b.DataSource as BindingSource;
+                    if (fonte != null && colunas.ContainsKey(fonte)) colunas[fonte].Add(b.BindingMemberInfo.BindingField);
+                }
+                var grade = c as DataGridView;
+                var fonteGrade = grade != null ? grade.DataSource as BindingSource : null;
+                if (fonteGrade != null && colunas.ContainsKey(fonteGrade))
+                    colunas[fonteGrade].AddRange(grade.Columns.Cast<DataGridViewColumn>()
+                        .Where(col => !string.IsNullOrEmpty(col.DataPropertyName)).Select(col => col.DataPropertyName));
+                if (c.HasChildren) ColunasLigadas(c, colunas);
+            }
+        }
+
+        private static void Ajusta(Control pai)
+        {
+            foreach (Control c in pai.Controls)
+            {
+                var lista = c as ListControl;
+                var ds = lista != null ? lista.DataSource as DataSet : null;
+                if (ds != null && lista.DisplayMember.Contains("."))
+                {
+                    int ponto = lista.DisplayMember.LastIndexOf('.');
+                    string tabela = lista.DisplayMember.Substring(0, ponto);
+                    if (ds.Tables.Contains(tabela))
+                    {
+                        string exibe = lista.DisplayMember.Substring(ponto + 1);
+                        string valor = lista.ValueMember.StartsWith(tabela + ".") ? lista.ValueMember.Substring(tabela.Length + 1) : lista.ValueMember;
+                        lista.DataSource = ds.Tables[tabela];
+                        lista.DisplayMember = exibe;
+                        lista.ValueMember = valor;
+                    }
+                }
+                if (c.HasChildren) Ajusta(c);
+            }
+        }
+    }
+}
