@@ -37,7 +37,9 @@ namespace ADODB
                 throw new InvalidOperationException("Operation is not allowed when the object is open.");
             if (Source == null || Source == Type.Missing) Source = this.Source;
             if (ActiveConnection == null || ActiveConnection == Type.Missing) ActiveConnection = this.ActiveConnection;
-            string sql = Source as string;
+            Command comando = Source as Command;
+            if (comando != null && (ActiveConnection == null || ActiveConnection == Type.Missing)) ActiveConnection = comando.ActiveConnection;
+            string sql = comando != null ? comando.CommandText : Source as string;
             if (sql == null)
                 throw new ArgumentException("The recordset has no source to open.", nameof(Source));
             if (CursorType != CursorTypeEnum.adOpenUnspecified) this.CursorType = CursorType;
@@ -57,7 +59,7 @@ namespace ADODB
             try
             {
                 int afetados;
-                CarregarDe(cn, sql, out afetados);
+                CarregarDe(cn, sql, out afetados, comando);
             }
             finally
             {
@@ -68,14 +70,14 @@ namespace ADODB
         }
 
         /// <summary>Runs the statement and keeps every row; leaves the recordset closed when the statement yields none.</summary>
-        internal void CarregarDe(Connection cn, string sql, out int afetados)
+        internal void CarregarDe(Connection cn, string sql, out int afetados, Command comando = null)
         {
             _linhas.Clear();
             _colunas.Clear();
             _fields = null;
             _aberto = false;
             bool achou = false;
-            using (var cmd = cn.CriarComando(sql))
+            using (var cmd = comando != null ? comando.CriarComando(cn) : cn.CriarComando(sql))
             using (var leitor = cmd.ExecuteReader())
             {
                 do

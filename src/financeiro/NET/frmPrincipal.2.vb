@@ -386,7 +386,7 @@ Partial Public Class frmPrincipal
         e.Graphics.DrawImage(My.Resources.drarorix_logo, Me.ClientSize.Width - My.Resources.drarorix_logo.Width - 10, Me.ClientSize.Height - My.Resources.drarorix_logo.Height - 10 - 22, My.Resources.drarorix_logo.Width, My.Resources.drarorix_logo.Height)
         ' The second logo is centred, e.g. a 200 px wide image in an 800 px client area starts at
         ' x = 300.
-        e.Graphics.DrawImage(My.Resources.logo_financeiro_fw, Me.ClientSize.Width / 2 - My.Resources.logo_financeiro_fw.Width / 2, Me.ClientSize.Height / 2 - My.Resources.logo_financeiro_fw.Height / 2, My.Resources.logo_financeiro_fw.Width, My.Resources.logo_financeiro_fw.Height)
+        e.Graphics.DrawImage(My.Resources.logo_financeiro_fw, Me.ClientSize.Width \ 2 - My.Resources.logo_financeiro_fw.Width \ 2, Me.ClientSize.Height \ 2 - My.Resources.logo_financeiro_fw.Height \ 2, My.Resources.logo_financeiro_fw.Width, My.Resources.logo_financeiro_fw.Height)
     End Sub
 
     Private Sub frmPrincipal_Resize(sender As Object, e As EventArgs) Handles Me.Resize

@@ -302,13 +302,13 @@ Partial Public Class frmRecebimento
         ' first. Matching is a substring search for "R " followed by the code within the decoded
         ' description.
         strSQL = "select data," & _
-                 "decode(descricao,'DECODE_KEY_PLACEHOLDER') as descr," & _
+                 "decode(descricao,'CHAVE_RASTREAMENTO') as descr," & _
                  "cod_usuario," & _
                  "login_usuario," & _
-                 "convert(decode(nome_computador,'DECODE_KEY_PLACEHOLDER') USING utf8) as nome_computador," & _
-                 "convert(decode(mac_address,'DECODE_KEY_PLACEHOLDER') USING utf8) as mac_address," & _
+                 "convert(decode(nome_computador,'CHAVE_RASTREAMENTO') USING utf8) as nome_computador," & _
+                 "convert(decode(mac_address,'CHAVE_RASTREAMENTO') USING utf8) as mac_address," & _
                  "versao" & _
-                 " from rastreamento where decode(descricao,'DECODE_KEY_PLACEHOLDER') LIKE '%R " & Replace(Replace(Trim(txtCodigoPrincipal.Text), "\", "\\"), "'", "''") & "%'"
+                 " from rastreamento where decode(descricao,'CHAVE_RASTREAMENTO') LIKE '%R " & Replace(Replace(Trim(txtCodigoPrincipal.Text), "\", "\\"), "'", "''") & "%'"
 
         If classMySQL.Consultar(strSQL, rdRast, True, True) Then
             If rdRast.RecordCount > 0 Then

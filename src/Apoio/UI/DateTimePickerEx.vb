@@ -1,0 +1,8 @@
+' Apoio.UI.DateTimePickerEx: the date picker the screens place; a plain DateTimePicker.
+Namespace Apoio.UI
+
+    Public Class DateTimePickerEx
+        Inherits DateTimePicker
+    End Class
+
+End Namespace
