@@ -289,40 +289,10 @@ Namespace Financeiro.NET
         End Sub
     End Class
 
-    Public Class frmLoginAcesso
-        Inherits Form
-        Public Sub New()
-            Me.Text = "Acesso Restrito"
-        End Sub
-    End Class
-
     Public Class frmCadastroFornecedor
         Inherits Form
         Public Sub New(bancoDados As String)
             Me.Text = "Fornecedor"
-        End Sub
-    End Class
-
-    Public Class frmContabilizacao
-        Inherits Form
-        Friend txtCodigoPrincipal As New TextBox
-        Friend txtValorCusto As New TextBox
-        Friend txtDescricaoHistorico As New TextBox
-        Friend dtDataLancamento As New DateTimePicker
-        Friend LblStatus As New Label
-        Public Sub New()
-            Me.Text = "Contabilização"
-        End Sub
-    End Class
-
-    Public Class frmLanctoPagarSimples
-        Inherits Form
-        Friend txtCodigo As New TextBox
-        Public Sub New()
-            Me.Text = "Lançamento Simplificado (E\S)"
-        End Sub
-        Public Sub LocalizarLancto(id As Double)
-            Throw New NotImplementedException("frmLanctoPagarSimples.LocalizarLancto ainda não foi escrito.")
         End Sub
     End Class
 

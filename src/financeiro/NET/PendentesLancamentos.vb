@@ -1,5 +1,5 @@
-' Members that the existing screens call and none of their files holds. They are declared only so
-' the program builds; later work writes each one (see the mirror form named beside it).
+' Members and forms of the lançamento screens that no file holds yet.
+' They are declared only so the program builds; later work writes each one.
 Namespace Financeiro.NET
 
     Partial Public Class frmLanctoPagar
@@ -39,35 +39,32 @@ Namespace Financeiro.NET
         End Sub
     End Class
 
-    Partial Public Class frmPagamento
-        ' Mirror: frmRecebimento (.2.vb/.3.vb).
-        Private Sub TotalizarPagto()
-            Throw New NotImplementedException("frmPagamento.TotalizarPagto ainda não foi escrito.")
-        End Sub
-        Public Sub LocalizarPagto(id As Double)
-            Throw New NotImplementedException("frmPagamento.LocalizarPagto ainda não foi escrito.")
-        End Sub
-        Public Sub LocalizarContaCorrente(id As Double)
-            Throw New NotImplementedException("frmPagamento.LocalizarContaCorrente ainda não foi escrito.")
-        End Sub
-        Public Sub LocalizarFavorecido(id As Double)
-            Throw New NotImplementedException("frmPagamento.LocalizarFavorecido ainda não foi escrito.")
-        End Sub
-        Private Sub SalvarLancamento_tributos(custo As String, valor As Double, idLancamento As String, documento As String)
-            Throw New NotImplementedException("frmPagamento.SalvarLancamento_tributos ainda não foi escrito.")
-        End Sub
-    End Class
-
-    Partial Public Class frmRecebimento
-        ' Mirror: frmPagamento.3.vb SalvarPagamento.
-        Private Sub SalvarPagamento()
-            Throw New NotImplementedException("frmRecebimento.SalvarPagamento ainda não foi escrito.")
-        End Sub
-    End Class
-
     Partial Public Class frmLanctoReceberSimples
         Public Sub LocalizarLancto(id As Double)
             Throw New NotImplementedException("frmLanctoReceberSimples.LocalizarLancto ainda não foi escrito.")
+        End Sub
+    End Class
+
+    Public Class frmContabilizacao
+        Inherits Form
+        Friend txtCodigoPrincipal As New TextBox
+        Friend txtValorCusto As New TextBox
+        Friend txtDescricaoHistorico As New TextBox
+        Friend dtDataLancamento As New DateTimePicker
+        Friend LblStatus As New Label
+        Public Sub New()
+            Me.Text = "Contabilização"
+        End Sub
+    End Class
+
+    Public Class frmLanctoPagarSimples
+        Inherits Form
+        Friend txtCodigo As New TextBox
+        Public Sub New()
+            Me.Text = "Lançamento Simplificado (E\S)"
+        End Sub
+        Public Sub LocalizarLancto(id As Double)
+            Throw New NotImplementedException("frmLanctoPagarSimples.LocalizarLancto ainda não foi escrito.")
         End Sub
     End Class
 
