@@ -210,9 +210,9 @@ CREATE TABLE centro_custo (
 );
 
 CREATE TABLE centro_custo_m (
-    record_id serial PRIMARY KEY,
+    record_id bigserial PRIMARY KEY,
     empresa_id integer NOT NULL,
-    auxiliar integer DEFAULT 0,
+    auxiliar bigint DEFAULT 0,
     auxiliar_c integer DEFAULT 0,
     data date,
     id_pedido integer DEFAULT 0,
@@ -220,7 +220,7 @@ CREATE TABLE centro_custo_m (
     pedido integer DEFAULT 0,
     quantidade double precision DEFAULT 0,
     tipo integer DEFAULT 0,
-    valor numeric(15,2) DEFAULT 0
+    valor double precision DEFAULT 0
 );
 
 -- Ledger entries: one posting (nrocomum) has entries with contra false/true.
@@ -253,7 +253,7 @@ CREATE TABLE corrente (
     convenio_id integer DEFAULT 0,
     pedido integer DEFAULT 0,
     titulo integer DEFAULT 0,
-    baixa integer DEFAULT 0
+    baixa smallint DEFAULT 0
 );
 CREATE INDEX corrente_nrocomum ON corrente (empresa_id, nrocomum);
 CREATE INDEX corrente_conta ON corrente (empresa_id, auxiliar_conta, data);

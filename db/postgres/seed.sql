@@ -191,9 +191,12 @@ INSERT INTO contas (empresa_id, descricao, auxiliar, filho, sub_conta, tipo, tit
  (1, 'DESCONTOS CONCEDIDOS', 4201, 4, false, 0, false, 7, 4, true, true, false),
  (1, 'TARIFAS BANCARIAS', 4301, 4, false, 0, false, 8, 4, true, true, false);
 
+-- Cost centres: a tree whose root (filho 0) is the whole company; filho = the parent's record_id,
+-- grupo = the level.
 INSERT INTO centro_custo (empresa_id, auxiliar, descricao, filho, grupo) VALUES
- (1, 1, 'ADMINISTRATIVO', 0, 1),
- (1, 2, 'COMERCIAL', 0, 1);
+ (1, 9, 'EMPRESA', 0, 0),
+ (1, 1, 'ADMINISTRATIVO', 1, 1),
+ (1, 2, 'COMERCIAL', 1, 1);
 
 -- Products.
 INSERT INTO unidade (record_id, abreviado, descricao, quantidade) VALUES (1, 'UN', 'UNIDADE', 1), (2, 'CX', 'CAIXA', 12);
@@ -274,7 +277,9 @@ SELECT a.empresa_id, a.numero, b.numero, a.nrocomum
 FROM corrente a JOIN corrente b ON b.empresa_id = a.empresa_id AND b.nrocomum = a.nrocomum AND b.numero <> a.numero;
 
 INSERT INTO centro_custo_m (empresa_id, auxiliar, auxiliar_c, data, id_pedido, nrocomum, pedido, quantidade, tipo, valor) VALUES
- (1, 1, 4101, CURRENT_DATE - 15, 0, 7, 0, 1, 2, 2300.00),
+ -- title 7001 is split over two cost centres
+ (1, 1, 4101, CURRENT_DATE - 15, 0, 7, 0, 1, 2, 1500.00),
+ (1, 2, 4101, CURRENT_DATE - 15, 0, 7, 0, 1, 2, 800.00),
  (1, 1, 4101, CURRENT_DATE - 8, 0, 9, 0, 1, 2, 640.00),
  (1, 2, 4101, CURRENT_DATE - 5, 0, 15, 0, 1, 2, 120.00),
  (1, 1, 4301, CURRENT_DATE - 3, 0, 17, 0, 1, 3, 35.90),

@@ -3,8 +3,11 @@
 // - a list control whose DisplayMember is "table.column" over a DataSet lists the DataSet's tables instead
 //   of that table's rows;
 // - a BindingSource given a DataSet still in BeginInit (a designer-made DataSet, whose tables are added at
-//   EndInit) drops its DataMember; it gets back the table that holds the columns bound to it.
+//   EndInit) drops its DataMember; it gets back the table that holds the columns bound to it;
+// - BindingSource.AddNew over a DataView leaves Position where it was, so Current is not the new row
+//   that the screen then fills; the base forms move Position to the row that AddNew added.
 using System.Collections.Generic;
+using System.ComponentModel;
 using System.Data;
 using System.Linq;
 using System.Reflection;
@@ -16,11 +19,13 @@ namespace Meus_Controles
     {
         public static void AjustaForm(Form form)
         {
-            var fontes = form.GetType().GetFields(BindingFlags.Instance | BindingFlags.Public | BindingFlags.NonPublic)
+            var todas = form.GetType().GetFields(BindingFlags.Instance | BindingFlags.Public | BindingFlags.NonPublic)
                 .Where(f => typeof(BindingSource).IsAssignableFrom(f.FieldType))
                 .Select(f => f.GetValue(form) as BindingSource)
-                .Where(b => b != null && b.DataSource is DataSet && string.IsNullOrEmpty(b.DataMember))
+                .Where(b => b != null)
                 .ToList();
+            foreach (var b in todas) { b.ListChanged -= VaiParaLinhaNova; b.ListChanged += VaiParaLinhaNova; }
+            var fontes = todas.Where(b => b.DataSource is DataSet && string.IsNullOrEmpty(b.DataMember)).ToList();
             if (fontes.Count > 0)
             {
                 var colunas = new Dictionary<BindingSource, List<string>>();
@@ -36,6 +41,14 @@ namespace Meus_Controles
                 }
             }
             Ajusta(form);
+        }
+
+        private static void VaiParaLinhaNova(object sender, ListChangedEventArgs e)
+        {
+            var b = (BindingSource)sender;
+            if (e.ListChangedType != ListChangedType.ItemAdded || e.NewIndex < 0 || e.NewIndex >= b.Count) return;
+            var linha = b[e.NewIndex] as DataRowView;
+            if (linha != null && linha.IsNew && b.Position != e.NewIndex) b.Position = e.NewIndex;
         }
 
         private static void ColunasLigadas(Control pai, Dictionary<BindingSource, List<string>> colunas)

@@ -170,9 +170,9 @@ namespace dataset
         {
             public centro_custo_mDataTable() : base("centro_custo_m")
             {
-                Coluna("record_id", typeof(int));
+                Coluna("record_id", typeof(long));
                 Coluna("empresa_id", typeof(int));
-                Coluna("auxiliar", typeof(int));
+                Coluna("auxiliar", typeof(long));
                 Coluna("auxiliar_c", typeof(int));
                 Coluna("data", typeof(DateTime));
                 Coluna("id_pedido", typeof(int));
@@ -180,7 +180,7 @@ namespace dataset
                 Coluna("pedido", typeof(int));
                 Coluna("quantidade", typeof(double));
                 Coluna("tipo", typeof(int));
-                Coluna("valor", typeof(decimal));
+                Coluna("valor", typeof(double));
                 ChaveNegativa();
             }
 
@@ -193,9 +193,9 @@ namespace dataset
 
             public int tipo { get { return Valor<int>("tipo"); } set { this["tipo"] = value; } }
 
-            public int auxiliar { get { return Valor<int>("auxiliar"); } set { this["auxiliar"] = value; } }
+            public long auxiliar { get { return Valor<long>("auxiliar"); } set { this["auxiliar"] = value; } }
 
-            public decimal valor { get { return Valor<decimal>("valor"); } set { this["valor"] = value; } }
+            public double valor { get { return Valor<double>("valor"); } set { this["valor"] = value; } }
         }
 
         public class cfoDataTable : TabelaTipada<cfoRow>
@@ -225,9 +225,9 @@ namespace dataset
                 Coluna("pedido", typeof(int));
                 Coluna("vendedor", typeof(int));
                 Coluna("comissao", typeof(double));
-                Coluna("valor", typeof(decimal));
+                Coluna("valor", typeof(double));
                 Coluna("produtos", typeof(string));
-                Coluna("total", typeof(decimal));
+                Coluna("total", typeof(double));
                 Coluna("nrocomum", typeof(long));
                 Coluna("tipo", typeof(int));
                 ChaveNegativa();
@@ -242,9 +242,9 @@ namespace dataset
 
             public string produtos { get { return Valor<string>("produtos"); } set { this["produtos"] = value; } }
 
-            public decimal valor { get { return Valor<decimal>("valor"); } set { this["valor"] = value; } }
+            public double valor { get { return Valor<double>("valor"); } set { this["valor"] = value; } }
 
-            public decimal total { get { return Valor<decimal>("total"); } set { this["total"] = value; } }
+            public double total { get { return Valor<double>("total"); } set { this["total"] = value; } }
 
             public long nrocomum { get { return Valor<long>("nrocomum"); } set { this["nrocomum"] = value; } }
 
@@ -365,7 +365,7 @@ namespace dataset
                 Coluna("convenio_id", typeof(int));
                 Coluna("pedido", typeof(int));
                 Coluna("titulo", typeof(int));
-                Coluna("baixa", typeof(int));
+                Coluna("baixa", typeof(short));
                 ChaveNegativa();
             }
 

@@ -21,9 +21,7 @@ namespace Screens.Tests
             return tela;
         }
 
-        // Under Mono 6.8 the BindingSource moves Current off the row that AddNew added as soon as a
-        // field of it is set, so btnInserir_Click writes the new account's fields into another row.
-        [Fact(Skip = "Mono 6.8 BindingSource: Current leaves the AddNew row while btnInserir_Click fills it")]
+        [Fact]
         public void Cria_e_altera_uma_conta_analitica()
         {
             sql.RetornaUpdate("DELETE FROM contas WHERE empresa_id = 1 AND descricao LIKE 'TESTE CONTA%' AND record_id > 12");

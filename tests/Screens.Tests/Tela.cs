@@ -1,5 +1,7 @@
 // Test helper: runs the screens on one UI thread with its own message loop, answers the message boxes
-// they show (recording their texts) so that none blocks a test, and reaches the screens' private members.
+// they show (recording their texts), the file dialogs (with the paths queued in Arquivos) and the other
+// windows opened with ShowDialog (handed to AoAbrir, then closed) so that none blocks a test, and reaches
+// the screens' private members.
 using System;
 using System.Collections.Concurrent;
 using System.Collections.Generic;
@@ -20,6 +22,12 @@ namespace Screens.Tests
 
         /// <summary>Answers for the next message boxes (OK/Yes when empty).</summary>
         public static readonly ConcurrentQueue<DialogResult> Respostas = new ConcurrentQueue<DialogResult>();
+
+        /// <summary>Paths the next file dialogs are given, as a user types them and clicks Open.</summary>
+        public static readonly ConcurrentQueue<string> Arquivos = new ConcurrentQueue<string>();
+
+        /// <summary>Sees each window a screen opens with ShowDialog before it is closed.</summary>
+        public static Action<Form> AoAbrir;
 
         private static readonly object trava = new object();
 
@@ -80,6 +88,22 @@ namespace Screens.Tests
         {
             foreach (Form f in Application.OpenForms.Cast<Form>().ToList())
             {
+                var dialogo = Campo(f, "owner") as FileDialog;
+                string arquivo;
+                if (dialogo != null && f.Visible && Arquivos.TryDequeue(out arquivo))
+                {
+                    // Mono's file dialog form: the name goes into its file name box and Open is clicked.
+                    ((ComboBox)Campo(dialogo, "fileNameComboBox")).Text = arquivo;
+                    typeof(FileDialog).GetMethod("OnClickOpenSaveButton", BindingFlags.Instance | BindingFlags.NonPublic)
+                        .Invoke(dialogo, new object[] { dialogo, EventArgs.Empty });
+                    continue;
+                }
+                if (f.Modal && f.Visible && dialogo == null && f.GetType().Name != "MessageBoxForm")
+                {
+                    AoAbrir?.Invoke(f);
+                    f.Close();
+                    continue;
+                }
                 if (f.GetType().Name != "MessageBoxForm" || !f.Visible) continue;
                 string texto = Campo(f, "msgbox_text") as string ?? f.Text;
                 lock (Mensagens) Mensagens.Add(texto);
@@ -130,7 +154,7 @@ namespace Screens.Tests
         {
             var m = obj.GetType().GetMethod(metodo, BindingFlags.Instance | BindingFlags.Public | BindingFlags.NonPublic);
             try { return m.Invoke(obj, args); }
-            catch (TargetInvocationException ex) { throw ex.InnerException; }
+            catch (TargetInvocationException ex) { System.Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(ex.InnerException).Throw(); throw; }
         }
     }
 }

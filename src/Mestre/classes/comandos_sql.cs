@@ -5,6 +5,7 @@
 using System;
 using System.Collections.Generic;
 using System.Data;
+using System.Text.RegularExpressions;
 using Npgsql;
 
 namespace Mestre.classes
@@ -28,14 +29,19 @@ namespace Mestre.classes
             return RetornaDataSet(sql, null);
         }
 
-        /// <summary>Runs one query whose values are bound as parameters (@nome).</summary>
+        /// <summary>Runs one query whose values are bound as parameters (@nome). An empty query gives one empty table.</summary>
         public DataSet RetornaDataSet(string sql, Dictionary<string, object> parametros)
         {
             var ds = new DataSet();
+            if (string.IsNullOrWhiteSpace(sql)) { ds.Tables.Add(); return ds; }
             using (var con = AbreConexao())
             using (var cmd = Comando(con, null, sql, parametros))
             using (var da = new NpgsqlDataAdapter(cmd))
                 da.Fill(ds);
+            // The table takes the name of the table queried, so that a DataSet.Merge of the result
+            // fills the typed table of that name.
+            Match de = Regex.Match(sql, @"\bFROM\s+(?:public\.)?(\w+)", RegexOptions.IgnoreCase);
+            if (ds.Tables.Count == 1 && de.Success) ds.Tables[0].TableName = de.Groups[1].Value.ToLowerInvariant();
             return ds;
         }
 

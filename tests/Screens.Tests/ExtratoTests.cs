@@ -1,0 +1,82 @@
+// Ge_46_00 (account statement) and Ge_37_00 (cash statement), opened from Ge_00_00: each lists the seeded
+// postings of a period.
+using System;
+using System.Data;
+using System.Linq;
+using System.Windows.Forms;
+using Xunit;
+
+namespace Screens.Tests
+{
+    [Collection("Telas")]
+    public class ExtratoTests
+    {
+        [Fact]
+        public void Ge_46_00_mostra_o_extrato_da_conta_com_o_saldo()
+        {
+            Tela.LimpaMensagens();
+            var tela = Tela.Executa(() => Principal.Abre().AbrirPrograma("Ge_46_00"));
+            Tela.Processa();
+            try
+            {
+                Tela.Executa(() =>
+                {
+                    Tela.Chama(tela, "btnUmaConta_Click", tela, EventArgs.Empty);
+                    Tela.Campo<ComboBox>(tela, "combo_conta").SelectedValue = 1002;
+                    Tela.Campo<DateTimePicker>(tela, "dateInicial").Value = DateTime.Today.AddDays(-15);
+                    Tela.Campo<DateTimePicker>(tela, "dateFinal").Value = DateTime.Today;
+                    Tela.Chama(tela, "btnRelatorio_Click", tela, EventArgs.Empty);
+                });
+                Tela.Processa();
+                // Account 1002 (bank): 5.000,00 forty days ago, then 400,00 received and 35,90 of fees.
+                var grade = Tela.Campo<DataGridView>(tela, "grid32");
+                var valores = Tela.Executa(() => grade.Rows.Cast<DataGridViewRow>().Select(r => Convert.ToDecimal(r.Cells["valor"].Value)).ToList());
+                Assert.Equal(new[] { 400.00m, -35.90m }, valores);
+                Assert.Equal(5000.0, Tela.Campo<double>(tela, "somaSaldo"), 2);
+                Assert.Equal("TITULO 5000", Tela.Executa(() => grade.Rows[0].Cells["dataGridViewTextBoxColumn1"].Value.ToString()));
+                Assert.Empty(Tela.Mensagens);
+            }
+            finally
+            {
+                Tela.Executa(() => tela.Close());
+            }
+        }
+
+        [Fact]
+        public void Ge_37_00_mostra_o_extrato_de_caixa_do_periodo()
+        {
+            Tela.LimpaMensagens();
+            var tela = Tela.Executa(() => Principal.Abre().AbrirPrograma("Ge_37_00"));
+            Tela.Processa();
+            decimal[] valores = null;
+            string totais = null;
+            Tela.AoAbrir = f =>
+            {
+                var relatorio = (financeiro.Ge_37_10)f;
+                valores = relatorio.grid_extrato.Rows.Cast<DataGridViewRow>().Select(r => Convert.ToDecimal(r.Cells["valor"].Value)).OrderBy(v => v).ToArray();
+                totais = relatorio.txtTotais.Text;
+            };
+            try
+            {
+                Tela.Executa(() =>
+                {
+                    Tela.Campo<RadioButton>(tela, "radioPeriodo").Checked = true;
+                    Tela.Chama(tela, "radioPeriodo_Click", tela, EventArgs.Empty);
+                    Tela.Campo<ComboBox>(tela, "comboCaixa").Text = "TODOS";
+                    Tela.Campo<DateTimePicker>(tela, "dateInicial").Value = DateTime.Today.AddDays(-1);
+                    Tela.Campo<DateTimePicker>(tela, "dateFinal").Value = DateTime.Today;
+                    Tela.Chama(tela, "btnRelatorio_Click", tela, EventArgs.Empty);
+                });
+                // Yesterday's register holds the slips of titles 5001/5002, today's the sales of orders 1003/1004.
+                Assert.Equal(new[] { 180.00m, 250.00m, 850.00m, 1500.00m }, valores);
+                Assert.Contains("Total dos movimentos: 2.780,00", totais);
+                Assert.Empty(Tela.Mensagens);
+            }
+            finally
+            {
+                Tela.AoAbrir = null;
+                Tela.Executa(() => tela.Close());
+            }
+        }
+    }
+}
