@@ -532,7 +532,7 @@ namespace financeiro
                                 ((DataRowView)Ge_23_23.ge_23_00.pedido_itemBindingSource.Current)["tabela"] = 1;
                                 ((DataRowView)Ge_23_23.ge_23_00.pedido_itemBindingSource.Current)["grade"] = ((DataRowView)estoqueBindingSource.Current)["grade"];
 
-                                Ge_23_23.ge_23_00.NumeroIndice = Ge_23_23.ge_23_00.NumeroIndice + 1;
+                                Ge_23_23.ge_23_00.NumeroIndice++;
                                 ((DataRowView)Ge_23_23.ge_23_00.pedido_itemBindingSource.Current)["produto_id"] = Ge_23_23.ge_23_00.NumeroIndice;
                                 ((DataRowView)Ge_23_23.ge_23_00.pedido_itemBindingSource.Current)["total"] = 0;
                                 ((DataRowView)Ge_23_23.ge_23_00.pedido_itemBindingSource.Current)["icmsv"] = ((DataRowView)estoqueBindingSource.Current)["icmsv"];
