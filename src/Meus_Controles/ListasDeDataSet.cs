@@ -1,7 +1,7 @@
 // Meus_Controles.ListasDeDataSet: two differences of Mono's data binding that the base forms undo before
 // their controls bind, so that the designers' bindings give what they give on .NET:
 // - a list control whose DisplayMember is "table.column" over a DataSet lists the DataSet's tables instead
-//   of that table's rows;
+//   of that table's rows, and once bound to that table it keeps no item selected when rows arrive;
 // - a BindingSource given a DataSet still in BeginInit (a designer-made DataSet, whose tables are added at
 //   EndInit) drops its DataMember; it gets back the table that holds the columns bound to it;
 // - BindingSource.AddNew over a DataView leaves Position where it was, so Current is not the new row
@@ -86,6 +86,8 @@ namespace Meus_Controles
                         lista.DataSource = ds.Tables[tabela];
                         lista.DisplayMember = exibe;
                         lista.ValueMember = valor;
+                        DataView vista = ds.Tables[tabela].DefaultView;
+                        vista.ListChanged += (s, e) => { if (lista.SelectedIndex < 0 && vista.Count > 0) lista.SelectedIndex = 0; };
                     }
                 }
                 if (c.HasChildren) Ajusta(c);
