@@ -2,31 +2,6 @@
 ' They are declared only so the program builds; later work writes each one.
 Namespace Financeiro.NET
 
-    Partial Public Class frmLanctoPagar
-        ' Mirror: frmLanctoReceber (.3.vb/.4.vb).
-        Private Sub LimparCampos()
-            Throw New NotImplementedException("frmLanctoPagar.LimparCampos ainda não foi escrito.")
-        End Sub
-        Private Sub Salvar()
-            Throw New NotImplementedException("frmLanctoPagar.Salvar ainda não foi escrito.")
-        End Sub
-        Private Sub PesquisarRastreamento()
-            Throw New NotImplementedException("frmLanctoPagar.PesquisarRastreamento ainda não foi escrito.")
-        End Sub
-        Private Sub TotalizarVenc()
-            Throw New NotImplementedException("frmLanctoPagar.TotalizarVenc ainda não foi escrito.")
-        End Sub
-        Private Sub TotalizarCentroCusto()
-            Throw New NotImplementedException("frmLanctoPagar.TotalizarCentroCusto ainda não foi escrito.")
-        End Sub
-        Private Sub ProcuraArquivos()
-            Throw New NotImplementedException("frmLanctoPagar.ProcuraArquivos ainda não foi escrito.")
-        End Sub
-        Private Sub AdicionarVenc()
-            Throw New NotImplementedException("frmLanctoPagar.AdicionarVenc ainda não foi escrito.")
-        End Sub
-    End Class
-
     Partial Public Class frmLanctoReceber
         Private Sub LimparCampos()
             Throw New NotImplementedException("frmLanctoReceber.LimparCampos ainda não foi escrito.")
@@ -42,18 +17,6 @@ Namespace Financeiro.NET
     Partial Public Class frmLanctoReceberSimples
         Public Sub LocalizarLancto(id As Double)
             Throw New NotImplementedException("frmLanctoReceberSimples.LocalizarLancto ainda não foi escrito.")
-        End Sub
-    End Class
-
-    Public Class frmContabilizacao
-        Inherits Form
-        Friend txtCodigoPrincipal As New TextBox
-        Friend txtValorCusto As New TextBox
-        Friend txtDescricaoHistorico As New TextBox
-        Friend dtDataLancamento As New DateTimePicker
-        Friend LblStatus As New Label
-        Public Sub New()
-            Me.Text = "Contabilização"
         End Sub
     End Class
 
