@@ -154,8 +154,8 @@ Public Class frmContabilizacao
 
     ''' <summary>
     ''' The double entry of a lançamento: for a payable (1, 2) each cost centre's account is debited
-    ''' with its value and the supplier's account credited with the total; a receivable (3, 4) the
-    ''' other way round. Each row: IdContabil, conta, descrição, D/C, valor, complemento, centro de custo.
+    ''' with its value and the supplier's account (a simple one: the bank's) credited with the total;
+    ''' a receivable (3, 4) the other way round. Each row: IdContabil, conta, descrição, D/C, valor, complemento, centro de custo.
     ''' Other sources give no proposal.
     ''' </summary>
     Public Shared Function MontarPartidas(tabela As Integer, id As Double, historico As String) As List(Of Object())
@@ -175,6 +175,13 @@ Public Class frmContabilizacao
             If rs.RecordCount = 0 Then Return partidas
             contaForn = rs.Fields("conta_ctb").Value.ToString
             If historico = "" Then historico = rs.Fields("Descricao").Value.ToString
+        End If
+        ' A simple lançamento is paid or received at once: its counterpart is the bank account.
+        If tabela = 2 OrElse tabela = 4 Then
+            Dim baixa As String = If(tabela = 2, "vencimentosbaixa b join outros o on o.IdOutro = b.IdOutros", "recebimentosbaixa b join outras o on o.IdOutra = b.IdOutros")
+            If ConsultarParametros("select cc.conta_contabil from " & baixa & " join conta_corrente cc on cc.id = o.IdConta where b.IdLancamentos = ? limit 1", rs, id) Then
+                If rs.RecordCount > 0 Then contaForn = rs.Fields("conta_contabil").Value.ToString
+            End If
         End If
         If ConsultarParametros("select c.Codigo, c.ValorCentroCusto, cc.conta_impressao from " & tabCentro & " c left join centro_custo cc on cc.id = c.IdCentroCusto where c.IdLancamento = ? order by c.IdCentroCusto", rs, id) Then
             While Not rs.EOF

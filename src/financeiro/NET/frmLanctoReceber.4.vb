@@ -478,7 +478,7 @@ Partial Public Class frmLanctoReceber
             End If
         End If
     End Sub
-    Private Sub btProximo_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub btProximo_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btProximo.Click
         Dim codLanc As Double = 0
         Dim SQL As String
         If txtCodigoPrincipal.Text.Length > 0 Then
