@@ -36,6 +36,11 @@ Public NotInheritable Class ProgramaDeTeste
         Loop
     End Sub
 
+    ''' <summary>Creates a remote-control object of type T inside the program's AppDomain.</summary>
+    Public Function Criar(Of T As MarshalByRefObject)() As T
+        Return CType(dominio.CreateInstanceAndUnwrap(GetType(T).Assembly.FullName, GetType(T).FullName), T)
+    End Function
+
     ''' <summary>True once the program's last window has closed and its Main has returned.</summary>
     Public Function Terminou() As Boolean
         Return Not linha.IsAlive
