@@ -9,7 +9,8 @@ INSERT IGNORE INTO selteza.sistemas (id, descricao, prefixo_tabelas) VALUES
 
 INSERT IGNORE INTO selteza.usuarios (id, nome, login, senha, perfil_menus, ativo) VALUES
   (1, 'Administrador', 'admin', 'admin', 0, 'S'),
-  (2, 'Maria', 'maria', 'maria123', 0, 'S');
+  (2, 'Maria', 'maria', 'maria123', 0, 'S'),
+  (3, 'Supervisor', 'supervisor', 'super123', 3, 'S');
 
 -- financeiro -----------------------------------------------------------------------------------
 INSERT IGNORE INTO financeiro.empresa (id_empresa, razao_social, cnpj) VALUES
@@ -39,7 +40,10 @@ INSERT IGNORE INTO financeiro.configuracoes (nome, tipo, valor, valor_padrao, de
   ('contabiliza.pcc.pagamento', 'String', 'N', 'N', 'Contabiliza PIS/COFINS/CSLL no pagamento (S/N)', 'financeiro'),
   ('contabil.juros.fornecedor', 'String', '3.1.1.01.0001', '', 'Conta contábil de juros pagos a fornecedores', 'contabil'),
   ('contabil.desconto.fornecedor', 'String', '4.1.1.01.0001', '', 'Conta contábil de descontos obtidos de fornecedores', 'contabil'),
-  ('contabil.taxa.fornecedor', 'String', '3.1.1.01.0002', '', 'Conta contábil de taxas bancárias', 'contabil');
+  ('contabil.taxa.fornecedor', 'String', '3.1.1.01.0002', '', 'Conta contábil de taxas bancárias', 'contabil'),
+  ('contabil.juros.cliente', 'String', '4.1.1.01.0002', '', 'Conta contábil de juros recebidos de clientes', 'contabil'),
+  ('contabil.desconto.cliente', 'String', '3.1.1.01.0003', '', 'Conta contábil de descontos concedidos a clientes', 'contabil'),
+  ('contabil.taxa.cliente', 'String', '3.1.1.01.0002', '', 'Conta contábil de taxas bancárias dos recebimentos', 'contabil');
 
 INSERT IGNORE INTO financeiro.centro_custo (id, id_string, descricao, id_conta, descricao_conta, conta_impressao, ativo, analitico, entrada, saida, id_usuario, data_hora_usuario) VALUES
   (1, '1.01.001', 'ADMINISTRAÇÃO', 7, 'DESPESAS ADMINISTRATIVAS', '3.1.1.02.0001', 1, 1, 1, 1, 1, NOW()),
@@ -129,7 +133,9 @@ INSERT IGNORE INTO ctb.plano_contas (id, id_pc_antigo, conta, conta_impressao, d
   (8, 1008, '311010002', '3.1.1.01.0002', 'TARIFAS BANCÁRIAS', 5, 'A', 1, 1, 1, 1, 1),
   (9, 1009, '411020001', '4.1.1.02.0001', 'RECEITA DE SERVIÇOS', 5, 'A', 1, 1, 1, 1, 1),
   (10, 1010, '411010001', '4.1.1.01.0001', 'DESCONTOS OBTIDOS', 5, 'A', 1, 1, 1, 1, 1),
-  (11, 1011, '112010001', '1.1.2.01.0001', 'CLIENTES NACIONAIS', 5, 'A', 1, 1, 1, 1, 1);
+  (11, 1011, '112010001', '1.1.2.01.0001', 'CLIENTES NACIONAIS', 5, 'A', 1, 1, 1, 1, 1),
+  (12, 1012, '411010002', '4.1.1.01.0002', 'JUROS RECEBIDOS', 5, 'A', 1, 1, 1, 1, 1),
+  (13, 1013, '311010003', '3.1.1.01.0003', 'DESCONTOS CONCEDIDOS', 5, 'A', 1, 1, 1, 1, 1);
 
 INSERT IGNORE INTO ctb.plano_contas_referencial (id, id_string, descricao, observacao, tipo, id_empresa) VALUES
   (1, '1.01.01.02', 'BANCOS', '', 'A', 1),
@@ -148,3 +154,21 @@ INSERT IGNORE INTO almox.fornecedor_contato (id, id_fornecedor, nome, telefone, 
 INSERT IGNORE INTO almox.setor (id, descricao) VALUES
   (1, 'ADMINISTRAÇÃO'),
   (2, 'ALMOXARIFADO');
+
+-- financeiro: open payables and receivables to pay (F3) and receive (F6), two instalments each ---
+INSERT IGNORE INTO financeiro.pagar (IdLancamento, NumeroDocumento, DataLancamento, DataEmissao, Fornecedor, Descricao, TipoDocumento, ValorDocumento, Finalizado, IdUsuario, DataInclusao) VALUES
+  (501, 'NF 1001', '2026-12-01', '2026-12-01', 1, 'SERVIÇOS DE MANUTENÇÃO', 1, 1000.00, 'N', 1, NOW()),
+  (502, 'NF 2002', '2026-12-02', '2026-12-02', 2, 'LIMPEZA E CONSERVAÇÃO', 1, 600.00, 'N', 1, NOW());
+INSERT IGNORE INTO financeiro.vencimentos (IdVencimentos, IdLancamentos, DataVencimento, Documento, ValorDocumento, ValorTotal, ValorPagar, ValorSemAcres, Pago, Finalizado, Status, IdUsuario, DataInclusao) VALUES
+  (5011, 501, '2026-12-10', 'NF 1001/1', 500.00, 500.00, 500.00, 500.00, 'N', 'N', 'Aprovado', 1, NOW()),
+  (5012, 501, '2027-01-10', 'NF 1001/2', 500.00, 500.00, 500.00, 500.00, 'N', 'N', 'Aprovado', 1, NOW()),
+  (5021, 502, '2026-12-15', 'NF 2002/1', 300.00, 300.00, 300.00, 300.00, 'N', 'N', 'Aprovado', 1, NOW()),
+  (5022, 502, '2027-01-15', 'NF 2002/2', 300.00, 300.00, 300.00, 300.00, 'N', 'N', 'Aprovado', 1, NOW());
+INSERT IGNORE INTO financeiro.receber (IdLancamento, NumeroDocumento, DataLancamento, DataEmissao, Fornecedor, Descricao, TipoDocumento, ValorDocumento, Finalizado, IdUsuario, DataInclusao) VALUES
+  (601, 'NFS 301', '2026-12-01', '2026-12-01', 3, 'PRESTAÇÃO DE SERVIÇOS', 1, 800.00, 'N', 1, NOW()),
+  (602, 'NFS 302', '2026-12-03', '2026-12-03', 3, 'CONSULTORIA', 1, 400.00, 'N', 1, NOW());
+INSERT IGNORE INTO financeiro.recebimentos (IdVencimentos, IdLancamentos, DataVencimento, Documento, ValorDocumento, ValorTotal, ValorPagar, ValorSemAcres, Pago, Finalizado, Status, IdUsuario, DataInclusao) VALUES
+  (6011, 601, '2026-12-20', 'NFS 301/1', 400.00, 400.00, 400.00, 400.00, 'N', 'N', 'Aprovado', 1, NOW()),
+  (6012, 601, '2027-01-20', 'NFS 301/2', 400.00, 400.00, 400.00, 400.00, 'N', 'N', 'Aprovado', 1, NOW()),
+  (6021, 602, '2026-12-22', 'NFS 302/1', 200.00, 200.00, 200.00, 200.00, 'N', 'N', 'Aprovado', 1, NOW()),
+  (6022, 602, '2027-01-22', 'NFS 302/2', 200.00, 200.00, 200.00, 200.00, 'N', 'N', 'Aprovado', 1, NOW());

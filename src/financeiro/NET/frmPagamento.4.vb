@@ -472,12 +472,12 @@ Partial Public Class frmPagamento
         End If
     End Sub
 
-    Private Sub btLimparHistorico_Click(sender As Object, e As EventArgs)
+    Private Sub btLimparHistorico_Click(sender As Object, e As EventArgs) Handles btLimparHistorico.Click
         txtCodigoHistorico.Text = ""
         txtHistorico.Text = ""
     End Sub
 
-    Private Sub btLocalizarHistorico_Click(sender As Object, e As EventArgs)
+    Private Sub btLocalizarHistorico_Click(sender As Object, e As EventArgs) Handles btLocalizarHistorico.Click
         PesquisarHistorico(Me, "LocalizarHistorico", "ativo=1")
     End Sub
 
@@ -498,7 +498,7 @@ Partial Public Class frmPagamento
         End If
     End Sub
 
-    Private Sub txtCodigoHistorico_KeyDown(sender As Object, e As KeyEventArgs)
+    Private Sub txtCodigoHistorico_KeyDown(sender As Object, e As KeyEventArgs) Handles txtCodigoHistorico.KeyDown
         If e.KeyCode = Keys.F3 Then
             PesquisarHistorico(Me, "LocalizarHistorico", "ativo=1")
         ElseIf e.KeyCode = Keys.Enter And txtCodigoHistorico.Text.Length > 0 Then
@@ -530,7 +530,7 @@ Partial Public Class frmPagamento
     ''' SuppressKeyPress stops the Enter from reaching the control. Only numeric text triggers the
     ''' lookup.
     ''' </summary>
-    Private Sub txtCodigoPesquisa_KeyDown(sender As Object, e As KeyEventArgs)
+    Private Sub txtCodigoPesquisa_KeyDown(sender As Object, e As KeyEventArgs) Handles txtCodigoPesquisa.KeyDown
         If txtCodigoPesquisa.Text.Length > 0 And e.KeyCode = Keys.Enter Then
             e.SuppressKeyPress = True
             If IsNumeric(txtCodigoPesquisa.Text) = True Then

@@ -10,7 +10,7 @@ Partial Public Class frmPagamento
     Inherits System.Windows.Forms.Form
 
     'Botão anterior
-    Private Sub btAnterior_Click(sender As Object, e As EventArgs)
+    Private Sub btAnterior_Click(sender As Object, e As EventArgs) Handles btAnterior.Click
         Dim idAtual As Double = 0
         Dim qy As String
         If (txtCodigoPrincipal.Text.Length > 0) Then
@@ -43,7 +43,7 @@ Partial Public Class frmPagamento
     End Sub
 
     'Botão próximo
-    Private Sub btProximo_Click(sender As Object, e As EventArgs)
+    Private Sub btProximo_Click(sender As Object, e As EventArgs) Handles btProximo.Click
         Dim idAtual As Double = 0
         Dim qy As String
 

@@ -204,11 +204,11 @@ Partial Public Class frmRecebimento
     End Sub
 
     Private Sub txtCodigo_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs) Handles txtCodigo.KeyPress
-        classPrincipal.SomenteInteger(e.KeyChar, txtCodFavorecido, False)
+        classPrincipal.SomenteInteger(e.KeyChar, txtCodigo, False)
     End Sub
 
     Private Sub txtIdLan_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs) Handles txtIdLan.KeyPress
-        classPrincipal.SomenteInteger(e.KeyChar, txtCodFavorecido, False)
+        classPrincipal.SomenteInteger(e.KeyChar, txtIdLan, False)
     End Sub
 
     Private Sub txtValorPagto_LostFocus(sender As Object, e As System.EventArgs) Handles txtValorPagto.LostFocus
