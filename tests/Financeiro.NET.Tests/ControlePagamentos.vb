@@ -81,10 +81,9 @@ Partial Public Class ControleDoPrograma
             If janela.GetType().Name.Contains("MessageBox") Then
                 Dim achou As Boolean = CBool(janela.Invoke(New Func(Of Boolean)(
                     Function()
-                        ' Mono's message box keeps its buttons in a private array.
-                        Dim botoes As Button() = CType(janela.GetType().GetField("buttons", Membros).GetValue(janela), Button())
-                        Dim sim As Button = If(botoes, {}).FirstOrDefault(Function(b) b IsNot Nothing AndAlso b.DialogResult = DialogResult.Yes)
-                        If sim Is Nothing OrElse Not janela.Visible Then Return False
+                        ' Mono's message box keeps the buttons it shows in a private field.
+                        Dim botoes As MessageBoxButtons = CType(janela.GetType().GetField("msgbox_buttons", Membros).GetValue(janela), MessageBoxButtons)
+                        If (botoes <> MessageBoxButtons.YesNo AndAlso botoes <> MessageBoxButtons.YesNoCancel) OrElse Not janela.Visible Then Return False
                         recebidas.Add(janela.Text)
                         janela.DialogResult = DialogResult.Yes
                         Return True

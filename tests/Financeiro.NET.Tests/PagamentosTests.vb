@@ -48,12 +48,14 @@ Public Class PagamentosTests
     Private Shared Function Entrar() As ProgramaDeTeste
         Dim programa As New ProgramaDeTeste()
         Dim c = programa.Controle
+        ' frmLogin empties the password while it loads; typing waits for that.
+        Threading.Thread.Sleep(1500)
         c.Entrar("admin", "admin")
         ProgramaDeTeste.Esperar(Function()
                                     c.Responder()
                                     Dim p = c.Principal()
                                     Return p IsNot Nothing AndAlso p("periodo") <> "-" AndAlso p("periodo") <> "" AndAlso Not c.Aberta("frmLogin")
-                                End Function, "frmPrincipal não abriu")
+                                End Function, "frmPrincipal não abriu: " & String.Join(", ", c.Mensagens()))
         Threading.Thread.Sleep(1000)
         c.Responder()
         Return programa
