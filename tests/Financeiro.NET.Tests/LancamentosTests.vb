@@ -19,21 +19,7 @@ Public Class LancamentosTests
 
     ''' <summary>Logs in as admin and opens the screen of the given menu item.</summary>
     Private Shared Function Abrir(programa As ProgramaDeTeste, menu As String, form As String) As ControleDosLancamentos
-        Dim c = programa.Controle
-        Threading.Thread.Sleep(1000)
-        c.Entrar("admin", "admin")
-        ' The first start of a run may take longer than one wait (JIT, the start-up checks).
-        Dim pronta As Func(Of Boolean) = Function()
-                                              c.Responder()
-                                              Dim p = c.Principal()
-                                              Return p IsNot Nothing AndAlso p("periodo") <> "-" AndAlso p("periodo") <> "" AndAlso Not c.Aberta("frmLogin")
-                                          End Function
-        Try
-            ProgramaDeTeste.Esperar(pronta, "frmPrincipal não abriu")
-        Catch ex As TimeoutException
-            If c.Aberta("frmLogin") Then c.Entrar("admin", "admin")
-            ProgramaDeTeste.Esperar(pronta, "frmPrincipal não abriu (" & String.Join(";", c.Mensagens()) & ")")
-        End Try
+        programa.EntrarEEsperar("admin", "admin")
         Dim l = programa.Criar(Of ControleDosLancamentos)()
         l.AbrirMenu(menu)
         ProgramaDeTeste.Esperar(Function() l.Aberta(form), form & " não abriu")

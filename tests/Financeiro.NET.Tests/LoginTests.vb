@@ -22,12 +22,7 @@ Public Class LoginTests
         Dim periodo As String = PeriodoAberto()
         Using programa As New ProgramaDeTeste()
             Dim c = programa.Controle
-            c.Entrar("maria", "maria123")
-            ProgramaDeTeste.Esperar(Function()
-                                        c.Responder()
-                                        Dim p = c.Principal()
-                                        Return p IsNot Nothing AndAlso p("periodo") <> "-" AndAlso p("periodo") <> "" AndAlso Not c.Aberta("frmLogin")
-                                    End Function, "frmPrincipal não terminou de abrir")
+            programa.EntrarEEsperar("maria", "maria123")
             Threading.Thread.Sleep(1500)
             c.Responder()
 

@@ -48,20 +48,7 @@ Public Class PagamentosTests
     Private Shared Function Entrar() As ProgramaDeTeste
         Dim programa As New ProgramaDeTeste()
         Dim c = programa.Controle
-        ' frmLogin empties the password while it loads; typing waits for that.
-        Threading.Thread.Sleep(1500)
-        c.Entrar("admin", "admin")
-        Dim novaTentativa As Date = Now.AddSeconds(8)
-        ProgramaDeTeste.Esperar(Function()
-                                    c.Responder()
-                                    ' A first start under load may still empty the password after it was typed.
-                                    If Now > novaTentativa AndAlso c.Principal() Is Nothing AndAlso c.Aberta("frmLogin") Then
-                                        c.Entrar("admin", "admin")
-                                        novaTentativa = Now.AddSeconds(8)
-                                    End If
-                                    Dim p = c.Principal()
-                                    Return p IsNot Nothing AndAlso p("periodo") <> "-" AndAlso p("periodo") <> "" AndAlso Not c.Aberta("frmLogin")
-                                End Function, "frmPrincipal não abriu: " & String.Join(", ", c.Mensagens()))
+        programa.EntrarEEsperar("admin", "admin")
         Threading.Thread.Sleep(1000)
         c.Responder()
         Return programa

@@ -36,6 +36,12 @@ Public NotInheritable Class ProgramaDeTeste
         Loop
     End Sub
 
+    ''' <summary>Logs in and waits until frmPrincipal has loaded (open period shown, login closed).</summary>
+    Public Sub EntrarEEsperar(usuario As String, senha As String)
+        Controle.Entrar(usuario, senha)
+        Esperar(AddressOf Controle.PrincipalPronta, "frmPrincipal não abriu")
+    End Sub
+
     ''' <summary>Creates a remote-control object of type T inside the program's AppDomain.</summary>
     Public Function Criar(Of T As MarshalByRefObject)() As T
         Return CType(dominio.CreateInstanceAndUnwrap(GetType(T).Assembly.FullName, GetType(T).FullName), T)
@@ -81,6 +87,8 @@ Public Class ControleDoPrograma
     ''' <summary>Types user and password into frmLogin and clicks Entrar (without waiting for what follows).</summary>
     Public Sub Entrar(usuario As String, senha As String)
         Dim login As Financeiro.NET.frmLogin = CType(Achar("frmLogin"), Financeiro.NET.frmLogin)
+        ' frmLogin_Load (which empties the password) has run once it has written the server line.
+        ProgramaDeTeste.Esperar(Function() CStr(login.Invoke(New Func(Of String)(Function() login.lblServidor.Text))) <> "", "frmLogin não carregou")
         login.Invoke(New Action(Sub()
                                     login.txtUsuario.Text = usuario
                                     login.txtSenha.Text = senha
@@ -104,6 +112,13 @@ Public Class ControleDoPrograma
             End If
         Next
     End Sub
+
+    ''' <summary>Answers what pops up, then tells whether frmPrincipal has loaded and frmLogin is gone.</summary>
+    Public Function PrincipalPronta() As Boolean
+        Responder()
+        Dim p = Principal()
+        Return p IsNot Nothing AndAlso p("periodo") <> "-" AndAlso p("periodo") <> "" AndAlso Not Aberta("frmLogin")
+    End Function
 
     Public Function Mensagens() As String()
         Return recebidas.ToArray()
