@@ -24,6 +24,12 @@ Public Class ControleDosLancamentos
         Return f IsNot Nothing
     End Function
 
+    ''' <summary>True once the screen's Load has filled its document types.</summary>
+    Public Function Carregada(form As String) As Boolean
+        Dim f As Form = Achar(form)
+        Return f IsNot Nothing AndAlso CBool(f.Invoke(New Func(Of Boolean)(Function() CType(Membro(f, "cbTipoDocumento"), ComboBox).Items.Count > 0)))
+    End Function
+
     ''' <summary>Clicks a menu item of frmPrincipal, as the user does.</summary>
     Public Sub AbrirMenu(item As String)
         Dim p As Form = Achar("frmPrincipal")

@@ -22,7 +22,7 @@ Public Class LancamentosTests
         programa.EntrarEEsperar("admin", "admin")
         Dim l = programa.Criar(Of ControleDosLancamentos)()
         l.AbrirMenu(menu)
-        ProgramaDeTeste.Esperar(Function() l.Aberta(form), form & " não abriu")
+        ProgramaDeTeste.Esperar(Function() l.Carregada(form), form & " não abriu")
         Return l
     End Function
 

@@ -55,17 +55,29 @@ Public Class PagamentosTests
     End Function
 
     Private Shared Sub EsperarMensagem(c As ControleDoPrograma, titulo As String)
+        Try
+            ProgramaDeTeste.Esperar(Function()
+                                        c.Responder()
+                                        Return c.Mensagens().Contains(titulo)
+                                    End Function, "não apareceu a mensagem " & titulo)
+        Catch ex As TimeoutException
+            Throw New TimeoutException(ex.Message & " (vieram: " & String.Join("; ", c.Mensagens()) & ")")
+        End Try
+    End Sub
+
+    ''' <summary>Opens the screen by its key and chooses the payment type (transferência) once Load has filled the types.</summary>
+    Private Shared Sub Abrir(c As ControleDoPrograma, tela As String, tecla As Keys)
+        c.Tecla("frmPrincipal", "", tecla)
+        ProgramaDeTeste.Esperar(Function() c.Aberta(tela), tela & " não abriu")
         ProgramaDeTeste.Esperar(Function()
-                                    c.Responder()
-                                    Return c.Mensagens().Contains(titulo)
-                                End Function, "não apareceu a mensagem " & titulo)
+                                    c.Digitar(tela, "cmbTipoPagamento", "003")
+                                    Return c.Texto(tela, "cmbTipoPagamento").StartsWith("003")
+                                End Function, "os tipos de pagamento não carregaram")
     End Sub
 
     ''' <summary>Opens the screen by its key, fills the header (transferência, conta corrente 1) and adds the first open instalment of each lançamento.</summary>
     Private Shared Sub Preencher(c As ControleDoPrograma, tela As String, tecla As Keys, lancamentos As Integer())
-        c.Tecla("frmPrincipal", "", tecla)
-        ProgramaDeTeste.Esperar(Function() c.Aberta(tela), tela & " não abriu")
-        c.Digitar(tela, "cmbTipoPagamento", "003")
+        Abrir(c, tela, tecla)
         c.Chamar(tela, "LocalizarContaCorrente", 1)
         For Each id As Integer In lancamentos
             c.Digitar(tela, "txtIdLan", CStr(id))
@@ -160,9 +172,7 @@ Public Class PagamentosTests
         Dim a As Integer = NovoLancamento(False, {100, 0, 0})
         Using programa As ProgramaDeTeste = Entrar()
             Dim c = programa.Controle
-            c.Tecla("frmPrincipal", "", Keys.F3)
-            ProgramaDeTeste.Esperar(Function() c.Aberta("frmPagamento"), "frmPagamento não abriu")
-            c.Digitar("frmPagamento", "cmbTipoPagamento", "003")
+            Abrir(c, "frmPagamento", Keys.F3)
             c.Chamar("frmPagamento", "LocalizarContaCorrente", 1)
             c.Digitar("frmPagamento", "txtIdLan", CStr(a))
             c.Tecla("frmPagamento", "txtIdLan", Keys.Enter)
@@ -183,9 +193,7 @@ Public Class PagamentosTests
         Using programa As ProgramaDeTeste = Entrar()
             Dim c = programa.Controle
             Dim antes As Integer = Linhas("SELECT IdOutro FROM outros").Count
-            c.Tecla("frmPrincipal", "", Keys.F3)
-            ProgramaDeTeste.Esperar(Function() c.Aberta("frmPagamento"), "frmPagamento não abriu")
-            c.Digitar("frmPagamento", "cmbTipoPagamento", "003")
+            Abrir(c, "frmPagamento", Keys.F3)
             c.Clicar("frmPagamento", "BttSalvar")
             EsperarMensagem(c, "Informação requerida")
             Assert.Equal(antes, Linhas("SELECT IdOutro FROM outros").Count)
