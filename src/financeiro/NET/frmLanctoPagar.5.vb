@@ -522,27 +522,9 @@ Partial Public Class frmLanctoPagar
         Navegar(">")
     End Sub
 
-    ''' <summary>Loads the payable before (&lt;) or after (&gt;) the one shown; the last one when none is shown.</summary>
     Private Sub Navegar(sentido As String)
-        Dim codLanc As Double = If(txtCodigoPrincipal.Text.Length > 0, CDbl(txtCodigoPrincipal.Text), 0)
-        Dim rs As New Recordset
-        Dim sql As String
-        If codLanc = 0 Then
-            sql = "select IdLancamento from pagar where Simples = 'N' and IdLancamento > ? order by IdLancamento desc limit 1"
-        ElseIf sentido = "<" Then
-            sql = "select IdLancamento from pagar where Simples = 'N' and IdLancamento < ? order by IdLancamento desc limit 1"
-        Else
-            sql = "select IdLancamento from pagar where Simples = 'N' and IdLancamento > ? order by IdLancamento limit 1"
-        End If
-        If ConsultarParametros(sql, rs, codLanc) Then
-            If rs.RecordCount > 0 Then
-                LocalizarLanctoPagar(CDbl(rs.Fields("IdLancamento").Value))
-            ElseIf sentido = "<" Then
-                MsgBox("Nenhum registro anterior.", MsgBoxStyle.Information, "Primeiro registro")
-            Else
-                MsgBox("Nenhum registro posterior.", MsgBoxStyle.Information, "Último registro")
-            End If
-        End If
+        Dim id As Double = LancamentoVizinho("pagar", "N", txtCodigoPrincipal.Text, sentido)
+        If id > 0 Then LocalizarLanctoPagar(id)
     End Sub
 
 #End Region

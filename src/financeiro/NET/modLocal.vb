@@ -1621,5 +1621,31 @@ Module modLocal
         If valor Is Nothing OrElse IsDBNull(valor) Then Return ""
         Return Replace(Replace(valor.ToString, "\", "\\"), "'", "''")
     End Function
+
+    ''' <summary>
+    ''' The IdLancamento in tabela (pagar or receber, with the given Simples flag) before (&lt;) or after
+    ''' (&gt;) the code shown, or the last one when none is shown. 0 when there is none, after telling the user.
+    ''' </summary>
+    Public Function LancamentoVizinho(tabela As String, simples As String, codigo As String, sentido As String) As Double
+        Dim codLanc As Double = If(codigo.Length > 0, CDbl(codigo), 0)
+        Dim rs As New Recordset
+        Dim sql As String
+        If codLanc = 0 Then
+            sql = "select IdLancamento from " & tabela & " where Simples = ? and IdLancamento > ? order by IdLancamento desc limit 1"
+        ElseIf sentido = "<" Then
+            sql = "select IdLancamento from " & tabela & " where Simples = ? and IdLancamento < ? order by IdLancamento desc limit 1"
+        Else
+            sql = "select IdLancamento from " & tabela & " where Simples = ? and IdLancamento > ? order by IdLancamento limit 1"
+        End If
+        If classMySQL.ConsultarParametros(sql, rs, simples, codLanc) Then
+            If rs.RecordCount > 0 Then Return CDbl(rs.Fields("IdLancamento").Value)
+            If sentido = "<" Then
+                MsgBox("Nenhum registro anterior.", MsgBoxStyle.Information, "Primeiro registro")
+            Else
+                MsgBox("Nenhum registro posterior.", MsgBoxStyle.Information, "Último registro")
+            End If
+        End If
+        Return 0
+    End Function
 End Module
 End Namespace
