@@ -17,9 +17,9 @@
         </asp:RadioButtonList>
         <p>Obs: <asp:TextBox ID="txtObs" runat="server" /></p>
         <asp:Button ID="btnCadastrar" runat="server" Text="Cadastrar" OnClick="btnCadastrar_Click" />
-        <div id="divResultado" runat="server">
-            <p>Pesquisa: <asp:DropDownList ID="drpPesquisa" runat="server" AutoPostBack="true" OnSelectedIndexChanged="drpPesquisa_SelectedIndexChanged" /></p>
-            <asp:GridView ID="grdResultado" runat="server" AutoGenerateColumns="false" ShowFooter="true" AllowPaging="true"
+        <p>Pesquisa: <asp:DropDownList ID="drpPesquisa" runat="server" AutoPostBack="true" OnSelectedIndexChanged="drpPesquisa_SelectedIndexChanged" /></p>
+        <div id="divResultado" runat="server" ViewStateMode="Disabled">
+            <asp:GridView ID="grdResultado" runat="server" ViewStateMode="Enabled" AutoGenerateColumns="false" ShowFooter="true" AllowPaging="true"
                 OnRowDataBound="grdResultado_RowDataBound" OnRowEditing="grdResultado_RowEditing"
                 OnRowCancelingEdit="grdResultado_RowCancelingEdit" OnRowDeleting="grdResultado_RowDeleting"
                 OnRowUpdating="grdResultado_RowUpdating" OnPageIndexChanging="grdResultado_PageIndexChanging">

@@ -1,6 +1,7 @@
--- Seed: two users and a few entries.
+-- Seed: three users and a few entries (carla has none).
 INSERT INTO USUARIO (NOME, SENHA) VALUES (N'ana', N'ana123');
 INSERT INTO USUARIO (NOME, SENHA) VALUES (N'bruno', N'bruno123');
+INSERT INTO USUARIO (NOME, SENHA) VALUES (N'carla', N'carla123');
 
 INSERT INTO CONTA (VALOR, DATA, TIPO, OBS, IDUSUARIO) VALUES (1500.00, '20240305', N'Entrada', N'Salário', 1);
 INSERT INTO CONTA (VALOR, DATA, TIPO, OBS, IDUSUARIO) VALUES (320.50, '20240310', N'Retirada', N'Mercado', 1);

@@ -112,6 +112,15 @@ namespace Web.Tests
             Assert.True(rows.Count > 10);
             Assert.All(rows, r => Assert.Equal("bruno", r.Credor));
             Assert.DoesNotContain(rows, r => r.Obs == obs);
+
+            // Once the filtered credor's last row is deleted, the filter stays and another credor can be chosen.
+            for (int i = 0; i < 2; i++) Add("09/04/2024", "3,00", "carla", "Entrada", Marker("Carla"));
+            var page = Filter("carla");
+            while (page.Rows.Any()) page = page.Post(target: "grdResultado", argument: page.Rows.First().Argument("Delete"));
+            Assert.Contains("bruno", page.Options("drpPesquisa").Values);
+            rows = AssertTotal(page.Post(new Dictionary<string, string> { { "drpPesquisa", UserId(page, "bruno") } }, target: "drpPesquisa"));
+            Assert.True(rows.Count > 10);
+            Assert.All(rows, r => Assert.Equal("bruno", r.Credor));
         }
 
         [Fact]
