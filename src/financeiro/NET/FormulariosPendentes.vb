@@ -44,13 +44,6 @@ Namespace Financeiro.NET
         End Sub
     End Class
 
-    Public Class frmLanctoAdiantamento
-        Inherits Form
-        Public Sub New()
-            Me.Text = "Lançamento de Adiantamento"
-        End Sub
-    End Class
-
     Public Class frmManutencaoPosicaoMensal
         Inherits Form
         Public Sub New()

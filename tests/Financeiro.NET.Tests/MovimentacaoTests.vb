@@ -1,0 +1,128 @@
+' The Movimentação screens of issue 12 (adiantamento and its baixa, posição mensal, transferência
+' entre contas, conciliação bancária), each opened from frmPrincipal's menu as the user does and
+' driven through its own controls, read back from MariaDB.
+Imports Modulos
+
+<Collection("Programa")>
+Public Class MovimentacaoTests
+
+    Private Shared Function Valor(sql As String, ParamArray args() As Object) As String
+        Assert.True(classMySQL.Conectar("127.0.0.1", 3307, "financeiro", "financeiro", "financeiro"))
+        Try
+            Dim rs As New ADODB.Recordset
+            Assert.True(classMySQL.ConsultarParametros(sql, rs, args))
+            If rs.RecordCount = 0 Then Return ""
+            Return Convert.ToString(rs.Fields(0).Value, Globalization.CultureInfo.InvariantCulture)
+        Finally
+            classMySQL.Desconectar()
+        End Try
+    End Function
+
+    Private Shared Sub Gravar(sql As String, ParamArray args() As Object)
+        Assert.True(classMySQL.Conectar("127.0.0.1", 3307, "financeiro", "financeiro", "financeiro"))
+        Try
+            Assert.True(classMySQL.ExecutarParametros(sql, args))
+        Finally
+            classMySQL.Desconectar()
+        End Try
+    End Sub
+
+    ''' <summary>Logs in as admin and opens the screen of the given menu item of frmPrincipal.</summary>
+    Private Shared Function Abrir(programa As ProgramaDeTeste, menu As String, form As String) As ControleDosLancamentos
+        programa.EntrarEEsperar("admin", "admin")
+        Dim l = programa.Criar(Of ControleDosLancamentos)()
+        AbrirOutra(l, menu, form)
+        Return l
+    End Function
+
+    Private Shared Sub AbrirOutra(l As ControleDosLancamentos, menu As String, form As String)
+        l.AbrirMenu(menu)
+        ProgramaDeTeste.Esperar(Function() l.Aberta(form), form & " não abriu")
+        l.Sincronizar(form)
+    End Sub
+
+    ''' <summary>Clicks and waits for the message box the click gives; returns its caption.</summary>
+    Private Shared Function ClicarEResponder(l As ControleDosLancamentos, form As String, botao As String) As String
+        Dim antes As Integer = l.Mensagens().Length
+        l.Clicar(form, botao)
+        ProgramaDeTeste.Esperar(Function()
+                                    l.Responder()
+                                    Return l.Mensagens().Length > antes
+                                End Function, botao & " não mostrou mensagem")
+        Threading.Thread.Sleep(300)
+        l.Responder()
+        Return l.Mensagens()(antes)
+    End Function
+
+    ''' <summary>Launches an advance of supplier 1 in frmLanctoAdiantamento (F7); returns its id.</summary>
+    Private Shared Function LancarAdiantamento(l As ControleDosLancamentos, doc As String, valor As String) As Integer
+        Const form As String = "frmLanctoAdiantamento"
+        l.Chamar(form, "LocalizarFavorecido", 1) : l.Sincronizar(form)
+        l.Definir(form, "txtNumeroDocumento", doc)
+        l.Definir(form, "cbTipoDocumento", "002")
+        l.Definir(form, "txtDescricaoHistorico", "ADIANTAMENTO " & doc)
+        l.Definir(form, "txtValor", valor)
+        Assert.Equal("Salvo.", ClicarEResponder(l, form, "btSalvar"))
+        Return CInt(l.Texto(form, "txtCodigoPrincipal"))
+    End Function
+
+    ''' <summary>Pays the open instalment of a lançamento in frmPagamento (F3), by transferência from conta corrente 1.</summary>
+    Private Shared Sub Pagar(c As ControleDoPrograma, id As Integer)
+        c.Tecla("frmPrincipal", "", Keys.F3)
+        ProgramaDeTeste.Esperar(Function() c.Aberta("frmPagamento"), "frmPagamento não abriu")
+        ProgramaDeTeste.Esperar(Function()
+                                    c.Digitar("frmPagamento", "cmbTipoPagamento", "003")
+                                    Return c.Texto("frmPagamento", "cmbTipoPagamento").StartsWith("003")
+                                End Function, "os tipos de pagamento não carregaram")
+        c.Chamar("frmPagamento", "LocalizarContaCorrente", 1)
+        c.Digitar("frmPagamento", "txtIdLan", CStr(id))
+        c.Tecla("frmPagamento", "txtIdLan", Keys.Enter)
+        ProgramaDeTeste.Esperar(Function() c.Texto("frmPagamento", "txtIdVenc") <> "", "o lançamento " & id & " não foi achado")
+        c.Clicar("frmPagamento", "btnAdicionar")
+        ProgramaDeTeste.Esperar(Function() c.Itens("frmPagamento").Length = 1, "o lançamento não entrou na lista")
+        c.Clicar("frmPagamento", "BttSalvar")
+        ProgramaDeTeste.Esperar(Function()
+                                    c.Responder()
+                                    Return c.Mensagens().Contains("Salvo.")
+                                End Function, "o pagamento não foi salvo")
+        c.FecharTudoMenosPrincipal()
+    End Sub
+
+    <Fact>
+    Public Sub AdiantamentoLancadoEPagoApareceNaListaDeAdiantamentos()
+        Dim doc As String = "AD" & DateTime.Now.Ticks Mod 100000000
+        Using programa As New ProgramaDeTeste()
+            Dim l = Abrir(programa, "LançamentoDeAdiantamentoToolStripMenuItem1", "frmLanctoAdiantamento")
+            Assert.Equal("Informação requerida", ClicarEResponder(l, "frmLanctoAdiantamento", "btSalvar"))
+            Dim id As Integer = LancarAdiantamento(l, doc, "1.000,00")
+            Assert.Equal("S|2|N|1000.00", Valor("select concat(adiantamento, '|', Tipo, '|', Finalizado, '|', ValorDocumento) from pagar where IdLancamento = ?", id))
+            Assert.Equal("1|N|N", Valor("select concat(Fornecedor, '|', Finalizado, '|', FinalizadoAdiantamento) from adiantamento where IdLancamento = ?", id))
+            Assert.Equal("1000.00|N", Valor("select concat(ValorPagar, '|', Pago) from vencimentos where IdLancamentos = ?", id))
+
+            ' Not yet paid: not in the list; once paid like any payable, listed.
+            AbrirOutra(l, "ListaDeAdiantamentosToolStripMenuItem", "frmAdiantamento")
+            Assert.DoesNotContain(l.Linhas("frmAdiantamento", "lvListaContasPagar"), Function(i) i.StartsWith(Format(id, "00000") & "|"))
+            programa.Controle.FecharTudoMenosPrincipal()
+            Pagar(programa.Controle, id)
+            ' A paid advance may no longer be changed.
+            AbrirOutra(l, "LançamentoDeAdiantamentoToolStripMenuItem1", "frmLanctoAdiantamento")
+            l.Chamar("frmLanctoAdiantamento", "LocalizarLancto", id) : l.Sincronizar("frmLanctoAdiantamento")
+            Assert.Equal("Pago", l.Texto("frmLanctoAdiantamento", "LblStatus"))
+            ClicarEResponder(l, "frmLanctoAdiantamento", "btExcluir")
+            Assert.Equal("1", Valor("select count(*) from pagar where IdLancamento = ?", id))
+            AbrirOutra(l, "ListaDeAdiantamentosToolStripMenuItem", "frmAdiantamento")
+            Assert.Contains(l.Linhas("frmAdiantamento", "lvListaContasPagar"), Function(i) i.StartsWith(Format(id, "00000") & "|") AndAlso i.Contains(doc) AndAlso i.Contains("1.000,00"))
+        End Using
+    End Sub
+
+End Class
+
+Partial Public Class ControleDoPrograma
+    ''' <summary>Closes every window but frmPrincipal and waits until they are gone.</summary>
+    Public Sub FecharTudoMenosPrincipal()
+        For Each f As Form In Formularios()
+            Dim janela As Form = f
+            If Not TypeOf janela Is Financeiro.NET.frmPrincipal AndAlso Not janela.IsDisposed Then janela.Invoke(New Action(Sub() janela.Close()))
+        Next
+    End Sub
+End Class
