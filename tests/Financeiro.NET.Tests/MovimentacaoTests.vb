@@ -115,6 +115,59 @@ Public Class MovimentacaoTests
         End Using
     End Sub
 
+    ''' <summary>A payable of supplier 1 (an advance when adiantamento, then already paid) with one instalment.</summary>
+    Private Shared Function NovoPagar(doc As String, quantia As Double, adiantamento As Boolean) As Integer
+        Gravar("insert into pagar (NumeroDocumento, DataLancamento, Fornecedor, Descricao, Tipo, ValorDocumento, Finalizado, adiantamento) values (?, curdate(), 1, ?, ?, ?, ?, ?)",
+               doc, "TESTE " & doc, If(adiantamento, 2, 1), quantia, If(adiantamento, "S", "N"), If(adiantamento, "S", "N"))
+        Dim id As Integer = CInt(Valor("select IdLancamento from pagar where NumeroDocumento = ?", doc))
+        Gravar("insert into vencimentos (IdLancamentos, DataVencimento, Documento, ValorDocumento, ValorTotal, ValorPagar, ValorSemAcres, Pago, Finalizado, Status) values (?, curdate(), ?, ?, ?, ?, ?, ?, ?, 'Aprovado')",
+               id, doc, quantia, quantia, quantia, quantia, If(adiantamento, "S", "N"), If(adiantamento, "S", "N"))
+        If adiantamento Then
+            Gravar("insert into adiantamento (IdLancamento, NumeroDocumento, Descricao, ValorDocumento, Fornecedor) values (?, ?, ?, ?, 1)", id, doc, "TESTE " & doc, quantia)
+            Gravar("insert into vencimentosbaixa (IdLancamentos, IdVencimentos, ValorBaixa, DataBaixa, Tipo, Finalizado) values (?, 0, ?, curdate(), 5, 'S')", id, quantia)
+        End If
+        Return id
+    End Function
+
+    <Fact>
+    Public Sub BaixaDoAdiantamentoContraDuasNotasFinalizaContabilizaEAbreDaExportacao()
+        Dim doc As String = "BX" & DateTime.Now.Ticks Mod 100000000
+        Dim adiantamento As Integer = NovoPagar(doc, 1000, True)
+        Dim nota1 As Integer = NovoPagar(doc & "/1", 600, False)
+        Dim nota2 As Integer = NovoPagar(doc & "/2", 400, False)
+        Const form As String = "frmBaixarAdiantamento"
+        Using programa As New ProgramaDeTeste()
+            Dim l = Abrir(programa, "ListaAdiantamentoEmAbertoToolStripMenuItem1", form)
+            Assert.Equal("Informação requerida", ClicarEResponder(l, form, "btSalvar"))
+            Assert.Contains(l.Linhas(form, "lvAdiantamentos"), Function(i) i.StartsWith(Format(adiantamento, "00000") & "|"))
+            l.Chamar(form, "LocalizarLanctoAdiantamento", adiantamento) : l.Sincronizar(form)
+            Assert.Equal("1.000,00", l.Texto(form, "txtValorAdiantamento"))
+            l.Chamar(form, "LocalizarLancNF", nota1) : l.Sincronizar(form)
+            l.Chamar(form, "LocalizarLancNF", nota2) : l.Sincronizar(form)
+            Assert.Equal("1.000,00", l.Texto(form, "txtValorTotNotas"))
+            Assert.Equal("Salvo.", ClicarEResponder(l, form, "btSalvar"))
+
+            Assert.Equal("S|S", Valor("select concat(Finalizado, '|', FinalizadoAdiantamento) from adiantamento where IdLancamento = ?", adiantamento))
+            Assert.Equal("2", Valor("select count(*) from adiantamento_nf where IdLancAdiantamento = ? and IdLancNF in (?, ?)", adiantamento, nota1, nota2))
+            Assert.Equal("S|S|S", Valor("select concat(min(v.Pago), '|', min(v.Finalizado), '|', min(p.Finalizado)) from vencimentos v join pagar p on p.IdLancamento = v.IdLancamentos where p.IdLancamento in (?, ?)", nota1, nota2))
+            Assert.Equal("1000.00|1000.00", Valor("select concat(sum(if(Flag = 'D', Valor, 0)), '|', sum(if(Flag = 'C', Valor, 0))) from contabilidade where Tabela = 7 and IdTabela = ?", adiantamento))
+            ' The entry is proposed in frmContabilizacao, as after a payment.
+            ProgramaDeTeste.Esperar(Function() l.Aberta("frmContabilizacao"), "frmContabilizacao não abriu")
+            Assert.Equal("3", l.Texto("frmContabilizacao", "lvItem"))
+            Assert.DoesNotContain(l.Linhas(form, "lvAdiantamentos"), Function(i) i.StartsWith(Format(adiantamento, "00000") & "|"))
+            programa.Controle.FecharTudoMenosPrincipal()
+
+            ' Exportação > Contabilidade lists the entry as "AD" and opens it again here.
+            AbrirOutra(l, "ContabilidadeToolStripMenuItem", "frmExportacaoContab")
+            l.Clicar("frmExportacaoContab", "btPesquisar") : l.Sincronizar("frmExportacaoContab")
+            ProgramaDeTeste.Esperar(Function() l.Linhas("frmExportacaoContab", "lvItem").Any(Function(i) i.StartsWith("7|" & Format(adiantamento, "00000") & " AD")), "a baixa não foi listada")
+            programa.Controle.DuploClique("frmExportacaoContab", "lvItem", "7|" & Format(adiantamento, "00000") & " AD")
+            ProgramaDeTeste.Esperar(Function() l.Aberta(form) AndAlso l.Texto(form, "txtCodigoPrincipal") = Format(adiantamento, "00000"), "a baixa não abriu da exportação")
+            Assert.Equal("Baixado", l.Texto(form, "LblStatus"))
+            Assert.Equal({Format(nota1, "00000"), Format(nota2, "00000")}, l.Linhas(form, "lvNotas").Select(Function(i) i.Split("|"c)(0)).ToArray())
+        End Using
+    End Sub
+
 End Class
 
 Partial Public Class ControleDoPrograma
@@ -124,5 +177,17 @@ Partial Public Class ControleDoPrograma
             Dim janela As Form = f
             If Not TypeOf janela Is Financeiro.NET.frmPrincipal AndAlso Not janela.IsDisposed Then janela.Invoke(New Action(Sub() janela.Close()))
         Next
+    End Sub
+
+    ''' <summary>Selects the first row of a list view whose cells, joined by "|", start with inicio, and double-clicks it.</summary>
+    Public Sub DuploClique(nomeTipo As String, lista As String, inicio As String)
+        Dim janela As Form = Achar(nomeTipo)
+        janela.BeginInvoke(New Action(
+            Sub()
+                Dim lv As ListView = CType(Membro(janela, lista), ListView)
+                Dim item As ListViewItem = lv.Items.Cast(Of ListViewItem)().First(Function(i) String.Join("|", i.SubItems.Cast(Of ListViewItem.ListViewSubItem)().Select(Function(s) s.Text)).StartsWith(inicio))
+                item.Selected = True
+                GetType(Control).GetMethod("OnDoubleClick", Membros).Invoke(lv, New Object() {EventArgs.Empty})
+            End Sub))
     End Sub
 End Class

@@ -289,16 +289,6 @@ Namespace Financeiro.NET
         End Sub
     End Class
 
-    Public Class frmBaixarAdiantamento
-        Inherits Form
-        Public Sub New()
-            Me.Text = "Baixar Adiantamento"
-        End Sub
-        Public Sub LocalizarLanctoAdiantamento(id As Double)
-            Throw New NotImplementedException("frmBaixarAdiantamento.LocalizarLanctoAdiantamento ainda não foi escrito.")
-        End Sub
-    End Class
-
     Public Class frmRelatorio
         Inherits Form
         Public cryRpt As CrystalDecisions.CrystalReports.Engine.ReportDocument
