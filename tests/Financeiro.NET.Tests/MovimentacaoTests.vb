@@ -168,6 +168,64 @@ Public Class MovimentacaoTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub PosicaoMensalFechaEReabreOMesEOMesAbertoSegueNaProximaEntrada()
+        Const form As String = "frmManutencaoPosicaoMensal"
+        Const menu As String = "ManutençãoDaPosiçãoMensalToolStripMenuItem"
+        Dim aberto As String = Valor("select valor from contabil.configuracoes where nome = 'ano_mes'")
+        Dim inicio As Date = New Date(CInt(aberto) \ 100, CInt(aberto) Mod 100, 1)
+        Dim mesAno As String = Format(inicio, "MM/yyyy")
+        Dim seguinte As String = Format(inicio.AddMonths(1), "yyyyMM")
+        ' A journal entry of the open month: 500 from the bank account to the suppliers' account.
+        Gravar("insert into diario (data, tipo, anomes) values (?, 'R', ?)", inicio.AddDays(4), CInt(aberto))
+        Dim idDiario As String = Valor("select max(id) from diario")
+        Gravar("insert into diario_det (id_diario, id_conta, conta_formatada, valor, deb_cred) values (?, 5, '211010001', 500, 'D'), (?, 3, '111020001', 500, 'C')", idDiario, idDiario)
+        Try
+            Using programa As New ProgramaDeTeste()
+                programa.EntrarEEsperar("admin", "admin")
+                Dim l = programa.Criar(Of ControleDosLancamentos)()
+                ' The menu item stays hidden; its click still opens the screen.
+                Assert.False(programa.Controle.ItemVisivel(menu))
+                programa.Controle.ClicarItemOculto(menu)
+                ProgramaDeTeste.Esperar(Function() l.Aberta(form), form & " não abriu")
+                Assert.Equal(mesAno, l.Texto(form, "txtMesAberto"))
+                l.Definir(form, "txtMesAno", "")
+                Assert.Equal("Informação requerida", ClicarEResponder(l, form, "btFecharMes"))
+                l.Definir(form, "txtMesAno", mesAno)
+                Assert.Equal("Posição Mensal", ClicarEResponder(l, form, "btFecharMes"))
+                ProgramaDeTeste.Esperar(Function()
+                                            l.Responder()
+                                            Return l.Mensagens().Contains("Salvo.")
+                                        End Function, "o mês não foi fechado")
+                Assert.Equal(seguinte, Valor("select valor from contabil.configuracoes where nome = 'ano_mes'"))
+                Assert.Equal("500.00|0.00|-500.00", Valor("select concat(credito, '|', debito, '|', saldo_atual) from saldo where anomes = ? and tipo = 'R' and id_conta = 3", CInt(aberto)))
+                Assert.Equal("3", Valor("select count(distinct tipo) from saldo where anomes = ?", CInt(aberto)))
+            End Using
+
+            Using programa As New ProgramaDeTeste()
+                programa.EntrarEEsperar("admin", "admin")
+                Assert.Equal(Format(inicio.AddMonths(1), "MM/yyyy"), programa.Controle.Principal()("periodo"))
+                Dim l = programa.Criar(Of ControleDosLancamentos)()
+                programa.Controle.ClicarItemOculto(menu)
+                ProgramaDeTeste.Esperar(Function() l.Aberta(form), form & " não abriu")
+                ' Only the last closed month may be reopened.
+                l.Definir(form, "txtMesAno", Format(inicio.AddMonths(-1), "MM/yyyy"))
+                ClicarEResponder(l, form, "btReabrirMes")
+                Assert.Equal(seguinte, Valor("select valor from contabil.configuracoes where nome = 'ano_mes'"))
+                l.Definir(form, "txtMesAno", mesAno)
+                Assert.Equal("Posição Mensal", ClicarEResponder(l, form, "btReabrirMes"))
+                ProgramaDeTeste.Esperar(Function() Valor("select valor from contabil.configuracoes where nome = 'ano_mes'") = aberto, "o mês não foi reaberto")
+                Assert.Equal("0", Valor("select count(*) from saldo where anomes = ?", CInt(aberto)))
+                Assert.Equal(mesAno, l.Texto(form, "txtMesAberto"))
+            End Using
+        Finally
+            Gravar("update contabil.configuracoes set valor = ? where nome = 'ano_mes'", aberto)
+            Gravar("delete from saldo where anomes = ?", CInt(aberto))
+            Gravar("delete from diario_det where id_diario = ?", idDiario)
+            Gravar("delete from diario where id = ?", idDiario)
+        End Try
+    End Sub
+
 End Class
 
 Partial Public Class ControleDoPrograma
@@ -189,5 +247,15 @@ Partial Public Class ControleDoPrograma
                 item.Selected = True
                 GetType(Control).GetMethod("OnDoubleClick", Membros).Invoke(lv, New Object() {EventArgs.Empty})
             End Sub))
+    End Sub
+    Public Function ItemVisivel(item As String) As Boolean
+        Dim p As Form = Achar("frmPrincipal")
+        Return CBool(p.Invoke(New Func(Of Boolean)(Function() CType(Membro(p, item), ToolStripItem).Visible)))
+    End Function
+
+    ''' <summary>Raises the Click of a menu item of frmPrincipal that is kept hidden (PerformClick skips a hidden item).</summary>
+    Public Sub ClicarItemOculto(item As String)
+        Dim p As Form = Achar("frmPrincipal")
+        p.BeginInvoke(New Action(Sub() GetType(ToolStripItem).GetMethod("OnClick", Membros).Invoke(Membro(p, item), New Object() {EventArgs.Empty})))
     End Sub
 End Class

@@ -44,13 +44,6 @@ Namespace Financeiro.NET
         End Sub
     End Class
 
-    Public Class frmManutencaoPosicaoMensal
-        Inherits Form
-        Public Sub New()
-            Me.Text = "Manutenção da Posição Mensal"
-        End Sub
-    End Class
-
     Public Class frmTransferenciaEntreContas
         Inherits Form
         Public Sub New()
