@@ -767,3 +767,21 @@ CREATE TABLE IF NOT EXISTS saldo_bmp (
   imprimir TINYINT NOT NULL DEFAULT 0,
   KEY ix_saldo_bmp (anomes, id_conta)
 ) ENGINE=InnoDB;
+
+-- Transferência entre contas (frmTransferenciaEntreContas): the debit is a movement in outros of the
+-- origin account and the credit one in outras of the destination account, as Pagamento and
+-- Recebimento write them; this row ties the two together.
+USE financeiro;
+CREATE TABLE IF NOT EXISTS transferencia (
+  IdTransferencia INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
+  Data DATE NULL,
+  IdContaOrigem INT NOT NULL DEFAULT 0,
+  IdContaDestino INT NOT NULL DEFAULT 0,
+  Valor DECIMAL(15,2) NOT NULL DEFAULT 0,
+  Documento VARCHAR(50) NOT NULL DEFAULT '',
+  Historico VARCHAR(255) NOT NULL DEFAULT '',
+  IdOutro INT NOT NULL DEFAULT 0,
+  IdOutra INT NOT NULL DEFAULT 0,
+  IdUsuario INT NOT NULL DEFAULT 0,
+  DataInclusao DATETIME NULL
+) ENGINE=InnoDB;

@@ -226,6 +226,46 @@ Public Class MovimentacaoTests
         End Try
     End Sub
 
+    Private Shared Function Numero(texto As String) As Double
+        Return Double.Parse(texto, Globalization.CultureInfo.GetCultureInfo("pt-BR"))
+    End Function
+
+    <Fact>
+    Public Sub TransferenciaDeDoisValoresMoveOsSaldosDasDuasContasEContabiliza()
+        Const form As String = "frmTransferenciaEntreContas"
+        Dim historico As String = "TRANSF " & DateTime.Now.Ticks Mod 100000000
+        Using programa As New ProgramaDeTeste()
+            Dim l = Abrir(programa, "TransferênciaEntreContasToolStripMenuItem", form)
+            Dim antes As String = Valor("select count(*) from transferencia")
+            Assert.Equal("Informação requerida", ClicarEResponder(l, form, "btSalvar"))
+            ' The same account on both sides is refused.
+            l.Chamar(form, "LocalizarContaOrigem", 1) : l.Sincronizar(form)
+            l.Chamar(form, "LocalizarContaDestino", 1) : l.Sincronizar(form)
+            l.Definir(form, "txtValor", "100,00")
+            l.Definir(form, "txtHistorico", historico)
+            ClicarEResponder(l, form, "btSalvar")
+            Assert.Equal(antes, Valor("select count(*) from transferencia"))
+
+            l.Chamar(form, "LocalizarContaDestino", 2) : l.Sincronizar(form)
+            Dim origem As Double = Numero(l.Texto(form, "txtSaldoOrigem"))
+            Dim destino As Double = Numero(l.Texto(form, "txtSaldoDestino"))
+            Assert.Equal("Salvo.", ClicarEResponder(l, form, "btSalvar"))
+            l.Clicar(form, "btNovo") : l.Sincronizar(form)
+            l.Chamar(form, "LocalizarContaOrigem", 1) : l.Sincronizar(form)
+            l.Chamar(form, "LocalizarContaDestino", 2) : l.Sincronizar(form)
+            l.Definir(form, "txtValor", "50,00")
+            l.Definir(form, "txtHistorico", historico)
+            Assert.Equal("Salvo.", ClicarEResponder(l, form, "btSalvar"))
+            Assert.Equal(origem - 150, Numero(l.Texto(form, "txtSaldoOrigem")), 2)
+            Assert.Equal(destino + 150, Numero(l.Texto(form, "txtSaldoDestino")), 2)
+
+            Dim id As String = CStr(CInt(l.Texto(form, "txtCodigoPrincipal")))
+            Dim idOutro As String = Valor("select IdOutro from transferencia where IdTransferencia = ?", id)
+            Assert.Equal("1|2|50.00", Valor("select concat(o.IdConta, '|', a.IdConta, '|', a.ValorTotal) from transferencia t join outros o on o.IdOutro = t.IdOutro join outras a on a.IdOutra = t.IdOutra where t.IdTransferencia = ?", id))
+            Assert.Equal("D|1.1.1.02.0002|50.00;C|1.1.1.02.0001|50.00", Valor("select group_concat(concat(Flag, '|', ContaContabil, '|', Valor) order by Id separator ';') from contabilidade where Tabela = 5 and IdTabela = ?", idOutro))
+        End Using
+    End Sub
+
 End Class
 
 Partial Public Class ControleDoPrograma

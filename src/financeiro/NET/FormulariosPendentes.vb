@@ -44,13 +44,6 @@ Namespace Financeiro.NET
         End Sub
     End Class
 
-    Public Class frmTransferenciaEntreContas
-        Inherits Form
-        Public Sub New()
-            Me.Text = "Transferência entre Contas"
-        End Sub
-    End Class
-
     Public Class FrmConciliacaoFinac
         Inherits Form
         Public Sub New()
