@@ -266,6 +266,44 @@ Public Class MovimentacaoTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub ConciliacaoMarcaDoisMovimentosQueFicamMarcadosAoReabrir()
+        Const form As String = "FrmConciliacaoFinac"
+        Const menu As String = "ConciliaçãoBancáriaToolStripMenuItem"
+        Dim doc As String = "CB" & DateTime.Now.Ticks Mod 100000000
+        Gravar("insert into outros (IdTipoPagamentos, Documento, Data, IdConta, ValorTotal, Finalizado, Observacoes) values (3, ?, curdate(), 2, 120, 'S', 'PAGTO TESTE')", doc)
+        Dim saida As String = Format(CInt(Valor("select max(IdOutro) from outros where Documento = ?", doc)), "00000")
+        Gravar("insert into outras (IdTipoPagamentos, Documento, Data, IdConta, ValorTotal, Finalizado, Observacoes) values (3, ?, curdate(), 2, 300, 'S', 'RECEB TESTE')", doc)
+        Dim entrada As String = Format(CInt(Valor("select max(IdOutra) from outras where Documento = ?", doc)), "00000")
+        Using programa As New ProgramaDeTeste()
+            Dim l = Abrir(programa, menu, form)
+            Dim c = programa.Controle
+            Assert.Equal("Informação requerida", ClicarEResponder(l, form, "btPesquisar"))
+            l.Chamar(form, "LocalizarContaCorrente", 2) : l.Sincronizar(form)
+            l.Clicar(form, "btPesquisar") : l.Sincronizar(form)
+            Assert.Contains(l.Linhas(form, "lvMovimentos"), Function(i) i.Contains("|Saída|" & saida & "|" & doc & "|PAGTO TESTE|120,00"))
+            Assert.Contains(l.Linhas(form, "lvMovimentos"), Function(i) i.Contains("|Entrada|" & entrada & "|" & doc & "|RECEB TESTE|300,00"))
+            Dim conciliado As Double = Numero(l.Texto(form, "txtSaldoConciliado"))
+            c.Marcar(form, "lvMovimentos", "Saída|" & saida)
+            c.Marcar(form, "lvMovimentos", "Entrada|" & entrada)
+            Assert.Equal(conciliado + 180, Numero(l.Texto(form, "txtSaldoConciliado")), 2)
+            ' The statement's balance against the conciliated one.
+            l.Definir(form, "txtSaldoExtrato", Format(conciliado + 200, "Standard"))
+            Assert.Equal("20,00", l.Texto(form, "txtDiferenca"))
+            Assert.Equal("Salvo.", ClicarEResponder(l, form, "btSalvar"))
+            Assert.Equal("S|S", Valor("select concat((select CBConcilia from outros where IdOutro = ?), '|', (select CBConcilia from outras where IdOutra = ?))", CInt(saida), CInt(entrada)))
+
+            ' Opened again, the two stay ticked.
+            c.FecharTudoMenosPrincipal()
+            AbrirOutra(l, menu, form)
+            l.Chamar(form, "LocalizarContaCorrente", 2) : l.Sincronizar(form)
+            l.Clicar(form, "btPesquisar") : l.Sincronizar(form)
+            Dim marcados As String() = c.Marcados(form, "lvMovimentos")
+            Assert.Contains(marcados, Function(i) i.Contains("|Saída|" & saida & "|"))
+            Assert.Contains(marcados, Function(i) i.Contains("|Entrada|" & entrada & "|"))
+        End Using
+    End Sub
+
 End Class
 
 Partial Public Class ControleDoPrograma
@@ -298,4 +336,21 @@ Partial Public Class ControleDoPrograma
         Dim p As Form = Achar("frmPrincipal")
         p.BeginInvoke(New Action(Sub() GetType(ToolStripItem).GetMethod("OnClick", Membros).Invoke(Membro(p, item), New Object() {EventArgs.Empty})))
     End Sub
+    ''' <summary>Ticks the check box of the row whose cells, joined by "|", contain texto (as a click on it does).</summary>
+    Public Sub Marcar(nomeTipo As String, lista As String, texto As String)
+        Dim janela As Form = Achar(nomeTipo)
+        janela.Invoke(New Action(
+            Sub()
+                Dim lv As ListView = CType(Membro(janela, lista), ListView)
+                lv.Items.Cast(Of ListViewItem)().First(Function(i) String.Join("|", i.SubItems.Cast(Of ListViewItem.ListViewSubItem)().Select(Function(s) s.Text)).Contains(texto)).Checked = True
+            End Sub))
+    End Sub
+
+    ''' <summary>The ticked rows of a list view, cells joined by "|".</summary>
+    Public Function Marcados(nomeTipo As String, lista As String) As String()
+        Dim janela As Form = Achar(nomeTipo)
+        Return CType(janela.Invoke(New Func(Of String())(
+            Function() CType(Membro(janela, lista), ListView).Items.Cast(Of ListViewItem)().Where(Function(i) i.Checked).Select(
+                Function(i) String.Join("|", i.SubItems.Cast(Of ListViewItem.ListViewSubItem)().Select(Function(s) s.Text))).ToArray())), String())
+    End Function
 End Class

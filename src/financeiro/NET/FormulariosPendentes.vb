@@ -44,13 +44,6 @@ Namespace Financeiro.NET
         End Sub
     End Class
 
-    Public Class FrmConciliacaoFinac
-        Inherits Form
-        Public Sub New()
-            Me.Text = "Conciliação Bancária"
-        End Sub
-    End Class
-
     Public Class FrmListRazaoBanco
         Inherits Form
         Public Sub New()
