@@ -176,8 +176,9 @@ Public Class MovimentacaoTests
         Dim inicio As Date = New Date(CInt(aberto) \ 100, CInt(aberto) Mod 100, 1)
         Dim mesAno As String = Format(inicio, "MM/yyyy")
         Dim seguinte As String = Format(inicio.AddMonths(1), "yyyyMM")
-        ' A journal entry of the open month: 500 from the bank account to the suppliers' account.
-        Gravar("insert into diario (data, tipo, anomes) values (?, 'R', ?)", inicio.AddDays(4), CInt(aberto))
+        ' A journal entry of the open month's last day: 500 from the bank account to the suppliers' account.
+        Dim ultimoDia As Date = inicio.AddMonths(1).AddDays(-1)
+        Gravar("insert into diario (data, tipo, anomes) values (?, 'R', ?)", ultimoDia, CInt(aberto))
         Dim idDiario As String = Valor("select max(id) from diario")
         Gravar("insert into diario_det (id_diario, id_conta, conta_formatada, valor, deb_cred) values (?, 5, '211010001', 500, 'D'), (?, 3, '111020001', 500, 'C')", idDiario, idDiario)
         Try
@@ -200,6 +201,7 @@ Public Class MovimentacaoTests
                 Assert.Equal(seguinte, Valor("select valor from contabil.configuracoes where nome = 'ano_mes'"))
                 Assert.Equal("500.00|0.00|-500.00", Valor("select concat(credito, '|', debito, '|', saldo_atual) from saldo where anomes = ? and tipo = 'R' and id_conta = 3", CInt(aberto)))
                 Assert.Equal("3", Valor("select count(distinct tipo) from saldo where anomes = ?", CInt(aberto)))
+                Assert.Equal("500.00", Valor("select credito from saldo_diario where anomes = ? and id_conta = 3 and data = ?", CInt(aberto), ultimoDia))
             End Using
 
             Using programa As New ProgramaDeTeste()
@@ -221,6 +223,7 @@ Public Class MovimentacaoTests
         Finally
             Gravar("update contabil.configuracoes set valor = ? where nome = 'ano_mes'", aberto)
             Gravar("delete from saldo where anomes = ?", CInt(aberto))
+            Gravar("delete from saldo_diario where anomes = ?", CInt(aberto))
             Gravar("delete from diario_det where id_diario = ?", idDiario)
             Gravar("delete from diario where id = ?", idDiario)
         End Try

@@ -94,11 +94,11 @@ Partial Class FrmConciliacaoFinac
         Me.dtpFim.Location = New System.Drawing.Point(222, 67)
         Me.dtpFim.Name = "dtpFim"
         Me.dtpFim.Size = New System.Drawing.Size(100, 20)
-        Me.lvMovimentos.Columns.Add("Data", 80)
+        Me.lvMovimentos.Columns.Add("Data", 95)
         Me.lvMovimentos.Columns.Add("Tipo", 70)
         Me.lvMovimentos.Columns.Add("Código", 60)
         Me.lvMovimentos.Columns.Add("Documento", 110)
-        Me.lvMovimentos.Columns.Add("Histórico", 260)
+        Me.lvMovimentos.Columns.Add("Histórico", 245)
         Me.lvMovimentos.Columns.Add("Valor (R$)", 100, System.Windows.Forms.HorizontalAlignment.Right)
         Me.lvMovimentos.CheckBoxes = True
         Me.lvMovimentos.FullRowSelect = True

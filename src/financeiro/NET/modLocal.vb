@@ -486,7 +486,7 @@ Module modLocal
             erro = erro + 1
         End If
 
-        Do While Not dt_inicial = dt_final
+        Do While dt_inicial <= dt_final
 
             pSql = "SELECT id_conta,conta_formatada,SUM(valor) AS valor,deb_cred, descricao_conta FROM diario_det, diario "
             pSql = pSql & "WHERE diario.data BETWEEN '" & Format(dt_inicial, "yyyy-MM-dd") & "' AND '" & Format(dt_final, "yyyy-MM-dd") & "' AND diario.id=diario_det.id_diario "
