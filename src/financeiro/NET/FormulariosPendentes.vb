@@ -44,34 +44,6 @@ Namespace Financeiro.NET
         End Sub
     End Class
 
-    Public Class frmLanctoAdiantamento
-        Inherits Form
-        Public Sub New()
-            Me.Text = "Lançamento de Adiantamento"
-        End Sub
-    End Class
-
-    Public Class frmManutencaoPosicaoMensal
-        Inherits Form
-        Public Sub New()
-            Me.Text = "Manutenção da Posição Mensal"
-        End Sub
-    End Class
-
-    Public Class frmTransferenciaEntreContas
-        Inherits Form
-        Public Sub New()
-            Me.Text = "Transferência entre Contas"
-        End Sub
-    End Class
-
-    Public Class FrmConciliacaoFinac
-        Inherits Form
-        Public Sub New()
-            Me.Text = "Conciliação Bancária"
-        End Sub
-    End Class
-
     Public Class FrmListRazaoBanco
         Inherits Form
         Public Sub New()
@@ -293,16 +265,6 @@ Namespace Financeiro.NET
         Inherits Form
         Public Sub New(bancoDados As String)
             Me.Text = "Fornecedor"
-        End Sub
-    End Class
-
-    Public Class frmBaixarAdiantamento
-        Inherits Form
-        Public Sub New()
-            Me.Text = "Baixar Adiantamento"
-        End Sub
-        Public Sub LocalizarLanctoAdiantamento(id As Double)
-            Throw New NotImplementedException("frmBaixarAdiantamento.LocalizarLanctoAdiantamento ainda não foi escrito.")
         End Sub
     End Class
 
