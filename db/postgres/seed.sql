@@ -60,22 +60,21 @@ INSERT INTO empresa_senhas (record_id, empresa_id, usuario, senha, tipo_usuario,
  (3, 1, 'CAIXA2', 'caixa2', 5, '');
 SELECT setval('empresa_senhas_record_id_seq', 3);
 
--- One row per screen of the C# part; programa holds the screen's class name. Ge_40_10 (cost-centre
--- listing) is opened from Ge_40_00, which it reads, so Ge_40_00 is listed in its place.
+-- One row per screen of the C# part that a user starts; programa holds the screen's class name. Ge_40_10
+-- (cost-centre listing) is opened from Ge_40_00, which it reads, so Ge_40_00 is listed in its place;
+-- Fi_01_10, Fa_16_10 and Fi_23_10 are opened with their data by Fi_01_00, Fa_16_00 and Fi_23_00.
 INSERT INTO menus_itens (menu_id, ordem, programa, descricao) VALUES
  (1, 1, 'Fa_10_10', 'Caixa - recebimento de pedidos'),
  (1, 2, 'Fa_10_11', 'Caixa - formas de pagamento'),
- (1, 3, 'Fa_16_10', 'Caixa - troca de caixa dos lancamentos'),
+ (1, 3, 'Fa_16_00', 'Caixa - troca de caixa dos pedidos'),
  (1, 4, 'Fa_17_00', 'Impressao de pedido'),
  (1, 5, 'Fa_27_00', 'Cobranca de titulos a receber'),
  (2, 0, 'Fi_01_00', 'Consulta de titulos'),
- (2, 1, 'Fi_01_10', 'Baixas de um titulo'),
  (2, 2, 'Fi_02_00', 'Baixa de titulos'),
  (2, 3, 'Fi_04_00', 'Estorno de baixas'),
  (2, 4, 'Fi_20_00', 'Retorno bancario - contas a receber (CNAB)'),
  (2, 5, 'Fi_22_00', 'Retorno bancario - contas a pagar (CNAB)'),
  (2, 6, 'Fi_23_00', 'Manutencao de titulos'),
- (2, 7, 'Fi_23_10', 'Alteracao de valor de titulo'),
  (2, 8, 'Fi_26_00', 'Programacao de pagamentos'),
  (3, 1, 'Ge_22_00', 'Devolucao e copia de pedidos'),
  (3, 2, 'Ge_23_03_1', 'Pedido - inclusao de produtos'),

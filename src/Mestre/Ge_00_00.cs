@@ -110,7 +110,8 @@ namespace Mestre
             return null;
         }
 
-        /// <summary>Opens the screen of the program inside this window; an open one is brought to the front.</summary>
+        /// <summary>Opens the screen of the program inside this window; an open one is brought to the front. A
+        /// program that can't be opened from here is answered with a message.</summary>
         public Form AbrirPrograma(string programa)
         {
             if (dt_menus_itens.Select("programa = '" + programa.Replace("'", "''") + "'").Length == 0)
@@ -130,10 +131,26 @@ namespace Mestre
                 MessageBox.Show("Programa " + programa + " não encontrado.", "Atenção", MessageBoxButtons.OK, MessageBoxIcon.Warning);
                 return null;
             }
-            var form = (Form)Activator.CreateInstance(tipo);
-            form.MdiParent = this;
-            form.Show();
-            return form;
+            if (tipo.GetConstructor(Type.EmptyTypes) == null)
+            {
+                MessageBox.Show("Programa " + programa + " é aberto por outra tela, que lhe passa os dados.", "Atenção", MessageBoxButtons.OK, MessageBoxIcon.Warning);
+                return null;
+            }
+            Form form = null;
+            try
+            {
+                form = (Form)Activator.CreateInstance(tipo);
+                form.MdiParent = this;
+                form.Show();
+                return form;
+            }
+            catch (Exception ex)
+            {
+                if (ex is TargetInvocationException && ex.InnerException != null) ex = ex.InnerException;
+                if (form != null) form.Dispose();
+                MessageBox.Show("Não foi possível abrir o programa " + programa + ".\n\n" + ex.Message, "Erro", MessageBoxButtons.OK, MessageBoxIcon.Error);
+                return null;
+            }
         }
     }
 }
