@@ -1,9 +1,13 @@
-// Meus_Controles.ListasDeDataSet: two differences of Mono's data binding that the base forms undo before
+// Meus_Controles.ListasDeDataSet: differences of Mono's data binding that the base forms undo before
 // their controls bind, so that the designers' bindings give what they give on .NET:
 // - a list control whose DisplayMember is "table.column" over a DataSet lists the DataSet's tables instead
 //   of that table's rows, and once bound to that table it keeps no item selected when rows arrive;
 // - a BindingSource given a DataSet still in BeginInit (a designer-made DataSet, whose tables are added at
-//   EndInit) drops its DataMember; it gets back the table that holds the columns bound to it;
+//   EndInit) drops its DataMember; it gets back the table that holds the columns bound to it, and a grid
+//   bound to it binds its columns again: a grid binds its columns only when its DataSource is set, so
+//   its columns would stay unbound (blank cells, ticks kept in the cell only);
+// - a grid's combo-box column whose DisplayMember is "table.column" over a DataSet looks up nothing (it
+//   shows the raw value, and the DataSet's DataViewManager in its list); it is bound to that table;
 // - BindingSource.AddNew over a DataView leaves Position where it was, so Current is not the new row
 //   that the screen then fills; the base forms move Position to the row that AddNew added.
 using System.Collections.Generic;
@@ -37,7 +41,13 @@ namespace Meus_Controles
                     DataTable tabela = ds.Tables.Cast<DataTable>()
                         .FirstOrDefault(t => colunas[b].Count > 0 && colunas[b].All(c => t.Columns.Contains(c)));
                     if (tabela == null && ds.Tables.Count == 1) tabela = ds.Tables[0];
-                    if (tabela != null) b.DataMember = tabela.TableName;
+                    if (tabela == null) continue;
+                    b.DataMember = tabela.TableName;
+                    foreach (var grade in Grades(form).Where(g => g.DataSource == b))
+                    {
+                        grade.DataSource = null;
+                        grade.DataSource = b;
+                    }
                 }
             }
             Ajusta(form);
@@ -69,10 +79,32 @@ namespace Meus_Controles
             }
         }
 
+        private static IEnumerable<DataGridView> Grades(Control pai)
+        {
+            foreach (Control c in pai.Controls)
+            {
+                if (c is DataGridView) yield return (DataGridView)c;
+                foreach (var g in Grades(c)) yield return g;
+            }
+        }
+
         private static void Ajusta(Control pai)
         {
             foreach (Control c in pai.Controls)
             {
+                var grade = c as DataGridView;
+                if (grade != null)
+                    foreach (var coluna in grade.Columns.OfType<DataGridViewComboBoxColumn>())
+                    {
+                        var dsColuna = coluna.DataSource as DataSet;
+                        int p = coluna.DisplayMember.LastIndexOf('.');
+                        if (dsColuna == null || p < 0 || !dsColuna.Tables.Contains(coluna.DisplayMember.Substring(0, p))) continue;
+                        string nomeTabela = coluna.DisplayMember.Substring(0, p);
+                        string valorColuna = coluna.ValueMember.StartsWith(nomeTabela + ".") ? coluna.ValueMember.Substring(p + 1) : coluna.ValueMember;
+                        coluna.DataSource = dsColuna.Tables[nomeTabela];
+                        coluna.DisplayMember = coluna.DisplayMember.Substring(p + 1);
+                        coluna.ValueMember = valorColuna;
+                    }
                 var lista = c as ListControl;
                 var ds = lista != null ? lista.DataSource as DataSet : null;
                 if (ds != null && lista.DisplayMember.Contains("."))

@@ -62,6 +62,15 @@ namespace Screens.Tests
                     var linhas = Tela.Campo<DataTable>(tela, "arquivo_retorno").Rows.Cast<DataRow>().ToList();
                     Assert.Equal(new[] { "5001", "5002" }, linhas.Select(l => l["titulo"].ToString()));
                     Assert.All(linhas, l => Assert.True((bool)l["pode_baixar"]));
+                    // The grid shows the rows' values, and a click on a cell shows the row's occurrence.
+                    var grade = Tela.Campo<DataGridView>(tela, "grid31");
+                    Assert.Equal("5002", Tela.Executa(() => Convert.ToString(grade.Rows[1].Cells["ColTitulo"].Value)));
+                    Tela.Executa(() =>
+                    {
+                        grade.CurrentCell = grade.Rows[1].Cells["nomeDataGridViewTextBoxColumn"];
+                        Tela.Chama(tela, "grid31_CellClick", grade, new DataGridViewCellEventArgs(1, 1));
+                    });
+                    Assert.Equal(linhas[1]["ocorrencia"].ToString(), Tela.Campo<Label>(tela, "lblOcorrencia").Text);
 
                     Tela.Executa(() =>
                     {
@@ -123,6 +132,9 @@ namespace Screens.Tests
                     var linhas = ((DataSet)Tela.Campo(tela, "ds")).Tables["arquivo_retorno"].Rows.Cast<DataRow>().ToList();
                     Assert.Equal(new[] { "7001", "7002" }, linhas.Select(l => l["titulo"].ToString()));
                     Assert.All(linhas, l => Assert.True((bool)l["pode_baixar"] && (bool)l["titulo_localizado"]));
+                    var grade = Tela.Campo<DataGridView>(tela, "grid31");
+                    Assert.Equal(new[] { "7001", "7002" }, Tela.Executa(() => grade.Rows.Cast<DataGridViewRow>()
+                        .Select(r => Convert.ToString(r.Cells["tituloDataGridViewTextBoxColumn"].Value)).ToArray()));
 
                     Tela.Executa(() => Tela.Chama(tela, "btn_baixar_Click", tela, EventArgs.Empty));
                     Assert.Equal("Não há nenhum título selecionado !! Favor verificar !!!", Tela.UltimaMensagem());
