@@ -312,3 +312,8 @@ INSERT INTO caixa_movimento (empresa_id, caixa_id, tipo, historico, data, hora, 
  (1, -1, 8, 6, CURRENT_DATE - 8, '15:00', CURRENT_DATE + 15, 640.00, 0, 1, false, 9, 9, 7002, 1, 1, 2101, 4, 'FORNECEDOR GAMA S/A', '33.444.555/0001-10', 'NF 45990', '341', ''),
  (1, 2, 1, 1, CURRENT_DATE, '09:30', CURRENT_DATE, 250.00, 1003, 1, false, 19, 19, 0, 1, 1, 1001, 6, 'CONSUMIDOR', '99999', 'PEDIDO 1003', '', ''),
  (1, 2, 3, 1, CURRENT_DATE, '09:45', CURRENT_DATE + 30, 180.00, 1004, 1, false, 0, 0, 0, 1, 1, 1201, 2, 'CLIENTE ALFA LTDA', '22.333.444/0001-05', 'PEDIDO 1004', '', '');
+
+-- A second register open today (Fa_16_00 moves orders between the registers of a day).
+INSERT INTO caixa (record_id, empresa_id, abertura_dia, usuario, descricao, status) VALUES
+ (3, 1, CURRENT_DATE, 'CAIXA2', 'CAIXA 02', true);
+SELECT setval('caixa_record_id_seq', 3);

@@ -1,5 +1,5 @@
-// Ge_40_10 (cost-centre listing) through Ge_40_00, and Fa_16_10 (move orders to another register) given
-// its orders as the cash screen gives them.
+// Ge_40_10 (cost-centre listing) through Ge_40_00, Fa_16_10 (move orders to another register) given its
+// orders as the cash screen gives them, and Fa_16_00, the screen that opens it, from the menu.
 using System;
 using System.Data;
 using System.Linq;
@@ -62,8 +62,11 @@ namespace Screens.Tests
 
                     Tela.Executa(() =>
                     {
-                        var linhas = Tela.Campo<DataTable>(tela, "dtPedidos");
-                        linhas.Select("pedido = 1003")[0]["selecionado"] = true;
+                        // One tick in the grid, as the user clicks it.
+                        var grade = Tela.Campo<DataGridView>(tela, "grid33");
+                        var linha = grade.Rows.Cast<DataGridViewRow>().Single(r => Convert.ToString(r.Cells["pedidoDataGridViewTextBoxColumn"].Value) == "1003");
+                        grade.CurrentCell = linha.Cells["selecionadoDataGridViewCheckBoxColumn"];
+                        linha.Cells["selecionadoDataGridViewCheckBoxColumn"].Value = true;
                         Tela.Chama(tela, "btnAcertarPedidos_Click", tela, EventArgs.Empty);
                     });
                     Assert.Equal("3 registros alterados com sucesso!", Tela.UltimaMensagem());
@@ -75,6 +78,52 @@ namespace Screens.Tests
                 finally
                 {
                     Tela.Executa(() => { if (!tela.IsDisposed) tela.Close(); caixa.Close(); });
+                }
+            }
+        }
+
+        [Fact]
+        public void Fa_16_00_passa_dois_pedidos_marcados_para_outro_caixa_do_dia()
+        {
+            // Today's register 2 holds orders 1003 and 1004; both go to today's register 3.
+            using (new Retrato(new string[0], "caixa_movimento WHERE pedido IN (1003, 1004)", "corrente WHERE pedido IN (1003, 1004)"))
+            {
+                Tela.LimpaMensagens();
+                var tela = (financeiro.Fa_16_00)Tela.Executa(() => Principal.Abre().AbrirPrograma("Fa_16_00"));
+                Tela.Processa();
+                string[] mostrados = null;
+                bool clicado = false;
+                // Fa_16_10 (modal) shows the ticked orders and stays open until its button is clicked.
+                Tela.AoAbrir = f =>
+                {
+                    if (mostrados != null) return;
+                    mostrados = Tela.Campo<DataGridView>(f, "grid33").Rows.Cast<DataGridViewRow>()
+                        .Select(r => Convert.ToString(r.Cells["pedidoDataGridViewTextBoxColumn"].Value)).ToArray();
+                    f.FormClosing += (s, e) => e.Cancel = !clicado;
+                    f.BeginInvoke((MethodInvoker)(() => { clicado = true; Tela.Chama(f, "btnAcertarPedidos_Click", f, EventArgs.Empty); }));
+                };
+                try
+                {
+                    Tela.Executa(() =>
+                    {
+                        tela.cbCaixa.SelectedValue = 2;
+                        foreach (DataGridViewRow r in tela.grid_pedidos.Rows) r.Cells["selecionado"].Value = true;
+                        tela.cbNovoCaixa.SelectedValue = 3;
+                        tela.btn_trocar_caixa_Click(tela.btn_trocar_caixa, EventArgs.Empty);
+                    });
+                    Tela.Processa();
+                    Assert.Equal(new[] { "1003", "1004" }, mostrados);
+                    Assert.EndsWith("registros alterados com sucesso!", Tela.UltimaMensagem());
+                    Assert.Equal(new[] { 3, 3 }, sql.RetornaDataSet("SELECT caixa_id FROM caixa_movimento WHERE pedido IN (1003, 1004) ORDER BY pedido").Tables[0]
+                        .Rows.Cast<DataRow>().Select(r => Convert.ToInt32(r[0])));
+                    Assert.Equal(0, Tela.Executa(() => tela.dtPedidos.Rows.Count));
+                    Tela.Executa(() => tela.cbCaixa.SelectedValue = 3);
+                    Assert.Equal(new[] { 1003, 1004 }, Tela.Executa(() => tela.dtPedidos.Rows.Cast<DataRow>().Select(r => Convert.ToInt32(r["pedido"])).ToArray()));
+                }
+                finally
+                {
+                    Tela.AoAbrir = null;
+                    Tela.Executa(() => tela.Close());
                 }
             }
         }
