@@ -1,6 +1,10 @@
 // Meus_Controles.Grid3: the screens' data grid: alternating row colour, gradient column and row headers,
 // columns shown with decimals (colunas_decimais) or as numbers (colunas_numerico), upper-case editing
-// (texto_maiusculo) and, when Max_de_linhas is above zero, no more new rows than that.
+// (texto_maiusculo) and, when Max_de_linhas is above zero, no more new rows than that. Mono's combo-box
+// cells neither show the name their list gives a value nor select the value in the editing combo, nor take
+// the chosen item's value back: the grid does the three, as .NET's combo-box cells do.
+using System.Collections;
+using System.ComponentModel;
 using System.Drawing;
 using System.Drawing.Drawing2D;
 using System.Windows.Forms;
@@ -61,6 +65,13 @@ namespace Meus_Controles
         protected override void OnEditingControlShowing(DataGridViewEditingControlShowingEventArgs e)
         {
             base.OnEditingControlShowing(e);
+            var combo = e.Control as ComboBox;
+            var colunaCombo = CurrentCell != null ? Columns[CurrentCell.ColumnIndex] as DataGridViewComboBoxColumn : null;
+            if (combo != null && colunaCombo != null && combo.DataSource != null)
+            {
+                object item = ItemDaLista(colunaCombo, CurrentCell.Value, colunaCombo.ValueMember);
+                if (item != null) combo.SelectedItem = item;
+            }
             var tb = e.Control as TextBox;
             if (tb == null) return;
             tb.CharacterCasing = texto_maiusculo ? CharacterCasing.Upper : CharacterCasing.Normal;
@@ -74,6 +85,51 @@ namespace Meus_Controles
         {
             if (!char.IsControl(e.KeyChar) && !char.IsDigit(e.KeyChar) && e.KeyChar != ',' && e.KeyChar != '-')
                 e.Handled = true;
+        }
+
+        /// <summary>The item of the combo-box column's list whose ValueMember is the value, or null.</summary>
+        private static object ItemDaLista(DataGridViewComboBoxColumn coluna, object valor, string membro)
+        {
+            var lista = ListBindingHelper.GetList(coluna.DataSource) as IList;
+            if (lista == null || valor == null || string.IsNullOrEmpty(membro)) return null;
+            foreach (object item in lista)
+            {
+                PropertyDescriptor p = TypeDescriptor.GetProperties(item)[membro];
+                if (p != null && System.Convert.ToString(p.GetValue(item)) == System.Convert.ToString(valor)) return item;
+            }
+            return null;
+        }
+
+        private static object Membro(object item, string membro)
+        {
+            return TypeDescriptor.GetProperties(item)[membro].GetValue(item);
+        }
+
+        protected override void OnCellFormatting(DataGridViewCellFormattingEventArgs e)
+        {
+            base.OnCellFormatting(e);
+            var coluna = e.ColumnIndex >= 0 ? Columns[e.ColumnIndex] as DataGridViewComboBoxColumn : null;
+            object item = coluna != null && !e.FormattingApplied ? ItemDaLista(coluna, e.Value, coluna.ValueMember) : null;
+            if (item == null || string.IsNullOrEmpty(coluna.DisplayMember)) return;
+            e.Value = Membro(item, coluna.DisplayMember);
+            e.FormattingApplied = true;
+        }
+
+        /// <summary>Mono parses the chosen name itself as the value, which fails: the chosen item's value is
+        /// taken instead and the edit ends.</summary>
+        protected override void OnDataError(bool displayErrorDialogIfNoHandler, DataGridViewDataErrorEventArgs e)
+        {
+            var combo = EditingControl as ComboBox;
+            var coluna = e.ColumnIndex >= 0 ? Columns[e.ColumnIndex] as DataGridViewComboBoxColumn : null;
+            if ((e.Context & DataGridViewDataErrorContexts.Commit) != 0 && combo != null && coluna != null
+                && combo.SelectedItem != null && !string.IsNullOrEmpty(coluna.ValueMember))
+            {
+                CurrentCell.Value = Membro(combo.SelectedItem, coluna.ValueMember);
+                CancelEdit();
+                e.ThrowException = false;
+                return;
+            }
+            base.OnDataError(displayErrorDialogIfNoHandler, e);
         }
 
         protected override void OnUserAddedRow(DataGridViewRowEventArgs e)

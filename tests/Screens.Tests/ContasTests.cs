@@ -1,6 +1,7 @@
 // Ge_39_00 (analytic chart of accounts), opened from Ge_00_00: creates an account and edits it, and refuses
-// a new account without a name with its own message.
+// a new account without a name with its own message; its grid shows the names of the looked-up codes.
 using System;
+using System.Linq;
 using System.Data;
 using System.Windows.Forms;
 using Mestre.classes;
@@ -76,6 +77,36 @@ namespace Screens.Tests
                 Tela.Processa();
                 Assert.StartsWith("Digite o nome da conta no campo 'Nome da Conta:'!", Tela.UltimaMensagem());
                 Assert.Equal(antes, sql.RetornaScalar("SELECT count(*) FROM contas"));
+            }
+            finally
+            {
+                Tela.Executa(() => tela.Close());
+            }
+        }
+
+        [Fact]
+        public void Mostra_os_nomes_da_situacao_e_do_grupo_da_conta()
+        {
+            var tela = AbreContas();
+            try
+            {
+                // CAIXA GERAL: situação 3 (BANCOS E CAIXAS), grupo 7 (BANCOS).
+                var grade = Tela.Campo<DataGridView>(tela, "grid1");
+                var nomes = Tela.Executa(() =>
+                {
+                    var linha = grade.Rows.Cast<DataGridViewRow>().Single(r => Convert.ToInt32(((DataRowView)r.DataBoundItem)["auxiliar"]) == 1001);
+                    var mostrados = new[] { linha.Cells["situacao"].FormattedValue, linha.Cells["grupo"].FormattedValue }.Select(Convert.ToString).ToList();
+                    grade.CurrentCell = linha.Cells["grupo"];
+                    grade.BeginEdit(false);
+                    var escolha = (ComboBox)grade.EditingControl;
+                    mostrados.Add(escolha.Text);
+                    escolha.SelectedIndex = escolha.FindStringExact("DESPESAS");
+                    grade.EndEdit();
+                    mostrados.Add(((DataRowView)linha.DataBoundItem)["grupo"].ToString());
+                    return mostrados;
+                });
+                // The edited group goes back to the data as its code (DESPESAS = 4).
+                Assert.Equal(new[] { "BANCOS E CAIXAS", "BANCOS", "BANCOS", "4" }, nomes);
             }
             finally
             {
