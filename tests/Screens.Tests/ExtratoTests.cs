@@ -50,11 +50,13 @@ namespace Screens.Tests
             Tela.Processa();
             decimal[] valores = null;
             string totais = null;
+            string[] apertadas = null;
             Tela.AoAbrir = f =>
             {
                 var relatorio = (financeiro.Ge_37_10)f;
                 valores = relatorio.grid_extrato.Rows.Cast<DataGridViewRow>().Select(r => Convert.ToDecimal(r.Cells["valor"].Value)).OrderBy(v => v).ToArray();
                 totais = relatorio.txtTotais.Text;
+                apertadas = Apertadas(relatorio.grid_extrato);
             };
             try
             {
@@ -70,7 +72,51 @@ namespace Screens.Tests
                 // Yesterday's register holds the slips of titles 5001/5002, today's the sales of orders 1003/1004.
                 Assert.Equal(new[] { 180.00m, 250.00m, 850.00m, 1500.00m }, valores);
                 Assert.Contains("Total dos movimentos: 2.780,00", totais);
+                Assert.Empty(apertadas);
                 Assert.Empty(Tela.Mensagens);
+            }
+            finally
+            {
+                Tela.AoAbrir = null;
+                Tela.Executa(() => tela.Close());
+            }
+        }
+
+        /// <summary>The visible columns narrower than the text of their header or of one of their cells.</summary>
+        private static string[] Apertadas(DataGridView grade)
+        {
+            return grade.Columns.Cast<DataGridViewColumn>().Where(c => c.Visible)
+                .Where(c => new[] { c.HeaderText }.Concat(grade.Rows.Cast<DataGridViewRow>().Select(r => Convert.ToString(r.Cells[c.Index].FormattedValue)))
+                    .Any(t => TextRenderer.MeasureText(t, grade.Font).Width > c.Width))
+                .Select(c => c.HeaderText + " (" + c.Width + ")").ToArray();
+        }
+
+        [Fact]
+        public void Ge_46_10_imprime_o_extrato_com_as_colunas_do_tamanho_do_texto()
+        {
+            Tela.LimpaMensagens();
+            var tela = Tela.Executa(() => Principal.Abre().AbrirPrograma("Ge_46_00"));
+            Tela.Processa();
+            string[] apertadas = null;
+            string totais = null;
+            Tela.AoAbrir = f =>
+            {
+                var relatorio = (financeiro.Ge_46_10)f;
+                totais = relatorio.txtTotais.Text;
+                apertadas = Apertadas(relatorio.grid_extrato);
+            };
+            try
+            {
+                Tela.Executa(() =>
+                {
+                    Tela.Chama(tela, "btnUmaConta_Click", tela, EventArgs.Empty);
+                    Tela.Campo<ComboBox>(tela, "combo_conta").SelectedValue = 1002;
+                    Tela.Campo<DateTimePicker>(tela, "dateInicial").Value = DateTime.Today.AddDays(-15);
+                    Tela.Campo<DateTimePicker>(tela, "dateFinal").Value = DateTime.Today;
+                    Tela.Chama(tela, "button_26_Click", tela, EventArgs.Empty);
+                });
+                Assert.Contains("Saldo final: 5.364,10", totais);
+                Assert.Empty(apertadas);
             }
             finally
             {

@@ -43,6 +43,7 @@ namespace financeiro
                 grid_extrato.Columns["valor"].DefaultCellStyle.Format = "n2";
                 grid_extrato.Columns["valor"].DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight;
             }
+            grid_extrato.AutoResizeColumns(DataGridViewAutoSizeColumnsMode.AllCells);
             txtTotais.Text = Totais(mov, extrato.total_venda);
         }
 
@@ -69,7 +70,7 @@ namespace financeiro
             grid_extrato = new DataGridView
             {
                 Name = "grid_extrato", Dock = DockStyle.Fill, ReadOnly = true, AllowUserToAddRows = false, AllowUserToDeleteRows = false,
-                AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.Fill, RowHeadersVisible = false
+                AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.AllCells, RowHeadersVisible = false
             };
             txtTotais = new TextBox { Name = "txtTotais", Dock = DockStyle.Bottom, Height = 110, Multiline = true, ReadOnly = true, ScrollBars = ScrollBars.Vertical };
             Controls.Add(grid_extrato);

@@ -42,6 +42,7 @@ namespace financeiro
                     grid_extrato.Columns[n].DefaultCellStyle.Format = "n2";
                     grid_extrato.Columns[n].DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight;
                 }
+            grid_extrato.AutoResizeColumns(DataGridViewAutoSizeColumnsMode.AllCells);
 
             double creditos = dtExtrato.AsEnumerable().Select(Valor).Where(v => v > 0).Sum();
             double debitos = dtExtrato.AsEnumerable().Select(Valor).Where(v => v < 0).Sum();
@@ -78,7 +79,7 @@ namespace financeiro
             grid_extrato = new DataGridView
             {
                 Name = "grid_extrato", Dock = DockStyle.Fill, ReadOnly = true, AllowUserToAddRows = false, AllowUserToDeleteRows = false,
-                AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.Fill, RowHeadersVisible = false
+                AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.AllCells, RowHeadersVisible = false
             };
             txtTotais = new TextBox { Name = "txtTotais", Dock = DockStyle.Bottom, Height = 76, Multiline = true, ReadOnly = true };
             Controls.Add(grid_extrato);
