@@ -317,3 +317,9 @@ INSERT INTO caixa_movimento (empresa_id, caixa_id, tipo, historico, data, hora, 
 INSERT INTO caixa (record_id, empresa_id, abertura_dia, usuario, descricao, status) VALUES
  (3, 1, CURRENT_DATE, 'CAIXA2', 'CAIXA 02', true);
 SELECT setval('caixa_record_id_seq', 3);
+
+-- Fa_27_00's dot-matrix slips: item 54 names the printer (a file in the program's working folder stands
+-- in for it and keeps every slip), item 63 the payment place and instructions 1 to 6, each followed by '|'.
+INSERT INTO empresa_parametro (empresa_id, item, campo_valor, campo_string, status, usuario, grupo, tabela) VALUES
+ (1, 54, 0, 'impressora_matricial', false, 4, 1, 2),
+ (1, 63, 0, 'PAGAVEL EM QUALQUER BANCO ATE O VENCIMENTO|APOS O VENCIMENTO COBRAR MULTA DE 2%||||||', false, 4, 1, 2);

@@ -1,5 +1,7 @@
 // Meus_Controles.ImprimeMatricial: spools text for a dot-matrix printer into a file (Incio), placing text
-// by column (ImpCol) and line (Pula), then hands the file to the printer's port or share (Fim).
+// by column (ImpCol) and line (Pula), then hands the file to the printer's port or share (Fim). The spool
+// holds one slip; the printer keeps every slip it is sent, each after the one before, as it prints each job
+// (here a file stands in for the printer: empresa_parametro item 54).
 using System;
 using System.IO;
 using System.Text;
@@ -46,7 +48,11 @@ namespace Meus_Controles
             arquivo.Dispose();
             arquivo = null;
             if (!string.IsNullOrEmpty(impressora))
-                File.Copy(caminho, impressora, true);
+                using (var destino = new FileStream(impressora, FileMode.Append, FileAccess.Write))
+                {
+                    byte[] slip = File.ReadAllBytes(caminho);
+                    destino.Write(slip, 0, slip.Length);
+                }
         }
     }
 }
