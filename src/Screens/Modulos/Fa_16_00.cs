@@ -56,6 +56,7 @@ namespace financeiro
             grid_pedidos.DataSource = dtPedidos;
             foreach (DataGridViewColumn coluna in grid_pedidos.Columns)
                 coluna.ReadOnly = coluna.Name != "selecionado";
+            grid_pedidos.AutoResizeColumns(DataGridViewAutoSizeColumnsMode.AllCells);
         }
 
         /// <summary>The button opens Fa_16_10 with the ticked orders for the chosen register; called back by
