@@ -97,13 +97,13 @@ namespace Meus_Controles
                     foreach (var coluna in grade.Columns.OfType<DataGridViewComboBoxColumn>())
                     {
                         var dsColuna = coluna.DataSource as DataSet;
-                        int p = coluna.DisplayMember.LastIndexOf('.');
-                        if (dsColuna == null || p < 0 || !dsColuna.Tables.Contains(coluna.DisplayMember.Substring(0, p))) continue;
-                        string nomeTabela = coluna.DisplayMember.Substring(0, p);
-                        string valorColuna = coluna.ValueMember.StartsWith(nomeTabela + ".") ? coluna.ValueMember.Substring(p + 1) : coluna.ValueMember;
+                        string exibeColuna = coluna.DisplayMember ?? "", valorColuna = coluna.ValueMember ?? "";
+                        int p = exibeColuna.LastIndexOf('.');
+                        if (dsColuna == null || p < 0 || !dsColuna.Tables.Contains(exibeColuna.Substring(0, p))) continue;
+                        string nomeTabela = exibeColuna.Substring(0, p);
                         coluna.DataSource = dsColuna.Tables[nomeTabela];
-                        coluna.DisplayMember = coluna.DisplayMember.Substring(p + 1);
-                        coluna.ValueMember = valorColuna;
+                        coluna.DisplayMember = exibeColuna.Substring(p + 1);
+                        coluna.ValueMember = valorColuna.StartsWith(nomeTabela + ".") ? valorColuna.Substring(p + 1) : valorColuna;
                     }
                 var lista = c as ListControl;
                 var ds = lista != null ? lista.DataSource as DataSet : null;
