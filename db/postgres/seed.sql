@@ -60,22 +60,21 @@ INSERT INTO empresa_senhas (record_id, empresa_id, usuario, senha, tipo_usuario,
  (3, 1, 'CAIXA2', 'caixa2', 5, '');
 SELECT setval('empresa_senhas_record_id_seq', 3);
 
--- One row per screen of the C# part; programa holds the screen's class name. Ge_40_10 (cost-centre
--- listing) is opened from Ge_40_00, which it reads, so Ge_40_00 is listed in its place.
+-- One row per screen of the C# part that a user starts; programa holds the screen's class name. Ge_40_10
+-- (cost-centre listing) is opened from Ge_40_00, which it reads, so Ge_40_00 is listed in its place;
+-- Fi_01_10, Fa_16_10 and Fi_23_10 are opened with their data by Fi_01_00, Fa_16_00 and Fi_23_00.
 INSERT INTO menus_itens (menu_id, ordem, programa, descricao) VALUES
  (1, 1, 'Fa_10_10', 'Caixa - recebimento de pedidos'),
  (1, 2, 'Fa_10_11', 'Caixa - formas de pagamento'),
- (1, 3, 'Fa_16_10', 'Caixa - troca de caixa dos lancamentos'),
+ (1, 3, 'Fa_16_00', 'Caixa - troca de caixa dos pedidos'),
  (1, 4, 'Fa_17_00', 'Impressao de pedido'),
  (1, 5, 'Fa_27_00', 'Cobranca de titulos a receber'),
  (2, 0, 'Fi_01_00', 'Consulta de titulos'),
- (2, 1, 'Fi_01_10', 'Baixas de um titulo'),
  (2, 2, 'Fi_02_00', 'Baixa de titulos'),
  (2, 3, 'Fi_04_00', 'Estorno de baixas'),
  (2, 4, 'Fi_20_00', 'Retorno bancario - contas a receber (CNAB)'),
  (2, 5, 'Fi_22_00', 'Retorno bancario - contas a pagar (CNAB)'),
  (2, 6, 'Fi_23_00', 'Manutencao de titulos'),
- (2, 7, 'Fi_23_10', 'Alteracao de valor de titulo'),
  (2, 8, 'Fi_26_00', 'Programacao de pagamentos'),
  (3, 1, 'Ge_22_00', 'Devolucao e copia de pedidos'),
  (3, 2, 'Ge_23_03_1', 'Pedido - inclusao de produtos'),
@@ -313,3 +312,14 @@ INSERT INTO caixa_movimento (empresa_id, caixa_id, tipo, historico, data, hora, 
  (1, -1, 8, 6, CURRENT_DATE - 8, '15:00', CURRENT_DATE + 15, 640.00, 0, 1, false, 9, 9, 7002, 1, 1, 2101, 4, 'FORNECEDOR GAMA S/A', '33.444.555/0001-10', 'NF 45990', '341', ''),
  (1, 2, 1, 1, CURRENT_DATE, '09:30', CURRENT_DATE, 250.00, 1003, 1, false, 19, 19, 0, 1, 1, 1001, 6, 'CONSUMIDOR', '99999', 'PEDIDO 1003', '', ''),
  (1, 2, 3, 1, CURRENT_DATE, '09:45', CURRENT_DATE + 30, 180.00, 1004, 1, false, 0, 0, 0, 1, 1, 1201, 2, 'CLIENTE ALFA LTDA', '22.333.444/0001-05', 'PEDIDO 1004', '', '');
+
+-- A second register open today (Fa_16_00 moves orders between the registers of a day).
+INSERT INTO caixa (record_id, empresa_id, abertura_dia, usuario, descricao, status) VALUES
+ (3, 1, CURRENT_DATE, 'CAIXA2', 'CAIXA 02', true);
+SELECT setval('caixa_record_id_seq', 3);
+
+-- Fa_27_00's dot-matrix slips: item 54 names the printer (a file in the program's working folder stands
+-- in for it and keeps every slip), item 63 the payment place and instructions 1 to 6, each followed by '|'.
+INSERT INTO empresa_parametro (empresa_id, item, campo_valor, campo_string, status, usuario, grupo, tabela) VALUES
+ (1, 54, 0, 'impressora_matricial', false, 4, 1, 2),
+ (1, 63, 0, 'PAGAVEL EM QUALQUER BANCO ATE O VENCIMENTO|APOS O VENCIMENTO COBRAR MULTA DE 2%||||||', false, 4, 1, 2);
