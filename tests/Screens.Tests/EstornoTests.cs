@@ -1,0 +1,67 @@
+// Fi_04_00 (find settlements or titles and reverse them), opened from Ge_00_00 as the menu opens it.
+using System;
+using System.Data;
+using System.Linq;
+using System.Windows.Forms;
+using Mestre.classes;
+using Xunit;
+
+namespace Screens.Tests
+{
+    [Collection("Telas")]
+    public class EstornoTests
+    {
+        private readonly comandos_sql sql = new comandos_sql();
+
+        [Fact]
+        public void Fi_04_00_estorna_a_baixa_do_titulo_e_reabre_o_titulo()
+        {
+            // Title 5000 (record 1, 400,00) was settled into the bank by posting 13.
+            using (new Retrato(new string[0], "titulos WHERE record_id = 1", "corrente WHERE nrocomum = 13", "caixa_movimento WHERE numero = 13"))
+            {
+                Tela.LimpaMensagens();
+                var tela = (financeiro.Fi_04_00)Tela.Executa(() => Principal.Abre().AbrirPrograma("Fi_04_00"));
+                Tela.Processa();
+                try
+                {
+                    Tela.Executa(() =>
+                    {
+                        tela.rb_filtros.Checked = true;
+                        tela.rb_periodo_Click(tela.rb_filtros, EventArgs.Empty);
+                        tela.btn_pesquisar_Click(tela, EventArgs.Empty);
+                    });
+                    Tela.Processa();
+                    Assert.Equal("Digite o número do título!", Tela.UltimaMensagem());
+                    Assert.Equal(0, tela.dt_baixas.Rows.Count);
+
+                    Tela.Executa(() =>
+                    {
+                        tela.txt_numero_titulo.textbox_help.Text = "5000";
+                        tela.btn_pesquisar_Click(tela, EventArgs.Empty);
+                    });
+                    Tela.Processa();
+                    Assert.Equal(1, tela.dt_baixas.Rows.Count);
+                    Assert.Equal(400.0, Convert.ToDouble(tela.dt_baixas.Rows[0]["total"]));
+
+                    Tela.Executa(() =>
+                    {
+                        tela.ck_selecionar.Checked = true;
+                        tela.ck_selecionar_Click(tela, EventArgs.Empty);
+                        Tela.Chama(tela, "btn_estornar_Click", tela, EventArgs.Empty);
+                    });
+                    Tela.Processa();
+
+                    DataRow titulo = sql.RetornaDataSet("SELECT saldo, baixas FROM titulos WHERE record_id = 1").Tables[0].Rows[0];
+                    Assert.Equal(400m, Convert.ToDecimal(titulo["saldo"]));
+                    Assert.Equal(0, Convert.ToInt32(titulo["baixas"]));
+                    Assert.Equal(0L, sql.RetornaScalar("SELECT count(*) FROM corrente WHERE nrocomum = 13 AND situacao = true"));
+                    Assert.Equal(0, tela.dt_baixas.Rows.Count);
+                }
+                finally
+                {
+                    Tela.Executa(() => { if (!tela.IsDisposed) tela.Close(); });
+                }
+            }
+        }
+    }
+}
