@@ -313,3 +313,45 @@ INSERT INTO caixa_movimento (empresa_id, caixa_id, tipo, historico, data, hora, 
  (1, -1, 8, 6, CURRENT_DATE - 8, '15:00', CURRENT_DATE + 15, 640.00, 0, 1, false, 9, 9, 7002, 1, 1, 2101, 4, 'FORNECEDOR GAMA S/A', '33.444.555/0001-10', 'NF 45990', '341', ''),
  (1, 2, 1, 1, CURRENT_DATE, '09:30', CURRENT_DATE, 250.00, 1003, 1, false, 19, 19, 0, 1, 1, 1001, 6, 'CONSUMIDOR', '99999', 'PEDIDO 1003', '', ''),
  (1, 2, 3, 1, CURRENT_DATE, '09:45', CURRENT_DATE + 30, 180.00, 1004, 1, false, 0, 0, 0, 1, 1, 1201, 2, 'CLIENTE ALFA LTDA', '22.333.444/0001-05', 'PEDIDO 1004', '', '');
+
+-- Settlement of titles (Fi_02_00 / Fi_02_20), their reversal (Fi_04_00) and title maintenance (Fi_23_00).
+-- Parameters 87 (interest/discount percentages, off) and 107 (unblock paying clients, off), which Fi_02_00
+-- would otherwise insert when it opens. More open receivables: CLIENTE BETA 5101 (300,00, overdue, already
+-- settled in part: 100,00 + 2,00 interest into the cash account) and 5102 (450,00), CLIENTE ALFA 5103 (200,00).
+-- Ledger numbers 101-109, due dates outside the next 30 days.
+INSERT INTO empresa_parametro (empresa_id, item, campo_valor, campo_string, status, usuario, grupo, tabela) VALUES
+ (1, 87, 0, '0,00|0|0,00|0|false|true|0', false, 4, 1, 2),
+ (1, 107, 0, '', false, 4, 1, 2);
+UPDATE empresa_parametro SET campo_valor = GREATEST(campo_valor, 120) WHERE empresa_id = 1 AND item = 19;
+
+INSERT INTO corrente (empresa_id, numero, nrocomum, data, hora, historico_id, historico, complemento, valor, status, situacao, contra, caixa_id, auxiliar_conta, nome_conta, diversos_id, tipo, pedido, titulo, baixa) VALUES
+ -- 101: sale on credit, title 5101
+ (1, 101, 101, CURRENT_DATE - 25, '09:00', 1, 'VENDA A PRAZO', 'NF 310', 300.00, true, true, false, -1, 1101, 'CLIENTE BETA', 3, 8, 0, 0, 0),
+ (1, 102, 101, CURRENT_DATE - 25, '09:00', 1, 'VENDA A PRAZO', 'NF 310', -300.00, true, true, true, -1, 3101, 'VENDAS DE MERCADORIAS', 0, 8, 0, 0, 0),
+ -- 103: part of title 5101 (titulos.record_id 101) received in cash, 100,00 + 2,00 interest
+ (1, 103, 103, CURRENT_DATE - 18, '14:00', 2, 'RECEBIMENTO', 'BAIXA DE TITULOS', 102.00, true, true, true, -1, 1001, 'CAIXA GERAL', 0, 1, 0, 0, 1),
+ (1, 104, 103, CURRENT_DATE - 18, '14:00', 2, 'RECEBIMENTO', 'BAIXA DO TITULO 5101', -100.00, true, true, false, -1, 1101, 'CLIENTE BETA', 3, 1, 0, 101, 1),
+ (1, 105, 103, CURRENT_DATE - 18, '14:00', 10, 'JUROS', 'BAIXA DO TITULO 5101', -2.00, true, true, false, -1, 3201, 'JUROS RECEBIDOS', 3, 1, 0, 101, 1),
+ -- 106: sale on credit, title 5102
+ (1, 106, 106, CURRENT_DATE - 6, '10:00', 1, 'VENDA A PRAZO', 'NF 322', 450.00, true, true, false, -1, 1101, 'CLIENTE BETA', 3, 8, 0, 0, 0),
+ (1, 107, 106, CURRENT_DATE - 6, '10:00', 1, 'VENDA A PRAZO', 'NF 322', -450.00, true, true, true, -1, 3101, 'VENDAS DE MERCADORIAS', 0, 8, 0, 0, 0),
+ -- 108: sale on credit, title 5103
+ (1, 108, 108, CURRENT_DATE - 3, '11:00', 1, 'VENDA A PRAZO', 'NF 330', 200.00, true, true, false, -1, 1101, 'CLIENTE ALFA LTDA', 2, 8, 0, 0, 0),
+ (1, 109, 108, CURRENT_DATE - 3, '11:00', 1, 'VENDA A PRAZO', 'NF 330', -200.00, true, true, true, -1, 3101, 'VENDAS DE MERCADORIAS', 0, 8, 0, 0, 0);
+
+INSERT INTO contrapartida (empresa_id, conta, contra, nrocomum)
+SELECT a.empresa_id, a.numero, b.numero, a.nrocomum
+FROM corrente a JOIN corrente b ON b.empresa_id = a.empresa_id AND b.nrocomum = a.nrocomum AND b.numero <> a.numero
+WHERE a.nrocomum BETWEEN 101 AND 109;
+
+INSERT INTO titulos (record_id, empresa_id, titulo, origem, nrocomum, vencimento, valor, saldo, baixas, posicao, situacao, sispag, complemento) VALUES
+ (101, 1, 5101, 101, 101, CURRENT_DATE - 5, 300.00, 200.00, 1, true, true, false, 'NF 310 - PARCELA 1/1'),
+ (102, 1, 5102, 106, 106, CURRENT_DATE + 45, 450.00, 450.00, 0, true, true, false, 'NF 322 - PARCELA 1/1'),
+ (103, 1, 5103, 108, 108, CURRENT_DATE + 50, 200.00, 200.00, 0, true, true, false, 'NF 330 - PARCELA 1/1');
+SELECT setval('titulos_record_id_seq', (SELECT MAX(record_id) FROM titulos));
+
+INSERT INTO caixa_movimento (empresa_id, caixa_id, tipo, historico, data, hora, vencimento, valor, pedido, uso, status, numero, nrocomum, titulo, parcela, parcelas, auxiliar, diversos_id, nome_conta, cnpj_cic, complemento) VALUES
+ (1, -1, 8, 1, CURRENT_DATE - 25, '09:00', CURRENT_DATE - 5, 300.00, 0, 1, false, 101, 101, 5101, 1, 1, 1101, 3, 'CLIENTE BETA', '123.456.789-09', 'NF 310'),
+ (1, -1, 1, 2, CURRENT_DATE - 18, '14:00', CURRENT_DATE - 18, 102.00, 0, 1, true, 103, 103, 0, 1, 1, 1001, 3, 'CLIENTE BETA', '123.456.789-09', 'RECEBIMENTO DE TITULOS 5101'),
+ (1, -1, 8, 1, CURRENT_DATE - 6, '10:00', CURRENT_DATE + 45, 450.00, 0, 1, false, 106, 106, 5102, 1, 1, 1101, 3, 'CLIENTE BETA', '123.456.789-09', 'NF 322'),
+ (1, -1, 8, 1, CURRENT_DATE - 3, '11:00', CURRENT_DATE + 50, 200.00, 0, 1, false, 108, 108, 5103, 1, 1, 1101, 2, 'CLIENTE ALFA LTDA', '22.333.444/0001-05', 'NF 330');
