@@ -63,5 +63,48 @@ namespace Screens.Tests
                 }
             }
         }
+            [Fact]
+        public void Fi_04_00_estorno_de_baixa_com_juros_devolve_ao_titulo_so_o_valor_baixado()
+        {
+            // 5101 (record 101): 100,00 of its 300,00 received with 2,00 of interest into the cash account (posting 103).
+            using (new Retrato(new string[0], "titulos WHERE record_id = 101", "corrente WHERE nrocomum = 103", "caixa_movimento WHERE numero = 103"))
+            {
+                Tela.LimpaMensagens();
+                var tela = (financeiro.Fi_04_00)Tela.Executa(() => Principal.Abre().AbrirPrograma("Fi_04_00"));
+                Tela.Processa();
+                try
+                {
+                    Tela.Executa(() =>
+                    {
+                        tela.rb_filtros.Checked = true;
+                        tela.rb_periodo_Click(tela.rb_filtros, EventArgs.Empty);
+                        tela.txt_numero_titulo.textbox_help.Text = "5101";
+                        tela.btn_pesquisar_Click(tela, EventArgs.Empty);
+                    });
+                    DataRow baixa = tela.dt_baixas.Rows.Cast<DataRow>().Single();
+                    Assert.Equal(new[] { 100.0, 2.0, 102.0 }, new[] { "valor_baixado", "juro_demonstrativo", "total" }.Select(c => Convert.ToDouble(baixa[c])));
+                    Assert.Equal("1", tela.lbl_bx_parcial.Text);
+
+                    Tela.Executa(() =>
+                    {
+                        baixa["selecionado"] = true;
+                        tela.Estornar();
+                    });
+                    Tela.Processa();
+
+                    DataRow titulo = sql.RetornaDataSet("SELECT saldo, baixas FROM titulos WHERE record_id = 101").Tables[0].Rows[0];
+                    Assert.Equal(300m, Convert.ToDecimal(titulo["saldo"]));
+                    Assert.Equal(0, Convert.ToInt32(titulo["baixas"]));
+                    DataRow caixa = sql.RetornaDataSet("SELECT valor, situacao FROM corrente WHERE numero = 103").Tables[0].Rows[0];
+                    Assert.Equal(0m, Convert.ToDecimal(caixa["valor"]));
+                    Assert.False((bool)caixa["situacao"]);
+                    Assert.False((bool)sql.RetornaDataSet("SELECT situacao FROM corrente WHERE numero = 104").Tables[0].Rows[0][0]);
+                }
+                finally
+                {
+                    Tela.Executa(() => { if (!tela.IsDisposed) tela.Close(); });
+                }
+            }
+        }
     }
 }

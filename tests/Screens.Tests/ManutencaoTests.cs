@@ -1,0 +1,135 @@
+// Fi_23_00 (maintenance of a holder's titles), opened from Ge_00_00: it changes the due dates of a holder's
+// open titles, and moves a holder's records to another holder. The support-password panel in front of the
+// move stays as it is; the test works from behind it.
+using System;
+using System.ComponentModel;
+using System.Data;
+using System.Linq;
+using System.Windows.Forms;
+using Mestre.classes;
+using Xunit;
+
+namespace Screens.Tests
+{
+    [Collection("Telas")]
+    public class ManutencaoTests
+    {
+        private readonly comandos_sql sql = new comandos_sql();
+
+        [Fact]
+        public void Fi_23_00_altera_o_vencimento_de_dois_titulos_do_titular()
+        {
+            // CLIENTE BETA's open receivables: 5101 (due 5 days ago), 5002 (in 20 days), 5102 (in 45 days).
+            using (new Retrato(new[] { "logs" }, "titulos WHERE record_id IN (3, 101, 102)", "caixa_movimento WHERE titulo IN (5002, 5101, 5102)",
+                "corrente WHERE nrocomum IN (5, 101, 106)", "sispag WHERE titulo IN (5002, 5101, 5102)"))
+            {
+                Tela.LimpaMensagens();
+                var tela = (financeiro.Fi_23_00)Tela.Executa(() => Principal.Abre().AbrirPrograma("Fi_23_00"));
+                Tela.Processa();
+                try
+                {
+                    Tela.Executa(() =>
+                    {
+                        tela.txtCgcCic.Text = "000.000.000-00";
+                        tela.txtCnpjCpf_Validating(tela.txtCgcCic, new CancelEventArgs());
+                    });
+                    Tela.Processa();
+                    Assert.Equal("CNPJ ou CPF do titular não encontrado!", Tela.UltimaMensagem());
+
+                    var grade = Tela.Campo<DataGridView>(tela, "grid31");
+                    Tela.Executa(() =>
+                    {
+                        tela.txtCgcCic.Text = "123.456.789-09";
+                        tela.txtCnpjCpf_Validating(tela.txtCgcCic, new CancelEventArgs());
+                        tela.radioVencimento.Checked = true;
+                        tela.dataInicio.Value = DateTime.Today.AddDays(-30);
+                        tela.dateFinal.Value = DateTime.Today.AddDays(60);
+                        tela.btnPesquisar_Click(tela, EventArgs.Empty);
+                    });
+                    Tela.Processa();
+                    var titulos = Tela.Executa(() => grade.Rows.Cast<DataGridViewRow>().Select(r => Convert.ToInt32(r.Cells["tituloGrid1"].Value)).ToList());
+                    Assert.Equal(new[] { 5002, 5101, 5102 }, titulos.OrderBy(t => t));
+
+                    DateTime novo = DateTime.Today.AddDays(90);
+                    foreach (int titulo in new[] { 5002, 5102 })
+                    {
+                        Tela.Executa(() =>
+                        {
+                            int linha = titulos.IndexOf(titulo);
+                            grade.CurrentCell = grade.Rows[linha].Cells[1];
+                            Tela.Chama(tela, "grid31_CellContentClick", grade, new DataGridViewCellEventArgs(1, linha));
+                            Tela.Campo<DateTimePicker>(tela, "dateVencimento").Value = novo;
+                            Tela.Chama(tela, "btnOk_Click", tela, EventArgs.Empty);
+                        });
+                    }
+                    Tela.Executa(() => Tela.Chama(tela, "btnSalvar_Click_1", tela, EventArgs.Empty));
+                    Tela.Processa();
+                    Assert.Equal("Modificação realizada com sucesso!", Tela.UltimaMensagem());
+
+                    DataTable salvos = sql.RetornaDataSet("SELECT t.titulo, t.vencimento, cx.vencimento AS vencimento_caixa FROM titulos t " +
+                        "JOIN caixa_movimento cx ON cx.titulo = t.titulo WHERE t.record_id IN (3, 101, 102) ORDER BY t.titulo").Tables[0];
+                    var vencimentos = salvos.Rows.Cast<DataRow>().ToDictionary(r => (int)r["titulo"], r => (DateTime)r["vencimento"]);
+                    Assert.Equal(novo, vencimentos[5002]);
+                    Assert.Equal(novo, vencimentos[5102]);
+                    Assert.Equal(DateTime.Today.AddDays(-5), vencimentos[5101]);
+                    Assert.All(salvos.Rows.Cast<DataRow>(), r => Assert.Equal(r["vencimento"], r["vencimento_caixa"]));
+                }
+                finally
+                {
+                    Tela.Executa(() => { if (!tela.IsDisposed) tela.Close(); });
+                }
+            }
+        }
+
+        [Fact]
+        public void Fi_23_00_passa_os_registros_de_um_titular_para_outro()
+        {
+            // CLIENTE BETA (diversos 3) goes over to CLIENTE ALFA (diversos 2).
+            using (new Retrato(new string[0], "corrente WHERE diversos_id = 3", "caixa_movimento WHERE diversos_id = 3", "pedido WHERE cliente_id = 3",
+                "sispag WHERE cliente_id = 3", "nota WHERE cliente_id = 3", "nota_item WHERE cliente_id = 3", "atividade_economica WHERE cliente_id = 3"))
+            {
+                long correnteBeta = sql.RetornaScalar("SELECT count(*) FROM corrente WHERE diversos_id = 3");
+                Tela.LimpaMensagens();
+                var tela = (financeiro.Fi_23_00)Tela.Executa(() => Principal.Abre().AbrirPrograma("Fi_23_00"));
+                Tela.Processa();
+                var escolhas = new System.Collections.Generic.Queue<string>(new[] { "123.456.789-09", "22.333.444/0001-05" });
+                Tela.AoAbrir = f =>
+                {
+                    var busca = f as padrao.Ge_63_00;
+                    if (busca == null || escolhas.Count == 0) return;
+                    busca.txtPesquisa.Text = escolhas.Dequeue();
+                    busca.btnPesquisar_Click(busca, EventArgs.Empty);
+                    busca.Selecionar();
+                };
+                try
+                {
+                    Tela.Executa(() =>
+                    {
+                        Tela.Chama(tela, "btnModificarCliente_Click", tela, EventArgs.Empty);
+                        // Behind the support password: the panel it hides once the password is right.
+                        Tela.Campo<Panel>(tela, "pnSenha").Visible = false;
+                        Tela.Chama(tela, "botaoGrad22_Click", tela, EventArgs.Empty);
+                        Tela.Chama(tela, "botaoGrad21_Click", tela, EventArgs.Empty);
+                    });
+                    Tela.Processa();
+                    Assert.Equal("CLIENTE BETA", Tela.Campo<TextBox>(tela, "txtNomeOriginal").Text);
+                    Assert.Equal("CLIENTE ALFA LTDA", Tela.Campo<TextBox>(tela, "txtRazaoNova").Text);
+
+                    Tela.Executa(() => Tela.Chama(tela, "btnModificarTitulos_Click", tela, EventArgs.Empty));
+                    Tela.Processa();
+                    Assert.EndsWith(" alterados com sucesso!", Tela.UltimaMensagem());
+                    Assert.Equal(0L, sql.RetornaScalar("SELECT count(*) FROM corrente WHERE diversos_id = 3") +
+                        sql.RetornaScalar("SELECT count(*) FROM caixa_movimento WHERE diversos_id = 3") +
+                        sql.RetornaScalar("SELECT count(*) FROM pedido WHERE cliente_id = 3") +
+                        sql.RetornaScalar("SELECT count(*) FROM sispag WHERE cliente_id = 3"));
+                    Assert.Equal(correnteBeta, sql.RetornaScalar("SELECT count(*) FROM corrente WHERE diversos_id = 2 AND nome_conta = 'CLIENTE ALFA LTDA' AND numero IN (5, 101, 104, 105, 106)"));
+                }
+                finally
+                {
+                    Tela.AoAbrir = null;
+                    Tela.Executa(() => { if (!tela.IsDisposed) tela.Close(); });
+                }
+            }
+        }
+    }
+}
