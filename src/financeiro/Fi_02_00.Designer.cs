@@ -181,7 +181,7 @@ namespace financeiro
             this.groupBoxCustom2.Controls.Add(this.radioReceber);
             this.groupBoxCustom2.Controls.Add(this.radioPagar);
             this.groupBoxCustom2.Location = new System.Drawing.Point(8, 42);
-            this.groupBoxCustom2.Size = new System.Drawing.Size(190, 52);
+            this.groupBoxCustom2.Size = new System.Drawing.Size(160, 52);
             this.groupBoxCustom2.GroupTitle = "TÍTULOS A";
             this.groupBoxCustom2.BackgroundColor = System.Drawing.Color.White;
             this.groupBoxCustom2.BackgroundGradientColor = System.Drawing.Color.White;
@@ -194,16 +194,16 @@ namespace financeiro
             // 
             // radioReceber
             // 
-            this.radioReceber.AutoSize = true;
             this.radioReceber.Checked = true;
-            this.radioReceber.Location = new System.Drawing.Point(10, 22);
+            this.radioReceber.Location = new System.Drawing.Point(8, 22);
+            this.radioReceber.Size = new System.Drawing.Size(80, 20);
             this.radioReceber.Text = "RECEBER";
             this.radioReceber.Name = "radioReceber";
             // 
             // radioPagar
             // 
-            this.radioPagar.AutoSize = true;
-            this.radioPagar.Location = new System.Drawing.Point(100, 22);
+            this.radioPagar.Location = new System.Drawing.Point(90, 22);
+            this.radioPagar.Size = new System.Drawing.Size(66, 20);
             this.radioPagar.Text = "PAGAR";
             this.radioPagar.Name = "radioPagar";
             // 
@@ -213,8 +213,8 @@ namespace financeiro
             this.groupBoxCustom3.Controls.Add(this.panel5);
             this.groupBoxCustom3.Controls.Add(this.radioVencimento);
             this.groupBoxCustom3.Controls.Add(this.radioEmissao);
-            this.groupBoxCustom3.Location = new System.Drawing.Point(204, 42);
-            this.groupBoxCustom3.Size = new System.Drawing.Size(400, 52);
+            this.groupBoxCustom3.Location = new System.Drawing.Point(172, 42);
+            this.groupBoxCustom3.Size = new System.Drawing.Size(362, 52);
             this.groupBoxCustom3.GroupTitle = "PERÍODO";
             this.groupBoxCustom3.BackgroundColor = System.Drawing.Color.White;
             this.groupBoxCustom3.BackgroundGradientColor = System.Drawing.Color.White;
@@ -288,8 +288,8 @@ namespace financeiro
             // 
             this.groupBoxCustom1.Controls.Add(this.rb_todos_titular);
             this.groupBoxCustom1.Controls.Add(this.rb_titular);
-            this.groupBoxCustom1.Location = new System.Drawing.Point(610, 42);
-            this.groupBoxCustom1.Size = new System.Drawing.Size(110, 52);
+            this.groupBoxCustom1.Location = new System.Drawing.Point(540, 42);
+            this.groupBoxCustom1.Size = new System.Drawing.Size(90, 52);
             this.groupBoxCustom1.GroupTitle = "TITULAR";
             this.groupBoxCustom1.BackgroundColor = System.Drawing.Color.White;
             this.groupBoxCustom1.BackgroundGradientColor = System.Drawing.Color.White;
@@ -324,8 +324,8 @@ namespace financeiro
             this.group_titular.Controls.Add(this.lblDescricao);
             this.group_titular.Controls.Add(this.cb_clientes);
             this.group_titular.Enabled = false;
-            this.group_titular.Location = new System.Drawing.Point(726, 42);
-            this.group_titular.Size = new System.Drawing.Size(430, 52);
+            this.group_titular.Location = new System.Drawing.Point(8, 98);
+            this.group_titular.Size = new System.Drawing.Size(460, 52);
             this.group_titular.GroupTitle = "DADOS DO TITULAR";
             this.group_titular.BackgroundColor = System.Drawing.Color.White;
             this.group_titular.BackgroundGradientColor = System.Drawing.Color.White;
@@ -353,19 +353,19 @@ namespace financeiro
             // lblDescricao
             // 
             this.lblDescricao.AutoSize = true;
-            this.lblDescricao.Location = new System.Drawing.Point(188, 22);
+            this.lblDescricao.Location = new System.Drawing.Point(190, 22);
             this.lblDescricao.Text = "Nome";
             this.lblDescricao.Name = "lblDescricao";
             // 
             // cb_clientes
             // 
             this.cb_clientes.Location = new System.Drawing.Point(226, 18);
-            this.cb_clientes.Size = new System.Drawing.Size(196, 21);
+            this.cb_clientes.Size = new System.Drawing.Size(226, 21);
             this.cb_clientes.Name = "cb_clientes";
             // 
             // btnPesquisa
             // 
-            this.btnPesquisa.Location = new System.Drawing.Point(8, 100);
+            this.btnPesquisa.Location = new System.Drawing.Point(8, 156);
             this.btnPesquisa.Size = new System.Drawing.Size(100, 28);
             this.btnPesquisa.Text = "Pesquisar";
             this.btnPesquisa.Name = "btnPesquisa";
@@ -373,7 +373,7 @@ namespace financeiro
             // 
             // btn_filtros
             // 
-            this.btn_filtros.Location = new System.Drawing.Point(112, 100);
+            this.btn_filtros.Location = new System.Drawing.Point(112, 156);
             this.btn_filtros.Size = new System.Drawing.Size(90, 28);
             this.btn_filtros.Text = "Filtros";
             this.btn_filtros.Name = "btn_filtros";
@@ -381,7 +381,7 @@ namespace financeiro
             // 
             // btn_ordem
             // 
-            this.btn_ordem.Location = new System.Drawing.Point(206, 100);
+            this.btn_ordem.Location = new System.Drawing.Point(206, 156);
             this.btn_ordem.Size = new System.Drawing.Size(90, 28);
             this.btn_ordem.Text = "Ordem";
             this.btn_ordem.Name = "btn_ordem";
@@ -389,7 +389,7 @@ namespace financeiro
             // 
             // btn_baixar
             // 
-            this.btn_baixar.Location = new System.Drawing.Point(300, 100);
+            this.btn_baixar.Location = new System.Drawing.Point(300, 156);
             this.btn_baixar.Size = new System.Drawing.Size(100, 28);
             this.btn_baixar.Text = "Baixar";
             this.btn_baixar.Name = "btn_baixar";
@@ -398,27 +398,27 @@ namespace financeiro
             // btn_config
             // 
             this.btn_config.Visible = false;
-            this.btn_config.Location = new System.Drawing.Point(404, 100);
+            this.btn_config.Location = new System.Drawing.Point(404, 156);
             this.btn_config.Size = new System.Drawing.Size(28, 28);
             this.btn_config.Name = "btn_config";
             // 
             // botaoGrad21
             // 
             this.botaoGrad21.Visible = false;
-            this.botaoGrad21.Location = new System.Drawing.Point(436, 100);
+            this.botaoGrad21.Location = new System.Drawing.Point(436, 156);
             this.botaoGrad21.Size = new System.Drawing.Size(28, 28);
             this.botaoGrad21.Name = "botaoGrad21";
             // 
             // pic_info
             // 
-            this.pic_info.Location = new System.Drawing.Point(404, 102);
+            this.pic_info.Location = new System.Drawing.Point(404, 158);
             this.pic_info.Size = new System.Drawing.Size(24, 24);
             this.pic_info.Name = "pic_info";
             // 
             // ck_selecionar_todos
             // 
             this.ck_selecionar_todos.AutoSize = true;
-            this.ck_selecionar_todos.Location = new System.Drawing.Point(440, 106);
+            this.ck_selecionar_todos.Location = new System.Drawing.Point(440, 162);
             this.ck_selecionar_todos.Text = "Selecionar todos";
             this.ck_selecionar_todos.Name = "ck_selecionar_todos";
             this.ck_selecionar_todos.Click += new System.EventHandler(this.ck_selecionar_todos_Click);
@@ -426,13 +426,13 @@ namespace financeiro
             // label17
             // 
             this.label17.AutoSize = true;
-            this.label17.Location = new System.Drawing.Point(570, 107);
+            this.label17.Location = new System.Drawing.Point(480, 104);
             this.label17.Text = "Titular na grade";
             this.label17.Name = "label17";
             // 
             // cb_titulares
             // 
-            this.cb_titulares.Location = new System.Drawing.Point(660, 104);
+            this.cb_titulares.Location = new System.Drawing.Point(480, 122);
             this.cb_titulares.Size = new System.Drawing.Size(250, 21);
             this.cb_titulares.Name = "cb_titulares";
             // 
@@ -440,14 +440,14 @@ namespace financeiro
             // 
             this.lbl_encontrados.AutoSize = true;
             this.lbl_encontrados.Font = new System.Drawing.Font("Microsoft Sans Serif", 8.25F, System.Drawing.FontStyle.Bold);
-            this.lbl_encontrados.Location = new System.Drawing.Point(920, 107);
+            this.lbl_encontrados.Location = new System.Drawing.Point(580, 162);
             this.lbl_encontrados.Text = "0 títulos";
             this.lbl_encontrados.Name = "lbl_encontrados";
             // 
             // lbl_filtro
             // 
             this.lbl_filtro.AutoSize = true;
-            this.lbl_filtro.Location = new System.Drawing.Point(8, 132);
+            this.lbl_filtro.Location = new System.Drawing.Point(8, 188);
             this.lbl_filtro.Text = "";
             this.lbl_filtro.Name = "lbl_filtro";
             // 
@@ -476,7 +476,7 @@ namespace financeiro
             this.group_filtros.Controls.Add(this.label22);
             this.group_filtros.Controls.Add(this.label12);
             this.group_filtros.Visible = false;
-            this.group_filtros.Location = new System.Drawing.Point(112, 128);
+            this.group_filtros.Location = new System.Drawing.Point(112, 186);
             this.group_filtros.Size = new System.Drawing.Size(420, 200);
             this.group_filtros.GroupTitle = "FILTROS";
             this.group_filtros.BackgroundColor = System.Drawing.Color.White;
@@ -667,7 +667,7 @@ namespace financeiro
             this.panel_ordem.Controls.Add(this.pictureBox1);
             this.panel_ordem.Controls.Add(this.btnFiltrar);
             this.panel_ordem.Visible = false;
-            this.panel_ordem.Location = new System.Drawing.Point(206, 128);
+            this.panel_ordem.Location = new System.Drawing.Point(206, 186);
             this.panel_ordem.Size = new System.Drawing.Size(300, 100);
             this.panel_ordem.Name = "panel_ordem";
             // 
@@ -756,7 +756,7 @@ namespace financeiro
             // label15
             // 
             this.label15.AutoSize = true;
-            this.label15.Location = new System.Drawing.Point(140, 10);
+            this.label15.Location = new System.Drawing.Point(120, 10);
             this.label15.Text = "Total selecionado:";
             this.label15.Name = "label15";
             // 
@@ -764,29 +764,29 @@ namespace financeiro
             // 
             this.lblTotSel.AutoSize = true;
             this.lblTotSel.Font = new System.Drawing.Font("Microsoft Sans Serif", 8.25F, System.Drawing.FontStyle.Bold);
-            this.lblTotSel.Location = new System.Drawing.Point(240, 10);
+            this.lblTotSel.Location = new System.Drawing.Point(225, 10);
             this.lblTotSel.Text = "0,00";
             this.lblTotSel.Name = "lblTotSel";
             // 
             // label13
             // 
             this.label13.AutoSize = true;
-            this.label13.Location = new System.Drawing.Point(340, 10);
-            this.label13.Text = "Total a baixar:";
+            this.label13.Location = new System.Drawing.Point(310, 10);
+            this.label13.Text = "Total editado:";
             this.label13.Name = "label13";
             // 
             // lbl_editado
             // 
             this.lbl_editado.AutoSize = true;
             this.lbl_editado.Font = new System.Drawing.Font("Microsoft Sans Serif", 8.25F, System.Drawing.FontStyle.Bold);
-            this.lbl_editado.Location = new System.Drawing.Point(430, 10);
+            this.lbl_editado.Location = new System.Drawing.Point(395, 10);
             this.lbl_editado.Text = "0,00";
             this.lbl_editado.Name = "lbl_editado";
             // 
             // label16
             // 
             this.label16.AutoSize = true;
-            this.label16.Location = new System.Drawing.Point(530, 10);
+            this.label16.Location = new System.Drawing.Point(480, 10);
             this.label16.Text = "Saldo total:";
             this.label16.Name = "label16";
             // 
@@ -794,7 +794,7 @@ namespace financeiro
             // 
             this.lblTotal.AutoSize = true;
             this.lblTotal.Font = new System.Drawing.Font("Microsoft Sans Serif", 8.25F, System.Drawing.FontStyle.Bold);
-            this.lblTotal.Location = new System.Drawing.Point(600, 10);
+            this.lblTotal.Location = new System.Drawing.Point(550, 10);
             this.lblTotal.Text = "0,00";
             this.lblTotal.Name = "lblTotal";
             // 
@@ -802,8 +802,8 @@ namespace financeiro
             // 
             this.painel_com_bordas1.Controls.Add(this.pictureBox2);
             this.painel_com_bordas1.Controls.Add(this.label21);
-            this.painel_com_bordas1.Location = new System.Drawing.Point(700, 4);
-            this.painel_com_bordas1.Size = new System.Drawing.Size(140, 26);
+            this.painel_com_bordas1.Location = new System.Drawing.Point(630, 4);
+            this.painel_com_bordas1.Size = new System.Drawing.Size(150, 26);
             this.painel_com_bordas1.Name = "painel_com_bordas1";
             // 
             // pictureBox2
@@ -823,8 +823,8 @@ namespace financeiro
             // 
             this.painel_com_bordas2.Controls.Add(this.pictureBox3);
             this.painel_com_bordas2.Controls.Add(this.label18);
-            this.painel_com_bordas2.Location = new System.Drawing.Point(846, 4);
-            this.painel_com_bordas2.Size = new System.Drawing.Size(140, 26);
+            this.painel_com_bordas2.Location = new System.Drawing.Point(785, 4);
+            this.painel_com_bordas2.Size = new System.Drawing.Size(150, 26);
             this.painel_com_bordas2.Name = "painel_com_bordas2";
             // 
             // pictureBox3
@@ -935,8 +935,8 @@ namespace financeiro
             // 
             // grid_titulos
             // 
-            this.grid_titulos.Location = new System.Drawing.Point(8, 150);
-            this.grid_titulos.Size = new System.Drawing.Size(1140, 420);
+            this.grid_titulos.Location = new System.Drawing.Point(8, 206);
+            this.grid_titulos.Size = new System.Drawing.Size(944, 350);
             this.grid_titulos.Name = "grid_titulos";
             // 
             // grid_titulos
@@ -971,7 +971,7 @@ namespace financeiro
             this.complemento});
             this.grid_titulos.DataSource = this.titulos_gridBindingSource;
             this.grid_titulos.RowHeadersWidth = 25;
-            this.grid_titulos.CellContentClick += new System.Windows.Forms.DataGridViewCellEventHandler(this.grid_titulos_CellContentClick);
+            this.grid_titulos.CellValueChanged += new System.Windows.Forms.DataGridViewCellEventHandler(this.grid_titulos_CellValueChanged);
             this.grid_titulos.CurrentCellDirtyStateChanged += new System.EventHandler(this.grid_titulos_CurrentCellDirtyStateChanged);
             this.grid_titulos.CellFormatting += new System.Windows.Forms.DataGridViewCellFormattingEventHandler(this.grid_titulos_CellFormatting);
             this.grid_tipo_pagto.AllowUserToAddRows = false;
@@ -1252,7 +1252,7 @@ namespace financeiro
             // 
             // Fi_02_00
             // 
-            this.ClientSize = new System.Drawing.Size(1160, 620);
+            this.ClientSize = new System.Drawing.Size(960, 600);
             this.Controls.Add(this.groupBoxCustom2);
             this.Controls.Add(this.groupBoxCustom3);
             this.Controls.Add(this.groupBoxCustom1);

@@ -112,6 +112,9 @@ namespace financeiro
             dt_titulos.Clear();
             dt_titulos.Merge(dt, false, MissingSchemaAction.Add);
             dt_titulos.AcceptChanges();
+            // The grid's columns find their fields only in a table that has them: bound again once the first search gave the columns.
+            grid_titulos.DataSource = null;
+            grid_titulos.DataSource = titulos_gridBindingSource;
             lbl_filtro.Text = str_filtro_label;
             group_filtros.Visible = false;
 
@@ -195,10 +198,9 @@ namespace financeiro
         }
 
         /// <summary>Ticking the Bx column selects the title for the settlement and updates the totals.</summary>
-        private void grid_titulos_CellContentClick(object sender, DataGridViewCellEventArgs e)
+        private void grid_titulos_CellValueChanged(object sender, DataGridViewCellEventArgs e)
         {
             if (e.RowIndex < 0 || e.ColumnIndex != selecionado.Index) return;
-            grid_titulos.EndEdit();
             titulos_gridBindingSource.EndEdit();
             somar();
         }

@@ -78,7 +78,6 @@ namespace financeiro
             lbl_modo.Text = baixas ? "ESTORNO DE BAIXAS" : "ESTORNO DE TÍTULOS";
             rb_data_baixa.Enabled = baixas;
             if (!baixas && rb_data_baixa.Checked) rb_data_lanc.Checked = true;
-            nome_conta.Visible = !baixas;
             data_baixa.Visible = valor_baixado.Visible = juro_demonstrativo.Visible = desconto_demonstrativo.Visible =
                 total.Visible = forma_pagto.Visible = conta_baixa.Visible = baixas;
             btn_estornar.Enabled = true;
