@@ -131,5 +131,75 @@ namespace Screens.Tests
                 }
             }
         }
+            [Fact]
+        public void Fi_23_00_estorna_o_titulo_pelo_Fi_04_00_e_o_relanca_no_Fi_03_01()
+        {
+            // CLIENTE ALFA's 5103 (record 103, posting 108, 200,00 against sales): reversed whole, then entered again.
+            using (new Retrato(new[] { "corrente", "contrapartida", "titulos", "caixa_movimento", "logs" }, "titulos WHERE record_id = 103",
+                "corrente WHERE nrocomum = 108", "caixa_movimento WHERE titulo = 5103", "empresa_parametro WHERE item = 19"))
+            {
+                long ultimoTitulo = sql.RetornaScalar("SELECT MAX(titulo) FROM titulos");
+                bool lancado = false;
+                Tela.LimpaMensagens();
+                var tela = (financeiro.Fi_23_00)Tela.Executa(() => Principal.Abre().AbrirPrograma("Fi_23_00"));
+                Tela.Processa();
+                Tela.AoAbrir = f =>
+                {
+                    var busca = f as padrao.Ge_63_00;
+                    if (busca != null)
+                    {
+                        busca.txtPesquisa.Text = "22.333.444/0001-05";
+                        busca.btnPesquisar_Click(busca, EventArgs.Empty);
+                        busca.Selecionar();
+                    }
+                    var lancamento = f as financeiro.Fi_03_01;
+                    if (lancamento == null || lancado) return;
+                    lancado = true;
+                    lancamento.comboContaFinanceira.SelectedValue = 1101;
+                    // Salvar is clicked once the dialog's own loop runs again (the helper closes it when this returns).
+                    FormClosingEventHandler adia = null;
+                    adia = (s, e) =>
+                    {
+                        lancamento.FormClosing -= adia;
+                        e.Cancel = true;
+                        lancamento.BeginInvoke((MethodInvoker)(() => Tela.Chama(lancamento, "btnSalvar_Click", lancamento, EventArgs.Empty)));
+                    };
+                    lancamento.FormClosing += adia;
+                };
+                try
+                {
+                    var grade = Tela.Campo<DataGridView>(tela, "grid31");
+                    Tela.Executa(() =>
+                    {
+                        Tela.Chama(tela, "btnPesquisaCliente_Click", tela, EventArgs.Empty);
+                        tela.dataInicio.Value = DateTime.Today.AddDays(-30);
+                        tela.dateFinal.Value = DateTime.Today.AddDays(60);
+                        tela.btnPesquisar_Click(tela, EventArgs.Empty);
+                    });
+                    Tela.Processa();
+                    int linha = Tela.Executa(() => grade.Rows.Cast<DataGridViewRow>().First(r => Convert.ToInt32(r.Cells["tituloGrid1"].Value) == 5103).Index);
+                    Tela.Executa(() =>
+                    {
+                        grade.CurrentCell = grade.Rows[linha].Cells[2];
+                        Tela.Chama(tela, "grid31_CellContentClick", grade, new DataGridViewCellEventArgs(2, linha));
+                    });
+                    Tela.Processa(20);
+
+                    Assert.False((bool)sql.RetornaDataSet("SELECT situacao FROM titulos WHERE record_id = 103").Tables[0].Rows[0][0]);
+                    Assert.Equal(0L, sql.RetornaScalar("SELECT count(*) FROM corrente WHERE nrocomum = 108 AND (situacao OR valor <> 0)"));
+                    Assert.Contains("Título nº " + (ultimoTitulo + 1) + " lançado com sucesso!", Tela.Mensagens);
+                    DataRow novo = sql.RetornaDataSet("SELECT t.valor, t.saldo, t.posicao, c.diversos_id, c.auxiliar_conta FROM titulos t " +
+                        "JOIN corrente c ON c.numero = t.origem WHERE t.titulo = " + (ultimoTitulo + 1)).Tables[0].Rows[0];
+                    Assert.Equal(new object[] { 200.0, 200.0, true, 2, 1101 }, novo.ItemArray);
+                    Assert.Equal(-200m, Convert.ToDecimal(sql.RetornaDataSet("SELECT SUM(c.valor) FROM corrente c JOIN titulos t ON t.nrocomum = c.nrocomum " +
+                        "WHERE t.titulo = " + (ultimoTitulo + 1) + " AND c.contra AND c.auxiliar_conta = 3101").Tables[0].Rows[0][0]));
+                }
+                finally
+                {
+                    Tela.AoAbrir = null;
+                    Tela.Executa(() => { if (!tela.IsDisposed) tela.Close(); });
+                }
+            }
+        }
     }
 }
