@@ -107,5 +107,50 @@ namespace Screens.Tests
                 }
             }
         }
+            [Fact]
+        public void Fi_02_20_recusa_baixa_sem_conta_ou_acima_do_saldo()
+        {
+            using (new Retrato(Novas, "titulos WHERE record_id = 3", "empresa_parametro WHERE item = 19"))
+            {
+                Tela.LimpaMensagens();
+                var tela = (financeiro.Fi_02_00)Tela.Executa(() => Principal.Abre().AbrirPrograma("Fi_02_00"));
+                Tela.Processa();
+                financeiro.Fi_02_20 caixa = null;
+                try
+                {
+                    caixa = Tela.Executa(() =>
+                    {
+                        tela.rbNumeroTitulo.Checked = true;
+                        tela.txtNumeroTitulo.Text = "5002";
+                        tela.btnPesquisa_Click(tela, EventArgs.Empty);
+                        // The titles as btn_para_caixa_Click hands them over.
+                        DataTable ticados = tela.dt_titulos.Copy();
+                        var f = new financeiro.Fi_02_20(ticados, false);
+                        f.Show();
+                        return f;
+                    });
+                    Tela.Processa();
+                    Tela.Executa(() => caixa.btn_baixar_Click(caixa, EventArgs.Empty));
+                    Tela.Processa();
+                    Assert.Equal("Escolha a conta da baixa!", Tela.UltimaMensagem());
+
+                    Tela.Executa(() =>
+                    {
+                        caixa.combo_conta.SelectedValue = 1001;
+                        caixa.combo_forma_pagto.SelectedValue = 1;
+                        caixa.dt_titulos.Rows[0]["valor"] = 900.0;
+                        caixa.btn_baixar_Click(caixa, EventArgs.Empty);
+                    });
+                    Tela.Processa();
+                    Assert.Equal("O valor a baixar do título 5002 é maior que o seu saldo de 850,00!", Tela.UltimaMensagem());
+                    Assert.Equal(850m, Convert.ToDecimal(sql.RetornaDataSet("SELECT saldo FROM titulos WHERE record_id = 3").Tables[0].Rows[0][0]));
+                    Assert.False(caixa.baixado);
+                }
+                finally
+                {
+                    Tela.Executa(() => { if (caixa != null && !caixa.IsDisposed) caixa.Close(); if (!tela.IsDisposed) tela.Close(); });
+                }
+            }
+        }
     }
 }
