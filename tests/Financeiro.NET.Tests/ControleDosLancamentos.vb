@@ -59,6 +59,8 @@ Public Class ControleDosLancamentos
                                 If TypeOf c Is ComboBox Then
                                     Dim cmb As ComboBox = CType(c, ComboBox)
                                     cmb.SelectedIndex = cmb.Items.Cast(Of Object)().ToList().FindIndex(Function(i) i.ToString.StartsWith(valor))
+                                ElseIf TypeOf c Is CheckBox Then
+                                    CType(c, CheckBox).Checked = (valor = "S")
                                 ElseIf TypeOf c Is DateTimePicker Then
                                     CType(c, DateTimePicker).Value = CDate(valor)
                                 Else

@@ -2,13 +2,6 @@
 ' declared only so the program builds and the caller opens a window; later work writes each one.
 Namespace Financeiro.NET
 
-    Public Class frmCadastroHistorico
-        Inherits Form
-        Public Sub New()
-            Me.Text = "Histórico"
-        End Sub
-    End Class
-
     Public Class frmCadastroContrato
         Inherits Form
         Public Sub New()

@@ -1,0 +1,99 @@
+' The Cadastros registers and Ferramentas > Configurações, each opened from frmPrincipal's menu and
+' driven through its own controls: an empty required field is refused, two records are added, one
+' is found again and changed, one is deleted, and what was saved is what the rest of the program
+' reads (the lançamento and payment lookups, the login, the menu permissions, GetConfig).
+Imports Modulos
+
+<Collection("Programa")>
+Public Class CadastrosTests
+
+    Private Shared Function Valor(sql As String, ParamArray args() As Object) As String
+        Assert.True(classMySQL.Conectar("127.0.0.1", 3307, "financeiro", "financeiro", "financeiro"))
+        Try
+            Dim rs As New ADODB.Recordset
+            Assert.True(classMySQL.ConsultarParametros(sql, rs, args))
+            If rs.RecordCount = 0 Then Return ""
+            Return Convert.ToString(rs.Fields(0).Value, Globalization.CultureInfo.InvariantCulture)
+        Finally
+            classMySQL.Desconectar()
+        End Try
+    End Function
+
+    Private Shared Function Marca() As String
+        Return CStr(DateTime.Now.Ticks Mod 100000000)
+    End Function
+
+    ''' <summary>Logs in and opens the screen of the given menu item.</summary>
+    Private Shared Function Abrir(programa As ProgramaDeTeste, menu As String, form As String, Optional usuario As String = "admin", Optional senha As String = "admin") As ControleDosLancamentos
+        programa.EntrarEEsperar(usuario, senha)
+        Dim l = programa.Criar(Of ControleDosLancamentos)()
+        l.AbrirMenu(menu)
+        ProgramaDeTeste.Esperar(Function() l.Aberta(form), form & " não abriu")
+        Return l
+    End Function
+
+    ''' <summary>Clicks and waits for the message box the click gives; returns its caption.</summary>
+    Private Shared Function ClicarEResponder(l As ControleDosLancamentos, form As String, botao As String) As String
+        Dim antes As Integer = l.Mensagens().Length
+        l.Clicar(form, botao)
+        ProgramaDeTeste.Esperar(Function()
+                                    l.Responder()
+                                    Return l.Mensagens().Length > antes
+                                End Function, botao & " não mostrou mensagem")
+        Threading.Thread.Sleep(300)
+        l.Responder()
+        Return l.Mensagens()(antes)
+    End Function
+
+    ''' <summary>Novo, the given fields (name, value pairs), Salvar; returns the new record's code.</summary>
+    Private Shared Function Cadastrar(l As ControleDosLancamentos, form As String, ParamArray campos() As String) As String
+        l.Clicar(form, "btNovo") : l.Sincronizar(form)
+        For i As Integer = 0 To campos.Length - 1 Step 2
+            l.Definir(form, campos(i), campos(i + 1))
+        Next
+        Assert.Equal("Salvo.", ClicarEResponder(l, form, "btSalvar"))
+        Dim codigo As String = l.Texto(form, "txtCodigo")
+        Assert.NotEqual("", codigo)
+        Return codigo
+    End Function
+
+    ''' <summary>Finds the record by its code (as the search window calls back) and deletes it.</summary>
+    Private Shared Sub Excluir(l As ControleDosLancamentos, form As String, codigo As String, contagem As String)
+        l.Chamar(form, "Localizar", CDbl(codigo)) : l.Sincronizar(form)
+        Assert.Equal("Atenção", ClicarEResponder(l, form, "btExcluir"))
+        ProgramaDeTeste.Esperar(Function()
+                                    l.Responder()
+                                    Return Valor(contagem, CInt(codigo)) = "0"
+                                End Function, form & ": o registro não foi excluído")
+    End Sub
+
+    Private Shared Function Rastreamentos() As Integer
+        Return CInt(Valor("select count(*) from rastreamento"))
+    End Function
+
+    <Fact>
+    Public Sub HistoricoCadastradoEAchadoPeloLancamentoAPagar()
+        Dim m As String = Marca()
+        Dim form As String = "frmCadastroHistorico"
+        Using programa As New ProgramaDeTeste()
+            Dim l = Abrir(programa, "HistóricoToolStripMenuItem", form)
+            Dim rastros As Integer = Rastreamentos()
+            Assert.Equal("Informação requerida", ClicarEResponder(l, form, "btSalvar"))
+            Dim id1 As String = Cadastrar(l, form, "txtDescricao", "HIST A " & m)
+            Dim id2 As String = Cadastrar(l, form, "txtDescricao", "HIST B " & m)
+            l.Chamar(form, "Localizar", CDbl(id1)) : l.Sincronizar(form)
+            Assert.Equal("HIST A " & m, l.Texto(form, "txtDescricao"))
+            l.Definir(form, "txtDescricao", "HIST C " & m)
+            Assert.Equal("Salvo.", ClicarEResponder(l, form, "btSalvar"))
+            Assert.Equal("HIST C " & m, Valor("select descricao from contabil.historico_padrao where id = ?", CInt(id1)))
+            Excluir(l, form, id2, "select count(*) from contabil.historico_padrao where id = ?")
+            Assert.Equal(rastros + 4, Rastreamentos())
+
+            l.AbrirMenu("menuMovimentacaoContasPagarLancamento")
+            ProgramaDeTeste.Esperar(Function() l.Carregada("frmLanctoPagar"), "frmLanctoPagar não abriu")
+            l.Chamar("frmLanctoPagar", "LocalizarHistorico", CDbl(id1)) : l.Sincronizar("frmLanctoPagar")
+            Assert.StartsWith("HIST C " & m, l.Texto("frmLanctoPagar", "txtDescricaoHistorico"))
+        End Using
+    End Sub
+
+End Class
