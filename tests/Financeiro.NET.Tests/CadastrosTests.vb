@@ -89,10 +89,62 @@ Public Class CadastrosTests
             Excluir(l, form, id2, "select count(*) from contabil.historico_padrao where id = ?")
             Assert.Equal(rastros + 4, Rastreamentos())
 
-            l.AbrirMenu("menuMovimentacaoContasPagarLancamento")
-            ProgramaDeTeste.Esperar(Function() l.Carregada("frmLanctoPagar"), "frmLanctoPagar não abriu")
-            l.Chamar("frmLanctoPagar", "LocalizarHistorico", CDbl(id1)) : l.Sincronizar("frmLanctoPagar")
+            LocalizarNoLancamentoAPagar(l, "LocalizarHistorico", id1)
             Assert.StartsWith("HIST C " & m, l.Texto("frmLanctoPagar", "txtDescricaoHistorico"))
+        End Using
+    End Sub
+
+    ''' <summary>Opens LP from the menu and calls one of its lookups as its search window does.</summary>
+    Private Shared Sub LocalizarNoLancamentoAPagar(l As ControleDosLancamentos, metodo As String, id As String)
+        l.AbrirMenu("menuMovimentacaoContasPagarLancamento")
+        ProgramaDeTeste.Esperar(Function() l.Carregada("frmLanctoPagar"), "frmLanctoPagar não abriu")
+        l.Chamar("frmLanctoPagar", metodo, CDbl(id)) : l.Sincronizar("frmLanctoPagar")
+    End Sub
+
+    <Fact>
+    Public Sub ContratoCadastradoEAchadoPeloLancamentoAPagar()
+        Dim m As String = Marca()
+        Dim form As String = "frmCadastroContrato"
+        Using programa As New ProgramaDeTeste()
+            Dim l = Abrir(programa, "ContratoToolStripMenuItem", form)
+            Dim rastros As Integer = Rastreamentos()
+            l.Definir(form, "txtContrato", "CT-" & m)
+            Assert.Equal("Informação requerida", ClicarEResponder(l, form, "btSalvar"))
+            Dim id1 As String = Cadastrar(l, form, "txtContrato", "CT-" & m, "txtContratada", "CONTRATADA A")
+            Dim id2 As String = Cadastrar(l, form, "txtContrato", "CX-" & m, "txtContratada", "CONTRATADA B")
+            l.Chamar(form, "Localizar", CDbl(id1)) : l.Sincronizar(form)
+            Assert.Equal("CONTRATADA A", l.Texto(form, "txtContratada"))
+            l.Definir(form, "txtContrato", "CY-" & m)
+            Assert.Equal("Salvo.", ClicarEResponder(l, form, "btSalvar"))
+            Assert.Equal("CY-" & m & "|CONTRATADA A", Valor("select concat(contrato, '|', Contratada) from contrato where id = ?", CInt(id1)))
+            Excluir(l, form, id2, "select count(*) from contrato where id = ?")
+            Assert.Equal(rastros + 4, Rastreamentos())
+
+            LocalizarNoLancamentoAPagar(l, "LocalizarContrato", id1)
+            Assert.Equal("CY-" & m, l.Texto("frmLanctoPagar", "txtNumeroContrato"))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub TipoDeCustoCadastradoEAchadoPeloLancamentoAPagar()
+        Dim m As String = Marca()
+        Dim form As String = "frmCadastroTipoCusto"
+        Using programa As New ProgramaDeTeste()
+            Dim l = Abrir(programa, "TipoDeCustoToolStripMenuItem", form)
+            Assert.Equal("Informação requerida", ClicarEResponder(l, form, "btSalvar"))
+            Dim id1 As String = Cadastrar(l, form, "txtDescricao", "CUSTO A " & m, "cmbSinal", "-", "txtPercentual", "2,5")
+            Dim id2 As String = Cadastrar(l, form, "txtDescricao", "CUSTO B " & m)
+            Assert.Equal("-|2.5000|1", Valor("select concat(sinal, '|', percentual, '|', ativo) from tipo_custo where id = ?", CInt(id1)))
+            l.Chamar(form, "Localizar", CDbl(id1)) : l.Sincronizar(form)
+            Assert.Equal("-", l.Texto(form, "cmbSinal"))
+            l.Definir(form, "txtCodTributo", "5952")
+            Assert.Equal("Salvo.", ClicarEResponder(l, form, "btSalvar"))
+            Assert.Equal("5952|2.5000", Valor("select concat(cod_tributo, '|', percentual) from tipo_custo where id = ?", CInt(id1)))
+            Excluir(l, form, id2, "select count(*) from tipo_custo where id = ?")
+
+            LocalizarNoLancamentoAPagar(l, "LocalizarCusto", id1)
+            Assert.Equal("CUSTO A " & m, l.Texto("frmLanctoPagar", "txtDescCusto"))
+            Assert.Equal("-", l.Texto("frmLanctoPagar", "txtSomar_Subtrair"))
         End Using
     End Sub
 

@@ -2,20 +2,6 @@
 ' declared only so the program builds and the caller opens a window; later work writes each one.
 Namespace Financeiro.NET
 
-    Public Class frmCadastroContrato
-        Inherits Form
-        Public Sub New()
-            Me.Text = "Contrato"
-        End Sub
-    End Class
-
-    Public Class frmCadastroTipoCusto
-        Inherits Form
-        Public Sub New()
-            Me.Text = "Tipo de Custo"
-        End Sub
-    End Class
-
     Public Class frmCadastroAgencia
         Inherits Form
         Public Sub New()
