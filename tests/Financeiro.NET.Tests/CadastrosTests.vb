@@ -148,4 +148,36 @@ Public Class CadastrosTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub FornecedorCadastradoComContatoEAchadoPeloLancamentoAPagar()
+        Dim m As String = Marca()
+        Dim form As String = "frmCadastroFornecedor"
+        Using programa As New ProgramaDeTeste()
+            Dim l = Abrir(programa, "FornecedorToolStripMenuItem", form)
+            Assert.Equal("Informação requerida", ClicarEResponder(l, form, "btSalvar"))
+            l.Clicar(form, "btNovo") : l.Sincronizar(form)
+            l.Definir(form, "txtNome", "FORNEC A " & m)
+            l.Definir(form, "txtCnpj", "11.222.333/0001-44")
+            l.Chamar(form, "LocalizarConta", 1005) : l.Sincronizar(form)
+            l.Definir(form, "txtContatoNome", "CONTATO " & m) : l.Definir(form, "txtContatoEmail", "c@example.com")
+            l.Clicar(form, "btAdicionarContato") : l.Sincronizar(form)
+            Assert.Equal("Salvo.", ClicarEResponder(l, form, "btSalvar"))
+            Dim id1 As String = l.Texto(form, "txtCodigo")
+            Dim id2 As String = Cadastrar(l, form, "txtNome", "FORNEC B " & m)
+            Assert.Equal("2.1.1.01.0001|1|1|N", Valor("select concat(conta_ctb, '|', ativo, '|', fornecedor, '|', associado) from almox.fornecedor where id = ?", CInt(id1)))
+            Assert.Equal("CONTATO " & m & "|c@example.com", Valor("select concat(nome, '|', email) from almox.fornecedor_contato where id_fornecedor = ?", CInt(id1)))
+            l.Chamar(form, "Localizar", CDbl(id1)) : l.Sincronizar(form)
+            Assert.Equal("1", l.Texto(form, "lvContatos"))
+            l.Definir(form, "txtTelefone", "(11) 5555-6666")
+            Assert.Equal("Salvo.", ClicarEResponder(l, form, "btSalvar"))
+            Assert.Equal("(11) 5555-6666", Valor("select telefone from almox.fornecedor where id = ?", CInt(id1)))
+            Assert.Equal("1", Valor("select count(*) from almox.fornecedor_contato where id_fornecedor = ?", CInt(id1)))
+            Excluir(l, form, id2, "select count(*) from almox.fornecedor where id = ?")
+
+            LocalizarNoLancamentoAPagar(l, "LocalizarFavorecido", id1)
+            Assert.Equal("FORNEC A " & m, l.Texto("frmLanctoPagar", "txtDescricaoFornecedor"))
+            Assert.Equal("2.1.1.01.0001", l.Texto("frmLanctoPagar", "txtContaContabil"))
+        End Using
+    End Sub
+
 End Class

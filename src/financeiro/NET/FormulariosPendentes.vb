@@ -268,13 +268,6 @@ Namespace Financeiro.NET
         End Sub
     End Class
 
-    Public Class frmCadastroFornecedor
-        Inherits Form
-        Public Sub New(bancoDados As String)
-            Me.Text = "Fornecedor"
-        End Sub
-    End Class
-
     Public Class frmBaixarAdiantamento
         Inherits Form
         Public Sub New()
