@@ -47,7 +47,14 @@ Public Class CadastrosTests
 
     ''' <summary>Novo, the given fields (name, value pairs), Salvar; returns the new record's code.</summary>
     Private Shared Function Cadastrar(l As ControleDosLancamentos, form As String, ParamArray campos() As String) As String
+        Return CadastrarCom(l, form, Sub()
+                                     End Sub, campos)
+    End Function
+
+    ''' <summary>As Cadastrar, with the lookups (search call-backs) antes makes after Novo.</summary>
+    Private Shared Function CadastrarCom(l As ControleDosLancamentos, form As String, antes As Action, ParamArray campos() As String) As String
         l.Clicar(form, "btNovo") : l.Sincronizar(form)
+        antes()
         For i As Integer = 0 To campos.Length - 1 Step 2
             l.Definir(form, campos(i), campos(i + 1))
         Next
@@ -155,14 +162,11 @@ Public Class CadastrosTests
         Using programa As New ProgramaDeTeste()
             Dim l = Abrir(programa, "FornecedorToolStripMenuItem", form)
             Assert.Equal("Informação requerida", ClicarEResponder(l, form, "btSalvar"))
-            l.Clicar(form, "btNovo") : l.Sincronizar(form)
-            l.Definir(form, "txtNome", "FORNEC A " & m)
-            l.Definir(form, "txtCnpj", "11.222.333/0001-44")
-            l.Chamar(form, "LocalizarConta", 1005) : l.Sincronizar(form)
-            l.Definir(form, "txtContatoNome", "CONTATO " & m) : l.Definir(form, "txtContatoEmail", "c@example.com")
-            l.Clicar(form, "btAdicionarContato") : l.Sincronizar(form)
-            Assert.Equal("Salvo.", ClicarEResponder(l, form, "btSalvar"))
-            Dim id1 As String = l.Texto(form, "txtCodigo")
+            Dim id1 As String = CadastrarCom(l, form, Sub()
+                                                          l.Chamar(form, "LocalizarConta", 1005) : l.Sincronizar(form)
+                                                          l.Definir(form, "txtContatoNome", "CONTATO " & m) : l.Definir(form, "txtContatoEmail", "c@example.com")
+                                                          l.Clicar(form, "btAdicionarContato") : l.Sincronizar(form)
+                                                      End Sub, "txtNome", "FORNEC A " & m, "txtCnpj", "11.222.333/0001-44")
             Dim id2 As String = Cadastrar(l, form, "txtNome", "FORNEC B " & m)
             Assert.Equal("2.1.1.01.0001|1|1|N", Valor("select concat(conta_ctb, '|', ativo, '|', fornecedor, '|', associado) from almox.fornecedor where id = ?", CInt(id1)))
             Assert.Equal("CONTATO " & m & "|c@example.com", Valor("select concat(nome, '|', email) from almox.fornecedor_contato where id_fornecedor = ?", CInt(id1)))
@@ -177,6 +181,91 @@ Public Class CadastrosTests
             LocalizarNoLancamentoAPagar(l, "LocalizarFavorecido", id1)
             Assert.Equal("FORNEC A " & m, l.Texto("frmLanctoPagar", "txtDescricaoFornecedor"))
             Assert.Equal("2.1.1.01.0001", l.Texto("frmLanctoPagar", "txtContaContabil"))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AgenciaCadastradaComSeuBancoEAchadaPelaContaCorrente()
+        Dim m As String = Marca()
+        Dim form As String = "frmCadastroAgencia"
+        Using programa As New ProgramaDeTeste()
+            Dim l = Abrir(programa, "AgênciaToolStripMenuItem", form)
+            l.Definir(form, "txtAgencia", "9" & Right(m, 3))
+            Assert.Equal("Informação requerida", ClicarEResponder(l, form, "btSalvar"))
+            Dim banco As Action = Sub()
+                                      l.Chamar(form, "LocalizarBanco", 237) : l.Sincronizar(form)
+                                  End Sub
+            Dim id1 As String = CadastrarCom(l, form, banco, "txtAgencia", "9" & Right(m, 3), "txtDigito", "7", "txtDescricao", "AGENCIA A " & m)
+            Dim id2 As String = CadastrarCom(l, form, banco, "txtAgencia", "8" & Right(m, 3), "txtDescricao", "AGENCIA B " & m)
+            Assert.Equal("237|237|BANCO BRADESCO S.A.|7", Valor("select concat(id_banco, '|', numero_banco, '|', descricao_banco, '|', digito) from agencia where id = ?", CInt(id1)))
+            l.Chamar(form, "Localizar", CDbl(id1)) : l.Sincronizar(form)
+            Assert.Equal("AGENCIA A " & m, l.Texto(form, "txtDescricao"))
+            l.Definir(form, "txtDigito", "8")
+            Assert.Equal("Salvo.", ClicarEResponder(l, form, "btSalvar"))
+            Assert.Equal("8", Valor("select digito from agencia where id = ?", CInt(id1)))
+            Excluir(l, form, id2, "select count(*) from agencia where id = ?")
+
+            l.AbrirMenu("ContaCorrenteToolStripMenuItem")
+            ProgramaDeTeste.Esperar(Function() l.Aberta("frmCadastroContaCorrente"), "frmCadastroContaCorrente não abriu")
+            l.Chamar("frmCadastroContaCorrente", "LocalizarAgencia", CDbl(id1)) : l.Sincronizar("frmCadastroContaCorrente")
+            Assert.Equal("9" & Right(m, 3), l.Texto("frmCadastroContaCorrente", "txtAgencia"))
+            Assert.Equal("BANCO BRADESCO S.A.", l.Texto("frmCadastroContaCorrente", "txtDescricaoBanco"))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub BancoCadastradoPeloNumeroEAchadoPelaAgencia()
+        Dim numero As Integer = 10000 + CInt(Marca()) Mod 80000
+        Dim form As String = "frmCadastroBanco"
+        Using programa As New ProgramaDeTeste()
+            Dim l = Abrir(programa, "BancoToolStripMenuItem", form)
+            Assert.Equal("Informação requerida", ClicarEResponder(l, form, "btSalvar"))
+            Dim id1 As String = Cadastrar(l, form, "txtNumero", CStr(numero), "txtDescricao", "BANCO A")
+            Dim id2 As String = Cadastrar(l, form, "txtNumero", CStr(numero + 1), "txtDescricao", "BANCO B")
+            ' The bank's id is its number, as the payment screens look the accounts up.
+            Assert.Equal(numero, CInt(id1))
+            l.Chamar(form, "Localizar", CDbl(id1)) : l.Sincronizar(form)
+            Assert.Equal("BANCO A", l.Texto(form, "txtDescricao"))
+            l.Definir(form, "txtDescricao", "BANCO C")
+            Assert.Equal("Salvo.", ClicarEResponder(l, form, "btSalvar"))
+            Assert.Equal("BANCO C|1", Valor("select concat(descricao, '|', ativo) from banco where id = ?", numero))
+            Excluir(l, form, id2, "select count(*) from banco where id = ?")
+
+            l.AbrirMenu("AgênciaToolStripMenuItem")
+            ProgramaDeTeste.Esperar(Function() l.Aberta("frmCadastroAgencia"), "frmCadastroAgencia não abriu")
+            l.Chamar("frmCadastroAgencia", "LocalizarBanco", numero) : l.Sincronizar("frmCadastroAgencia")
+            Assert.Equal("BANCO C", l.Texto("frmCadastroAgencia", "txtDescricaoBanco"))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ContaCorrenteCadastradaEAchadaPeloPagamento()
+        Dim m As String = Marca()
+        Dim form As String = "frmCadastroContaCorrente"
+        Using programa As New ProgramaDeTeste()
+            Dim l = Abrir(programa, "ContaCorrenteToolStripMenuItem", form)
+            l.Chamar(form, "LocalizarAgencia", 2) : l.Sincronizar(form)
+            Assert.Equal("Informação requerida", ClicarEResponder(l, form, "btSalvar"))
+            Dim agenciaEConta As Action = Sub()
+                                              l.Chamar(form, "LocalizarAgencia", 2) : l.Sincronizar(form)
+                                              l.Chamar(form, "LocalizarConta", 1004) : l.Sincronizar(form)
+                                          End Sub
+            Dim id1 As String = CadastrarCom(l, form, agenciaEConta, "txtContaCorrente", "7" & Right(m, 5), "txtDigito", "1")
+            Dim id2 As String = CadastrarCom(l, form, agenciaEConta, "txtContaCorrente", "6" & Right(m, 5))
+            Assert.Equal("237|2|237|4321|4|1.1.1.02.0002|1", Valor("select concat(id_banco, '|', id_agencia, '|', numero_banco, '|', agencia, '|', id_conta_contabil, '|', conta_contabil, '|', ativo) from conta_corrente where id = ?", CInt(id1)))
+            l.Chamar(form, "Localizar", CDbl(id1)) : l.Sincronizar(form)
+            Assert.Equal("BANCO BRADESCO C/C", l.Texto(form, "txtDescricaoContaContabil"))
+            l.Definir(form, "txtDigito", "2")
+            Assert.Equal("Salvo.", ClicarEResponder(l, form, "btSalvar"))
+            Assert.Equal("2", Valor("select digito from conta_corrente where id = ?", CInt(id1)))
+            Excluir(l, form, id2, "select count(*) from conta_corrente where id = ?")
+
+            l.AbrirMenu("PagamentoToolStripMenuItem")
+            ProgramaDeTeste.Esperar(Function() l.Aberta("frmPagamento"), "frmPagamento não abriu")
+            l.Chamar("frmPagamento", "LocalizarContaCorrente", CDbl(id1)) : l.Sincronizar("frmPagamento")
+            Assert.Equal("237", l.Texto("frmPagamento", "txtCodigoBanco"))
+            Assert.Equal("7" & Right(m, 5), l.Texto("frmPagamento", "txtContaCorrente"))
+            Assert.Equal("1.1.1.02.0002", l.Texto("frmPagamento", "txtContaContabilBanco"))
         End Using
     End Sub
 

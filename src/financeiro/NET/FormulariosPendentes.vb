@@ -2,27 +2,6 @@
 ' declared only so the program builds and the caller opens a window; later work writes each one.
 Namespace Financeiro.NET
 
-    Public Class frmCadastroAgencia
-        Inherits Form
-        Public Sub New()
-            Me.Text = "Agência"
-        End Sub
-    End Class
-
-    Public Class frmCadastroBanco
-        Inherits Form
-        Public Sub New()
-            Me.Text = "Banco"
-        End Sub
-    End Class
-
-    Public Class frmCadastroContaCorrente
-        Inherits Form
-        Public Sub New()
-            Me.Text = "Conta Corrente"
-        End Sub
-    End Class
-
     Public Class frmLanctoAdiantamento
         Inherits Form
         Public Sub New()

@@ -1,0 +1,299 @@
+Namespace Financeiro.NET
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class frmCadastroAgencia
+    Inherits System.Windows.Forms.Form
+
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.ToolStrip1 = New System.Windows.Forms.ToolStrip()
+        Me.btNovo = New System.Windows.Forms.ToolStripButton()
+        Me.btSalvar = New System.Windows.Forms.ToolStripButton()
+        Me.btExcluir = New System.Windows.Forms.ToolStripButton()
+        Me.btPesquisar = New System.Windows.Forms.ToolStripButton()
+        Me.btFechar = New System.Windows.Forms.ToolStripButton()
+        Me.grpDados = New System.Windows.Forms.GroupBox()
+        Me.Label1 = New System.Windows.Forms.Label()
+        Me.txtCodigo = New System.Windows.Forms.TextBox()
+        Me.chkAtivo = New System.Windows.Forms.CheckBox()
+        Me.Label2 = New System.Windows.Forms.Label()
+        Me.txtNumeroBanco = New System.Windows.Forms.TextBox()
+        Me.txtDescricaoBanco = New System.Windows.Forms.TextBox()
+        Me.btPesqBanco = New System.Windows.Forms.Button()
+        Me.txtCodigoBanco = New System.Windows.Forms.TextBox()
+        Me.Label3 = New System.Windows.Forms.Label()
+        Me.txtAgencia = New System.Windows.Forms.TextBox()
+        Me.Label4 = New System.Windows.Forms.Label()
+        Me.txtDigito = New System.Windows.Forms.TextBox()
+        Me.Label5 = New System.Windows.Forms.Label()
+        Me.txtDescricao = New System.Windows.Forms.TextBox()
+        Me.ToolStrip1.SuspendLayout()
+        Me.grpDados.SuspendLayout()
+        Me.SuspendLayout()
+        '
+        'ToolStrip1
+        '
+        Me.ToolStrip1.ImageScalingSize = New System.Drawing.Size(20, 20)
+        Me.ToolStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.btNovo, Me.btSalvar, Me.btExcluir, Me.btPesquisar, Me.btFechar})
+        Me.ToolStrip1.Location = New System.Drawing.Point(0, 0)
+        Me.ToolStrip1.Name = "ToolStrip1"
+        Me.ToolStrip1.Size = New System.Drawing.Size(669, 59)
+        Me.ToolStrip1.TabIndex = 1
+        '
+        'btNovo
+        '
+        Me.btNovo.Image = My.Resources.Resources.add
+        Me.btNovo.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
+        Me.btNovo.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.btNovo.Name = "btNovo"
+        Me.btNovo.Size = New System.Drawing.Size(49, 56)
+        Me.btNovo.Text = "&Novo"
+        Me.btNovo.TextImageRelation = System.Windows.Forms.TextImageRelation.ImageAboveText
+        '
+        'btSalvar
+        '
+        Me.btSalvar.Image = My.Resources.Resources.accept
+        Me.btSalvar.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
+        Me.btSalvar.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.btSalvar.Name = "btSalvar"
+        Me.btSalvar.Size = New System.Drawing.Size(53, 56)
+        Me.btSalvar.Text = "&Salvar"
+        Me.btSalvar.TextImageRelation = System.Windows.Forms.TextImageRelation.ImageAboveText
+        '
+        'btExcluir
+        '
+        Me.btExcluir.Image = My.Resources.Resources.remove
+        Me.btExcluir.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
+        Me.btExcluir.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.btExcluir.Name = "btExcluir"
+        Me.btExcluir.Size = New System.Drawing.Size(56, 56)
+        Me.btExcluir.Text = "&Excluir"
+        Me.btExcluir.TextImageRelation = System.Windows.Forms.TextImageRelation.ImageAboveText
+        '
+        'btPesquisar
+        '
+        Me.btPesquisar.Image = My.Resources.Resources.search
+        Me.btPesquisar.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
+        Me.btPesquisar.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.btPesquisar.Name = "btPesquisar"
+        Me.btPesquisar.Size = New System.Drawing.Size(74, 56)
+        Me.btPesquisar.Text = "&Pesquisar"
+        Me.btPesquisar.TextImageRelation = System.Windows.Forms.TextImageRelation.ImageAboveText
+        '
+        'btFechar
+        '
+        Me.btFechar.Image = My.Resources.Resources.home
+        Me.btFechar.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
+        Me.btFechar.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.btFechar.Name = "btFechar"
+        Me.btFechar.Size = New System.Drawing.Size(56, 56)
+        Me.btFechar.Text = "&Fechar"
+        Me.btFechar.TextImageRelation = System.Windows.Forms.TextImageRelation.ImageAboveText
+        '
+        'grpDados
+        '
+        Me.grpDados.Controls.Add(Me.Label1)
+        Me.grpDados.Controls.Add(Me.txtCodigo)
+        Me.grpDados.Controls.Add(Me.chkAtivo)
+        Me.grpDados.Controls.Add(Me.Label2)
+        Me.grpDados.Controls.Add(Me.txtNumeroBanco)
+        Me.grpDados.Controls.Add(Me.txtDescricaoBanco)
+        Me.grpDados.Controls.Add(Me.btPesqBanco)
+        Me.grpDados.Controls.Add(Me.txtCodigoBanco)
+        Me.grpDados.Controls.Add(Me.Label3)
+        Me.grpDados.Controls.Add(Me.txtAgencia)
+        Me.grpDados.Controls.Add(Me.Label4)
+        Me.grpDados.Controls.Add(Me.txtDigito)
+        Me.grpDados.Controls.Add(Me.Label5)
+        Me.grpDados.Controls.Add(Me.txtDescricao)
+        Me.grpDados.Location = New System.Drawing.Point(12, 62)
+        Me.grpDados.Name = "grpDados"
+        Me.grpDados.Size = New System.Drawing.Size(649, 154)
+        Me.grpDados.TabIndex = 0
+        Me.grpDados.TabStop = False
+        Me.grpDados.Text = "Dados"
+        '
+        'Label1
+        '
+        Me.Label1.Text = "Código:"
+        Me.Label1.AutoSize = True
+        Me.Label1.Location = New System.Drawing.Point(18, 25)
+        Me.Label1.Name = "Label1"
+        Me.Label1.Size = New System.Drawing.Size(61, 20)
+        Me.Label1.TabIndex = 0
+        '
+        'txtCodigo
+        '
+        Me.txtCodigo.ReadOnly = True
+        Me.txtCodigo.TabStop = False
+        Me.txtCodigo.Location = New System.Drawing.Point(110, 22)
+        Me.txtCodigo.Name = "txtCodigo"
+        Me.txtCodigo.Size = New System.Drawing.Size(70, 27)
+        Me.txtCodigo.TabIndex = 1
+        '
+        'chkAtivo
+        '
+        Me.chkAtivo.Text = "Ativo"
+        Me.chkAtivo.Location = New System.Drawing.Point(200, 22)
+        Me.chkAtivo.Name = "chkAtivo"
+        Me.chkAtivo.Size = New System.Drawing.Size(70, 24)
+        Me.chkAtivo.TabIndex = 2
+        '
+        'Label2
+        '
+        Me.Label2.Text = "Banco:"
+        Me.Label2.AutoSize = True
+        Me.Label2.Location = New System.Drawing.Point(6, 56)
+        Me.Label2.Name = "Label2"
+        Me.Label2.Size = New System.Drawing.Size(100, 20)
+        Me.Label2.TabIndex = 3
+        '
+        'txtNumeroBanco
+        '
+        Me.txtNumeroBanco.ReadOnly = True
+        Me.txtNumeroBanco.Location = New System.Drawing.Point(110, 53)
+        Me.txtNumeroBanco.Name = "txtNumeroBanco"
+        Me.txtNumeroBanco.Size = New System.Drawing.Size(60, 27)
+        Me.txtNumeroBanco.TabIndex = 4
+        '
+        'txtDescricaoBanco
+        '
+        Me.txtDescricaoBanco.AccessibleDescription = "Banco"
+        Me.txtDescricaoBanco.ReadOnly = True
+        Me.txtDescricaoBanco.Location = New System.Drawing.Point(175, 53)
+        Me.txtDescricaoBanco.Name = "txtDescricaoBanco"
+        Me.txtDescricaoBanco.Size = New System.Drawing.Size(400, 27)
+        Me.txtDescricaoBanco.TabIndex = 5
+        '
+        'btPesqBanco
+        '
+        Me.btPesqBanco.Image = My.Resources.Resources.search1
+        Me.btPesqBanco.TabStop = False
+        Me.btPesqBanco.Location = New System.Drawing.Point(580, 53)
+        Me.btPesqBanco.Name = "btPesqBanco"
+        Me.btPesqBanco.Size = New System.Drawing.Size(23, 23)
+        Me.btPesqBanco.TabIndex = 6
+        '
+        'txtCodigoBanco
+        '
+        Me.txtCodigoBanco.Visible = False
+        Me.txtCodigoBanco.Location = New System.Drawing.Point(610, 53)
+        Me.txtCodigoBanco.Name = "txtCodigoBanco"
+        Me.txtCodigoBanco.Size = New System.Drawing.Size(20, 27)
+        Me.txtCodigoBanco.TabIndex = 7
+        '
+        'Label3
+        '
+        Me.Label3.Text = "Agência:"
+        Me.Label3.AutoSize = True
+        Me.Label3.Location = New System.Drawing.Point(6, 87)
+        Me.Label3.Name = "Label3"
+        Me.Label3.Size = New System.Drawing.Size(100, 20)
+        Me.Label3.TabIndex = 8
+        '
+        'txtAgencia
+        '
+        Me.txtAgencia.AccessibleDescription = "Agência"
+        Me.txtAgencia.MaxLength = 10
+        Me.txtAgencia.Location = New System.Drawing.Point(110, 84)
+        Me.txtAgencia.Name = "txtAgencia"
+        Me.txtAgencia.Size = New System.Drawing.Size(90, 27)
+        Me.txtAgencia.TabIndex = 9
+        '
+        'Label4
+        '
+        Me.Label4.Text = "Dígito:"
+        Me.Label4.AutoSize = True
+        Me.Label4.Location = New System.Drawing.Point(220, 87)
+        Me.Label4.Name = "Label4"
+        Me.Label4.Size = New System.Drawing.Size(50, 20)
+        Me.Label4.TabIndex = 10
+        '
+        'txtDigito
+        '
+        Me.txtDigito.MaxLength = 2
+        Me.txtDigito.Location = New System.Drawing.Point(275, 84)
+        Me.txtDigito.Name = "txtDigito"
+        Me.txtDigito.Size = New System.Drawing.Size(40, 27)
+        Me.txtDigito.TabIndex = 11
+        '
+        'Label5
+        '
+        Me.Label5.Text = "Descrição:"
+        Me.Label5.AutoSize = True
+        Me.Label5.Location = New System.Drawing.Point(6, 118)
+        Me.Label5.Name = "Label5"
+        Me.Label5.Size = New System.Drawing.Size(100, 20)
+        Me.Label5.TabIndex = 12
+        '
+        'txtDescricao
+        '
+        Me.txtDescricao.AccessibleDescription = "Descrição"
+        Me.txtDescricao.MaxLength = 100
+        Me.txtDescricao.Location = New System.Drawing.Point(110, 115)
+        Me.txtDescricao.Name = "txtDescricao"
+        Me.txtDescricao.Size = New System.Drawing.Size(520, 27)
+        Me.txtDescricao.TabIndex = 13
+        '
+        'frmCadastroAgencia
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(8.0!, 20.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.ClientSize = New System.Drawing.Size(669, 226)
+        Me.Controls.Add(Me.grpDados)
+        Me.Controls.Add(Me.ToolStrip1)
+        Me.Font = New System.Drawing.Font("Segoe UI", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedSingle
+        Me.MaximizeBox = False
+        Me.Name = "frmCadastroAgencia"
+        Me.ShowInTaskbar = False
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
+        Me.Text = "Cadastro de Agências"
+        Me.ToolStrip1.ResumeLayout(False)
+        Me.ToolStrip1.PerformLayout()
+        Me.grpDados.ResumeLayout(False)
+        Me.grpDados.PerformLayout()
+        Me.ResumeLayout(False)
+        Me.PerformLayout()
+
+    End Sub
+    Friend WithEvents ToolStrip1 As System.Windows.Forms.ToolStrip
+    Friend WithEvents btNovo As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btSalvar As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btExcluir As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btPesquisar As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btFechar As System.Windows.Forms.ToolStripButton
+    Friend WithEvents grpDados As System.Windows.Forms.GroupBox
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents txtCodigo As System.Windows.Forms.TextBox
+    Friend WithEvents chkAtivo As System.Windows.Forms.CheckBox
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents txtNumeroBanco As System.Windows.Forms.TextBox
+    Friend WithEvents txtDescricaoBanco As System.Windows.Forms.TextBox
+    Friend WithEvents btPesqBanco As System.Windows.Forms.Button
+    Friend WithEvents txtCodigoBanco As System.Windows.Forms.TextBox
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents txtAgencia As System.Windows.Forms.TextBox
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents txtDigito As System.Windows.Forms.TextBox
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents txtDescricao As System.Windows.Forms.TextBox
+End Class
+End Namespace
