@@ -269,4 +269,122 @@ Public Class CadastrosTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub UsuarioCadastradoEntraNoPrograma()
+        Dim m As String = Marca()
+        Dim form As String = "frmCadastroUsuarios"
+        Using programa As New ProgramaDeTeste()
+            Dim l = Abrir(programa, "UsuáriosToolStripMenuItem", form)
+            Assert.Equal("Informação requerida", ClicarEResponder(l, form, "btSalvar"))
+            Dim id1 As String = Cadastrar(l, form, "txtNome", "USUARIO A " & m, "txtLogin", "ua" & m, "txtSenha", "senha1")
+            Dim id2 As String = Cadastrar(l, form, "txtNome", "USUARIO B " & m, "txtLogin", "ub" & m, "txtSenha", "senha2")
+            l.Chamar(form, "Localizar", CDbl(id1)) : l.Sincronizar(form)
+            Assert.Equal("ua" & m, l.Texto(form, "txtLogin"))
+            l.Definir(form, "txtSenha", "senha3")
+            Assert.Equal("Salvo.", ClicarEResponder(l, form, "btSalvar"))
+            Assert.Equal("senha3|0|S", Valor("select concat(senha, '|', perfil_menus, '|', ativo) from selteza.usuarios where id = ?", CInt(id1)))
+            Excluir(l, form, id2, "select count(*) from selteza.usuarios where id = ?")
+        End Using
+        Using programa As New ProgramaDeTeste()
+            programa.EntrarEEsperar("ua" & m, "senha3")
+            Assert.Equal("USUARIO A " & m, programa.Controle.Principal()("usuario"))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub PermissaoRetiradaEscondeOItemNoProximoLogin()
+        Dim m As String = Marca()
+        Dim perfil As Integer = 100 + CInt(m) Mod 800
+        Dim form As String = "frmCadastroPermissaoMenu"
+        Assert.True(classMySQL.Conectar("127.0.0.1", 3307, "financeiro", "financeiro", "financeiro"))
+        Assert.True(classMySQL.ExecutarParametros("insert into selteza.usuarios (nome, login, senha, perfil_menus, ativo) values (?, ?, 'p', ?, 'S')", "PERFIL " & m, "p" & m, perfil))
+        classMySQL.Desconectar()
+        Using programa As New ProgramaDeTeste()
+            Dim l = Abrir(programa, "PermissãoDeMenusToolStripMenuItem", form)
+            Dim c = programa.Criar(Of ControleDosCadastros)()
+            Assert.Equal("Informação requerida", ClicarEResponder(l, form, "btSalvar"))
+            For Each p As Integer In {perfil, perfil + 1}
+                l.Clicar(form, "btNovo") : l.Sincronizar(form)
+                l.Definir(form, "txtPerfil", CStr(p))
+                c.MarcarItem(form, "BancoToolStripMenuItem", False)
+                Assert.Equal("Salvo.", ClicarEResponder(l, form, "btSalvar"))
+            Next
+            Assert.Equal("0", Valor("select habilitado from selteza.permissao_menu_det where id_permissao = ? and name = 'BancoToolStripMenuItem'", perfil))
+            Assert.Equal("1", Valor("select habilitado from selteza.permissao_menu_det where id_permissao = ? and name = 'AgênciaToolStripMenuItem'", perfil))
+            l.Clicar(form, "btNovo") : l.Sincronizar(form)
+            l.Chamar(form, "Localizar", perfil) : l.Sincronizar(form)
+            Assert.False(c.ItemMarcado(form, "BancoToolStripMenuItem"))
+            Assert.True(c.ItemMarcado(form, "AgênciaToolStripMenuItem"))
+            l.Chamar(form, "Localizar", perfil + 1) : l.Sincronizar(form)
+            Assert.Equal("Atenção", ClicarEResponder(l, form, "btExcluir"))
+            ProgramaDeTeste.Esperar(Function()
+                                        l.Responder()
+                                        Return Valor("select count(*) from selteza.permissao_menu_det where id_permissao = ?", perfil + 1) = "0"
+                                    End Function, "a permissão não foi excluída")
+        End Using
+        Using programa As New ProgramaDeTeste()
+            programa.EntrarEEsperar("p" & m, "p")
+            Dim c = programa.Criar(Of ControleDosCadastros)()
+            Assert.False(c.MenuHabilitado("BancoToolStripMenuItem"))
+            Assert.True(c.MenuHabilitado("AgênciaToolStripMenuItem"))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ConfiguracaoAlteradaEOQueGetConfigDevolve()
+        Dim m As String = Marca()
+        Dim form As String = "frmConfiguracoes"
+        Using programa As New ProgramaDeTeste()
+            Dim l = Abrir(programa, "ConfiguraçõesToolStripMenuItem", form)
+            Assert.Equal("Informação requerida", ClicarEResponder(l, form, "btSalvar"))
+            Dim id1 As String = Cadastrar(l, form, "txtNome", "teste.a." & m, "txtValor", "1", "txtGrupo", "teste")
+            Dim id2 As String = Cadastrar(l, form, "txtNome", "teste.b." & m, "txtValor", "1")
+            l.Chamar(form, "Localizar", CDbl(id1)) : l.Sincronizar(form)
+            Assert.Equal("teste", l.Texto(form, "txtGrupo"))
+            l.Definir(form, "txtValor", "VALOR " & m)
+            Assert.Equal("Salvo.", ClicarEResponder(l, form, "btSalvar"))
+            Excluir(l, form, id2, "select count(*) from configuracoes where id = ?")
+        End Using
+        Assert.True(classMySQL.Conectar("127.0.0.1", 3307, "financeiro", "financeiro", "financeiro"))
+        Try
+            Assert.Equal("VALOR " & m, classPrincipal.GetConfig("teste.a." & m))
+            Assert.Equal("nenhum", classPrincipal.GetConfig("teste.b." & m, "nenhum"))
+        Finally
+            classMySQL.Desconectar()
+        End Try
+    End Sub
+
+End Class
+
+''' <summary>Runs inside the program's AppDomain: the menu tree of frmCadastroPermissaoMenu and frmPrincipal's menu items.</summary>
+Public Class ControleDosCadastros
+    Inherits MarshalByRefObject
+
+    Private Shared Function Achar(nomeTipo As String) As Form
+        Return Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.GetType().Name = nomeTipo AndAlso Not f.IsDisposed AndAlso f.Visible)
+    End Function
+
+    Private Shared Function Nos(f As Form, item As String) As TreeNode()
+        Return CType(f.Controls.Find("tvMenus", True)(0), TreeView).Nodes.Find(item, True)
+    End Function
+
+    Public Sub MarcarItem(form As String, item As String, marcado As Boolean)
+        Dim f As Form = Achar(form)
+        f.Invoke(New Action(Sub()
+                                For Each no As TreeNode In Nos(f, item)
+                                    no.Checked = marcado
+                                Next
+                            End Sub))
+    End Sub
+
+    Public Function ItemMarcado(form As String, item As String) As Boolean
+        Dim f As Form = Achar(form)
+        Return CBool(f.Invoke(New Func(Of Boolean)(Function() Nos(f, item)(0).Checked)))
+    End Function
+
+    ''' <summary>Whether frmPrincipal's menu item is enabled (confMenus disables and hides a removed right).</summary>
+    Public Function MenuHabilitado(item As String) As Boolean
+        Dim p As Form = Achar("frmPrincipal")
+        Return CBool(p.Invoke(New Func(Of Boolean)(Function() CType(p.GetType().GetProperty(item, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public).GetValue(p), ToolStripItem).Enabled)))
+    End Function
 End Class
