@@ -145,6 +145,7 @@ Partial Class frmCadastroUsuarios
         'chkAtivo
         '
         Me.chkAtivo.Text = "Ativo"
+        Me.chkAtivo.Checked = True
         Me.chkAtivo.Location = New System.Drawing.Point(200, 22)
         Me.chkAtivo.Name = "chkAtivo"
         Me.chkAtivo.Size = New System.Drawing.Size(70, 24)

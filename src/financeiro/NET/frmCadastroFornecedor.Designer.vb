@@ -177,6 +177,7 @@ Partial Class frmCadastroFornecedor
         'chkAtivo
         '
         Me.chkAtivo.Text = "Ativo"
+        Me.chkAtivo.Checked = True
         Me.chkAtivo.Location = New System.Drawing.Point(200, 22)
         Me.chkAtivo.Name = "chkAtivo"
         Me.chkAtivo.Size = New System.Drawing.Size(70, 24)
@@ -185,6 +186,7 @@ Partial Class frmCadastroFornecedor
         'chkFornecedor
         '
         Me.chkFornecedor.Text = "Fornecedor"
+        Me.chkFornecedor.Checked = True
         Me.chkFornecedor.Location = New System.Drawing.Point(280, 22)
         Me.chkFornecedor.Name = "chkFornecedor"
         Me.chkFornecedor.Size = New System.Drawing.Size(100, 24)
@@ -193,6 +195,7 @@ Partial Class frmCadastroFornecedor
         'chkFavorecido
         '
         Me.chkFavorecido.Text = "Favorecido"
+        Me.chkFavorecido.Checked = True
         Me.chkFavorecido.Location = New System.Drawing.Point(390, 22)
         Me.chkFavorecido.Name = "chkFavorecido"
         Me.chkFavorecido.Size = New System.Drawing.Size(100, 24)

@@ -133,6 +133,7 @@ Partial Class frmCadastroHistorico
         'chkAtivo
         '
         Me.chkAtivo.Text = "Ativo"
+        Me.chkAtivo.Checked = True
         Me.chkAtivo.Location = New System.Drawing.Point(180, 22)
         Me.chkAtivo.Name = "chkAtivo"
         Me.chkAtivo.Size = New System.Drawing.Size(70, 24)

@@ -86,6 +86,7 @@ Public Class frmCadastroTipoCusto
 
     Private Sub frmCadastroTipoCusto_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         cmbSinal.Items.AddRange(New Object() {"+", "-"})
+        cmbSinal.SelectedIndex = 0
         ' Users with the read-only profile get save and delete disabled when the form loads.
         If usuario.perfil_menus = IdConsulta Then
             btSalvar.Enabled = False
