@@ -2,48 +2,6 @@
 ' declared only so the program builds and the caller opens a window; later work writes each one.
 Namespace Financeiro.NET
 
-    Public Class frmCadastroHistorico
-        Inherits Form
-        Public Sub New()
-            Me.Text = "Histórico"
-        End Sub
-    End Class
-
-    Public Class frmCadastroContrato
-        Inherits Form
-        Public Sub New()
-            Me.Text = "Contrato"
-        End Sub
-    End Class
-
-    Public Class frmCadastroTipoCusto
-        Inherits Form
-        Public Sub New()
-            Me.Text = "Tipo de Custo"
-        End Sub
-    End Class
-
-    Public Class frmCadastroAgencia
-        Inherits Form
-        Public Sub New()
-            Me.Text = "Agência"
-        End Sub
-    End Class
-
-    Public Class frmCadastroBanco
-        Inherits Form
-        Public Sub New()
-            Me.Text = "Banco"
-        End Sub
-    End Class
-
-    Public Class frmCadastroContaCorrente
-        Inherits Form
-        Public Sub New()
-            Me.Text = "Conta Corrente"
-        End Sub
-    End Class
-
     Public Class FrmListRazaoBanco
         Inherits Form
         Public Sub New()
@@ -258,13 +216,6 @@ Namespace Financeiro.NET
         Inherits Form
         Public Sub New()
             Me.Text = "Testes"
-        End Sub
-    End Class
-
-    Public Class frmCadastroFornecedor
-        Inherits Form
-        Public Sub New(bancoDados As String)
-            Me.Text = "Fornecedor"
         End Sub
     End Class
 
