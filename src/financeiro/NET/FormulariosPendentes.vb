@@ -86,76 +86,6 @@ Namespace Financeiro.NET
         End Sub
     End Class
 
-    Public Class frmListContasPagar
-        Inherits Form
-        Public Sub New()
-            Me.Text = "Contas a Pagar"
-        End Sub
-    End Class
-
-    Public Class frmListRazaoLancamentos
-        Inherits Form
-        Public Sub New()
-            Me.Text = "Razão Lançamento"
-        End Sub
-    End Class
-
-    Public Class frmListLancamento_SemClassificacao
-        Inherits Form
-        Public Sub New()
-            Me.Text = "Lançamento sem Classificação"
-        End Sub
-    End Class
-
-    Public Class frmListConciliaPagFornecedor
-        Inherits Form
-        Public Sub New()
-            Me.Text = "Conciliação de Fornecedores"
-        End Sub
-    End Class
-
-    Public Class FrmListSaldoContaAberto
-        Inherits Form
-        Public Sub New()
-            Me.Text = "Saldo Contas em Aberto"
-        End Sub
-    End Class
-
-    Public Class frmListContasPagas
-        Inherits Form
-        Public Sub New()
-            Me.Text = "Contas Pagas"
-        End Sub
-    End Class
-
-    Public Class frmListContasPagasLancto
-        Inherits Form
-        Public Sub New()
-            Me.Text = "Contas Pagas \ Lançamentos"
-        End Sub
-    End Class
-
-    Public Class frmEmissaoCheque
-        Inherits Form
-        Public Sub New()
-            Me.Text = "Emissão de Cheques"
-        End Sub
-    End Class
-
-    Public Class frmListContasReceber
-        Inherits Form
-        Public Sub New()
-            Me.Text = "Contas a Receber"
-        End Sub
-    End Class
-
-    Public Class frmListContasRecebidas
-        Inherits Form
-        Public Sub New()
-            Me.Text = "Contas Recebidas"
-        End Sub
-    End Class
-
     Public Class frmListControleFinanceiroContrato
         Inherits Form
         Public Sub New()
@@ -303,14 +233,6 @@ Namespace Financeiro.NET
         End Sub
         Public Sub LocalizarLanctoAdiantamento(id As Double)
             Throw New NotImplementedException("frmBaixarAdiantamento.LocalizarLanctoAdiantamento ainda não foi escrito.")
-        End Sub
-    End Class
-
-    Public Class frmRelatorio
-        Inherits Form
-        Public cryRpt As CrystalDecisions.CrystalReports.Engine.ReportDocument
-        Public Sub New()
-            Me.Text = "Relatório"
         End Sub
     End Class
 
