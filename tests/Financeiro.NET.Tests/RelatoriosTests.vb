@@ -119,6 +119,23 @@ Public Class RelatoriosTests
     <InlineData("ContasAReceberToolStripMenuItem1", "frmListContasReceber", True, "2031-03-01|2031-04-30", 0, 1, "pTotalValorPagar = 400,00", "2031-04-01|2031-04-30", 3, 1, "NFS 9101/2")>
     <InlineData("ContasRecebidasToolStripMenuItem", "frmListContasRecebidas", True, "2031-03-01|2031-03-31", 0, 1, "pTotalValorBaixa = 800,00", "2031-03-01|2031-04-30", 3, 1, "CLIENTE ASSOCIADO LTDA")>
     <InlineData("PrevisãoDeOrçamentoSintéticoPagamentoToolStripMenuItem", "frmListOrcamentosSintetico", True, "2031-03-01|2031-04-30", 0, 2, "1.01.002;FINANCEIRO;250", "2031-03-01|2031-03-31", 0, 1, "1.01.001;ADMINISTRAÇÃO;700")>
+    <InlineData("RazãoLançamentosPBancoToolStripMenuItem", "FrmListRazaoBanco", True, "2031-03-01|2031-03-31", 1, 2, "pTotalEntrada = 800,00", "2031-03-01|2031-03-31", 0, 2, "pTotalSaida = 500,00")>
+    <InlineData("RazãoContábilToolStripMenuItem", "frmListRazaoContabil", True, "2031-03-01|2031-04-30", 0, 3, "pTotalDebito = 800,00", "2031-03-01|2031-04-30", 1005, 1, "pTotalDebito = 500,00")>
+    <InlineData("ControleFinanceiroDeContratosToolStripMenuItem1", "frmListControleFinanceiroContrato", True, "2031-03-01|2031-03-31", 0, 1, "pTotalSaldo = 500,00", "2031-03-01|2031-04-30", 1, 1, "pTotalLancado = 1000,00")>
+    <InlineData("APagarToolStripMenuItem", "frmListCCPagar", True, "2031-04-01|2031-04-30", 0, 2, "pTotalValor = 500,00", "2031-04-01|2031-04-30", 2, 1, "pTotalValor = 200,00")>
+    <InlineData("AReceberToolStripMenuItem", "frmListCCReceber", True, "2031-04-01|2031-04-30", 0, 1, "pTotalValor = 400,00", "2031-03-01|2031-04-30", 3, 1, "2.01.001;VENDAS;")>
+    <InlineData("MovimentaçãoSaidasToolStripMenuItem", "frmListCCPagas", True, "2031-03-01|2031-03-31", 0, 2, "pTotalValor = 500,00", "2031-03-01|2031-03-31", 1, 1, "pTotalValor = 300,00")>
+    <InlineData("MovimentaçãoEntradasToolStripMenuItem", "frmListCCRecebidas", True, "2031-03-01|2031-03-31", 0, 1, "pTotalValor = 800,00", "2031-03-01|2031-04-30", 3, 1, "NFS 9101;")>
+    <InlineData("ComparativoOrçadoXEfetivoToolStripMenuItem", "frmListOrcamentoEfetivo", True, "2031-03-01|2031-03-31", 0, 2, "pTotalRealizado = 500,00", "2031-03-01|2031-04-30", 1, 1, "pTotalPrevisto = 700,00")>
+    <InlineData("ComparativoOrçadoXEfetivoToolStripMenuItem", "frmListOrcamentoEfetivo", False, "2031-03-01|2031-03-31", 0, 1, "pTotalPrevisto = 900,00", "2031-03-01|2031-03-31", 3, 1, "pTotalRealizado = 800,00")>
+    <InlineData("PrevisãoDeOrçamentoPagamentoToolStripMenuItem", "frmListPrevisaoOrcamentoPagto", True, "2031-03-01|2031-04-30", 0, 2, "pTotalValor = 950,00", "2031-04-01|2031-04-30", 2, 1, "pTotalValor = 250,00")>
+    <InlineData("INSSRetençõesPorPeríodoToolStripMenuItem", "frmListINSSRazao", True, "2031-03-01|2031-04-30", 0, 2, "pTotalValorRetido = 143,00", "2031-03-01|2031-04-30", 2, 1, "pTotalValorRetido = 33,00")>
+    <InlineData("INSSRetençõesPorPeríodoToolStripMenuItem1", "frmListInssRetencaoPeriodo", True, "2031-03-01|2031-04-30", 0, 2, "pTotalValorRetido = 143,00", "2031-04-01|2031-04-30", 0, 1, "pTotalValorRetido = 33,00")>
+    <InlineData("ISSRazãoToolStripMenuItem", "frmListIssRazao", True, "2031-04-01|2031-04-30", 0, 1, "pTotalValorRetido = 15,00", "2031-03-01|2031-04-30", 2, 1, "NF 9002;")>
+    <InlineData("ISSRetençõesPPeríodoToolStripMenuItem", "frmListIssRetencaoPeriodo", True, "2031-03-01|2031-04-30", 0, 1, "pTotalValorRetido = 15,00", "2031-04-01|2031-04-30", 2, 1, "SERVICOS GERAIS S.A.")>
+    <InlineData("DARFRazãoToolStripMenuItem", "frmListDarfRazao", True, "2031-04-01|2031-04-30", 0, 1, "pTotalValorRetido = 4,50", "2031-03-01|2031-04-30", 2, 1, "NF 9002;")>
+    <InlineData("DARFRetençõesPPeríodoToolStripMenuItem", "frmListDarfRetencaoPeriodo", True, "2031-03-01|2031-04-30", 0, 1, "pTotalValorRetido = 4,50", "2031-04-01|2031-04-30", 2, 1, "SERVICOS GERAIS S.A.")>
+    <InlineData("GuiaDARFGPSToolStripMenuItem", "frmListGuiaIRRF_INSS", True, "2031-03-01|2031-04-30", 0, 2, "pTotalValor = 147,50", "2031-03-01|2031-03-31", 0, 1, "GPS;2631;INSS;1;110,00")>
     Public Sub Relatorio(menu As String, tela As String, saida As Boolean, periodo1 As String, filtro1 As Double, linhas1 As Integer, total1 As String,
                          periodo2 As String, filtro2 As Double, linhas2 As Integer, total2 As String)
         c.Clicar("frmPrincipal", menu)

@@ -47,6 +47,56 @@ Public Class frmListPadrao
         Return "`" & strBD_Fornecedor & "`.`fornecedor`"
     End Function
 
+    ''' <summary>
+    ''' The payables (or receivables) split by cost centre: each open instalment due in the period, or
+    ''' each settlement (baixa) made in it, shared among the lançamento's cost centres in the proportion
+    ''' of their values (pagarcentrocusto / recebercentrocusto, as the lançamento screens write them).
+    ''' </summary>
+    Protected Function ConsultaCentroCusto(valores As List(Of Object), receber As Boolean, baixas As Boolean) As String
+        Dim lancamento As String = If(receber, "Receber", "Pagar")
+        Dim rateio As String = If(receber, "recebercentrocusto", "pagarcentrocusto")
+        Dim parcela As String = If(baixas, If(receber, "Recebimentosbaixa", "Vencimentosbaixa"), If(receber, "Recebimentos", "Vencimentos"))
+        Dim data As String = If(baixas, "DataBaixa", "DataVencimento")
+        Dim valor As String = If(baixas, "ValorBaixa", "ValorPagar")
+        Dim sql As String = "SELECT cc.Codigo AS CentroCusto, cc.Descricao AS DescricaoCC, " & lancamento & ".IdLancamento, parcela." & data & " AS Data, " &
+                            lancamento & ".NumeroDocumento, fornec.nome AS Nome, " & lancamento & ".Descricao, ROUND(parcela." & valor & " * cc.ValorCentroCusto / rateio.Total, 2) AS Valor " &
+                            "FROM " & lancamento & " INNER JOIN " & parcela & " parcela ON parcela.IdLancamentos = " & lancamento & ".IdLancamento " &
+                            "INNER JOIN " & rateio & " cc ON cc.IdLancamento = " & lancamento & ".IdLancamento " &
+                            "INNER JOIN (SELECT IdLancamento, SUM(ValorCentroCusto) AS Total FROM " & rateio & " GROUP BY IdLancamento) rateio ON rateio.IdLancamento = " & lancamento & ".IdLancamento " &
+                            "LEFT JOIN " & TabelaFornecedor() & " fornec ON " & lancamento & ".Fornecedor = fornec.id " &
+                            "WHERE rateio.Total <> 0 AND parcela." & data & Entre(valores)
+        If Not baixas Then sql &= "AND parcela.Pago = 'N' AND parcela.Finalizado = 'N' "
+        If Filtrado() Then
+            sql &= "AND cc.IdCentroCusto = ? "
+            valores.Add(idFiltro)
+        End If
+        Return sql & "ORDER BY cc.Codigo, Data, " & lancamento & ".IdLancamento"
+    End Function
+
+    ''' <summary>
+    ''' The tax withheld on the lançamentos of the period: the cost line of that tax (INSS, ISS, IRRF)
+    ''' that the lançamento screen writes in pagarvalor; per lançamento, or summed per supplier.
+    ''' </summary>
+    Protected Function ConsultaTributo(valores As List(Of Object), tributo As String, porFornecedor As Boolean) As String
+        Dim sql As String
+        If porFornecedor Then
+            sql = "SELECT Pagar.Fornecedor, fornec.nome AS NomeFornecedor, fornec.cnpj AS CNPJ, COUNT(*) AS Lancamentos, SUM(Pagar.ValorDocumento) AS ValorDocumento, SUM(Pagarvalor.Valor) AS ValorRetido "
+        Else
+            sql = "SELECT Pagar.IdLancamento, Pagar.DataLancamento, Pagar.NumeroDocumento, Pagar.Fornecedor, fornec.nome AS NomeFornecedor, fornec.cnpj AS CNPJ, Pagar.Descricao, " &
+                  "Pagar.ValorDocumento, Pagarvalor.Valor AS ValorRetido "
+        End If
+        sql &= "FROM Pagarvalor INNER JOIN Pagar ON Pagar.IdLancamento = Pagarvalor.IdLancamento LEFT JOIN " & TabelaFornecedor() & " fornec ON Pagar.Fornecedor = fornec.id " &
+               "WHERE Pagarvalor.Custo = ? AND Pagar.DataLancamento"
+        valores.Add(tributo)
+        sql &= Entre(valores)
+        If Filtrado() Then
+            sql &= "AND Pagar.Fornecedor = ? "
+            valores.Add(idFiltro)
+        End If
+        If porFornecedor Then Return sql & "GROUP BY Pagar.Fornecedor, fornec.nome, fornec.cnpj ORDER BY fornec.nome"
+        Return sql & "ORDER BY Pagar.DataLancamento, Pagar.IdLancamento"
+    End Function
+
     Private Sub frmListPadrao_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         dtpInicial.Value = New Date(Today.Year, Today.Month, 1)
         dtpFinal.Value = dtpInicial.Value.AddMonths(1).AddDays(-1)

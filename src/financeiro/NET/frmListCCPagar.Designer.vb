@@ -1,0 +1,17 @@
+Namespace Financeiro.NET
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class frmListCCPagar
+    Inherits frmListPadrao
+
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.SuspendLayout()
+        Me.chkFiltro.Text = "Centro de Custo"
+        Me.Name = "frmListCCPagar"
+        Me.Text = "Centro de Custo - A Pagar"
+        Me.ResumeLayout(False)
+        Me.PerformLayout()
+
+    End Sub
+End Class
+End Namespace
