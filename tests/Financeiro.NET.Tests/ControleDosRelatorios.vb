@@ -8,8 +8,18 @@ Public Class ControleDosRelatorios
 
     Private Const Campos As BindingFlags = BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic
 
+    ''' <summary>The open windows; read again when the program's thread changed the list meanwhile.</summary>
+    Private Shared Function Formularios() As Form()
+        Do
+            Try
+                Return Application.OpenForms.Cast(Of Form)().ToArray()
+            Catch ex As InvalidOperationException
+            End Try
+        Loop
+    End Function
+
     Private Shared Function Achar(nomeTipo As String) As Form
-        Return Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.GetType().Name = nomeTipo AndAlso Not f.IsDisposed AndAlso f.Visible)
+        Return Formularios().FirstOrDefault(Function(f) f.GetType().Name = nomeTipo AndAlso Not f.IsDisposed AndAlso f.Visible)
     End Function
 
     Private Shared Function Membro(f As Object, nome As String) As Object
@@ -60,14 +70,17 @@ Public Class ControleDosRelatorios
     ''' </summary>
     Public Function Resultado() As String
         Dim rel As Form = Achar("frmRelatorio")
-        If rel IsNot Nothing Then
-            Return CStr(rel.Invoke(New Func(Of String)(Function()
-                                                           Dim texto As String = Controles(rel).First(Function(c) c.Name = "txtRelatorio").Text
-                                                           rel.Close()
-                                                           Return texto
-                                                       End Function)))
-        End If
-        For Each janela As Form In Application.OpenForms.Cast(Of Form)().ToList()
+        If rel Is Nothing Then Return Mensagem()
+        Return CStr(rel.Invoke(New Func(Of String)(Function()
+                                                       Dim texto As String = Controles(rel).First(Function(c) c.Name = "txtRelatorio").Text
+                                                       rel.Close()
+                                                       Return texto
+                                                   End Function)))
+    End Function
+
+    ''' <summary>"Mensagem: " and the text of the message box on screen, which is closed; Nothing when there is none.</summary>
+    Public Function Mensagem() As String
+        For Each janela As Form In Formularios()
             Dim f As Form = janela
             If f.GetType().Name.Contains("MessageBox") AndAlso f.Visible Then
                 Return CStr(f.Invoke(New Func(Of String)(Function()

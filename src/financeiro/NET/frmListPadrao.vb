@@ -114,7 +114,7 @@ Public Class frmListPadrao
 
     Private Sub ImprimirRelatorio()
         If chkFiltro.Checked AndAlso txtDescFiltro.Text = "" Then
-            MsgBox("Informe o " & chkFiltro.Text & " ou desmarque o filtro.", MsgBoxStyle.Exclamation, "Atenção")
+            MsgBox(chkFiltro.Text & ": informe o código ou desmarque o filtro.", MsgBoxStyle.Exclamation, "Atenção")
             Exit Sub
         End If
 
