@@ -1,5 +1,4 @@
 Imports Modulos
-Imports Modulos.classPrincipal
 
 Namespace Financeiro.NET
 ''' <summary>

@@ -1,6 +1,3 @@
-Imports Modulos
-Imports Modulos.classPrincipal
-
 Namespace Financeiro.NET
 ''' <summary>
 ''' Relatórios > Contas a Pagar > Saldo Contas em Aberto: per supplier, the open balance of the instalments

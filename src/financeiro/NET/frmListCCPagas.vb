@@ -1,6 +1,3 @@
-Imports Modulos
-Imports Modulos.classPrincipal
-
 Namespace Financeiro.NET
 ''' <summary>
 ''' Relatórios > Centro de Custo > Pagas: what was paid in the period (vencimentosbaixa), split by cost centre.

@@ -1,6 +1,3 @@
-Imports Modulos
-Imports Modulos.classPrincipal
-
 Namespace Financeiro.NET
 ''' <summary>
 ''' Relatórios > Centro de Custo > A Receber: the open receivable instalments due in the period, split by cost

@@ -1,6 +1,3 @@
-Imports Modulos
-Imports Modulos.classPrincipal
-
 Namespace Financeiro.NET
 ''' <summary>
 ''' Relatórios > Contas Pagas > Contas Pagas \ Lançamentos: the payments of the period with the lançamentos

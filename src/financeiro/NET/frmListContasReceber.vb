@@ -1,6 +1,3 @@
-Imports Modulos
-Imports Modulos.classPrincipal
-
 Namespace Financeiro.NET
 ''' <summary>
 ''' Relatórios > Contas a Receber > Contas a Receber: the open receivable instalments (recebimentos not

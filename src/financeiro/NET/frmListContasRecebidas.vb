@@ -1,6 +1,3 @@
-Imports Modulos
-Imports Modulos.classPrincipal
-
 Namespace Financeiro.NET
 ''' <summary>
 ''' Relatórios > Contas a Receber > Contas Recebidas: the receipts of the period (recebimentosbaixa with

@@ -1,6 +1,3 @@
-Imports Modulos
-Imports Modulos.classPrincipal
-
 Namespace Financeiro.NET
 ''' <summary>
 ''' Relatórios > Contratos > Controle Financeiro de Contratos: per contract, what was launched against it in

@@ -1,6 +1,3 @@
-Imports Modulos
-Imports Modulos.classPrincipal
-
 Namespace Financeiro.NET
 ''' <summary>
 ''' Relatórios > Tributos > ISS - Retenções p/ período: the ISS withheld in the period, per supplier.

@@ -1,6 +1,3 @@
-Imports Modulos
-Imports Modulos.classPrincipal
-
 Namespace Financeiro.NET
 ''' <summary>
 ''' Relatórios > Previsão > Comparativo - Previsto x Realizado: per cost centre, the forecast (orcamento, Saída

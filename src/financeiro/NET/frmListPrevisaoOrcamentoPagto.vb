@@ -1,6 +1,3 @@
-Imports Modulos
-Imports Modulos.classPrincipal
-
 Namespace Financeiro.NET
 ''' <summary>
 ''' Relatórios > Previsão > Listagem de Previsão: the forecast rows (orcamento, Saída or Entrada) of the period.

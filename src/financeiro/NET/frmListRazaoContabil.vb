@@ -1,6 +1,3 @@
-Imports Modulos
-Imports Modulos.classPrincipal
-
 Namespace Financeiro.NET
 ''' <summary>
 ''' Relatórios > Contabilidade > Razão Contábil: the entries of the contabilidade table (written by the

@@ -1,6 +1,3 @@
-Imports Modulos
-Imports Modulos.classPrincipal
-
 Namespace Financeiro.NET
 ''' <summary>
 ''' Relatórios > Contas a Pagar > Razão Lançamento: the history of the lançamentos made in the period (or of
