@@ -102,7 +102,11 @@ Public Class LancamentosTests
             Assert.Equal("900.00", Valor("select sum(Valor) from contabilidade where Tabela = ? and IdTabela = ? and Flag = 'C'", codigoTabela, id))
 
             ' Found again by its code; changed; the rows are replaced, not doubled.
-            l.Clicar(form, "BttNovo") : l.Responder() : l.Sincronizar(form) : l.Responder()
+            l.Clicar(form, "BttNovo")
+            ProgramaDeTeste.Esperar(Function()
+                                        l.Responder()
+                                        Return l.Texto(form, "lvItem") = "0"
+                                    End Function, "Novo não limpou a tela")
             l.Chamar(form, If(tabela = "pagar", "LocalizarLanctoPagar", "LocalizarLanctoReceber"), CDbl(id)) : l.Sincronizar(form)
             Assert.Equal(doc, l.Texto(form, "txtNumeroDocumento"))
             Assert.Equal(If(tabela = "pagar", "3", "2"), l.Texto(form, "lvItemVenc"))
