@@ -57,49 +57,64 @@ Namespace My
             Return CType(Me(nome), String)
         End Function
 
-        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+        <Global.System.Configuration.UserScopedSettingAttribute(),  _
          Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.Configuration.DefaultSettingValueAttribute("127.0.0.1")>  _
-        Public ReadOnly Property MySqlHost() As String
+        Public Property MySqlHost() As String
             Get
                 Return Texto("MySqlHost")
             End Get
+            Set
+                Me("MySqlHost") = value
+            End Set
         End Property
 
-        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+        <Global.System.Configuration.UserScopedSettingAttribute(),  _
          Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.Configuration.DefaultSettingValueAttribute("3307")>  _
-        Public ReadOnly Property MySqlPort() As String
+        Public Property MySqlPort() As String
             Get
                 Return Texto("MySqlPort")
             End Get
+            Set
+                Me("MySqlPort") = value
+            End Set
         End Property
 
-        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+        <Global.System.Configuration.UserScopedSettingAttribute(),  _
          Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.Configuration.DefaultSettingValueAttribute("financeiro")>  _
-        Public ReadOnly Property MySqlDatabase() As String
+        Public Property MySqlDatabase() As String
             Get
                 Return Texto("MySqlDatabase")
             End Get
+            Set
+                Me("MySqlDatabase") = value
+            End Set
         End Property
 
-        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+        <Global.System.Configuration.UserScopedSettingAttribute(),  _
          Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.Configuration.DefaultSettingValueAttribute("financeiro")>  _
-        Public ReadOnly Property MySqlUser() As String
+        Public Property MySqlUser() As String
             Get
                 Return Texto("MySqlUser")
             End Get
+            Set
+                Me("MySqlUser") = value
+            End Set
         End Property
 
-        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+        <Global.System.Configuration.UserScopedSettingAttribute(),  _
          Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.Configuration.DefaultSettingValueAttribute("financeiro")>  _
-        Public ReadOnly Property MySqlPassword() As String
+        Public Property MySqlPassword() As String
             Get
                 Return Texto("MySqlPassword")
             End Get
+            Set
+                Me("MySqlPassword") = value
+            End Set
         End Property
 
         <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _

@@ -254,13 +254,6 @@ Namespace Financeiro.NET
         End Sub
     End Class
 
-    Public Class frmMySqlConfig
-        Inherits Form
-        Public Sub New()
-            Me.Text = "Configurar Conexão"
-        End Sub
-    End Class
-
     Public Class frmMySqlBackUp
         Inherits Form
         Public Sub New()
