@@ -254,20 +254,6 @@ Namespace Financeiro.NET
         End Sub
     End Class
 
-    Public Class frmMySqlBackUp
-        Inherits Form
-        Public Sub New()
-            Me.Text = "Criar Backup"
-        End Sub
-    End Class
-
-    Public Class frmMySqlRestore
-        Inherits Form
-        Public Sub New()
-            Me.Text = "Restaurar Backup"
-        End Sub
-    End Class
-
     Public Class frmRastreamento
         Inherits Form
         Public Sub New()
