@@ -34,8 +34,8 @@ Namespace Modulos
 
         Public pstrSistema As String = "Financeiro.NET"
 
-        ' The key the screens' DECODE reads the audit trail with (frmPagamento.4.vb, frmRecebimento.3.vb).
-        Private Const CHAVE_RASTREAMENTO As String = "CHAVE_RASTREAMENTO"
+        ' The key the screens' DECODE reads the audit trail with (frmPagamento.4.vb, frmRecebimento.3.vb, frmRastreamento).
+        Friend Const CHAVE_RASTREAMENTO As String = "CHAVE_RASTREAMENTO"
 
         ''' <summary>
         ''' Value of configuracoes.nome in the default database, or in the schema bancoDados when

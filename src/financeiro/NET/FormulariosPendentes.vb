@@ -254,13 +254,6 @@ Namespace Financeiro.NET
         End Sub
     End Class
 
-    Public Class frmRastreamento
-        Inherits Form
-        Public Sub New()
-            Me.Text = "Rastreamento das Operações"
-        End Sub
-    End Class
-
     Public Class frmTeste
         Inherits Form
         Public Sub New()
