@@ -370,7 +370,8 @@ Partial Public Class frmPrincipal
     End Sub
 
     Private Sub TrocarEmpresaToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles TrocarEmpresaToolStripMenuItem.Click
-
+        ' The same dialog as at the start: it sets intIdEmpresa and the status bar's company.
+        frmSelecionarRegional.ShowDialog(Me)
     End Sub
 
     Private Sub HistóricoToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles HistóricoToolStripMenuItem.Click
