@@ -153,8 +153,11 @@ Public Class FerramentasTests
     Public Sub TrocarDeUsuarioVoltaAoLoginEOutroLoginAbreAJanelaPrincipal()
         Using programa = Entrar("admin", "admin")
             Dim c = programa.Controle
+            Dim linhasAdmin As Integer = CInt(Valor("SELECT COUNT(*) FROM financeiro.rastreamento WHERE login_usuario = 'admin'"))
             c.ClicarMenu("TrocarDeUsuárioToolStripMenuItem1")
             ProgramaDeTeste.Esperar(Function() c.Aberta("frmLogin") AndAlso c.Principal() Is Nothing, "Trocar de Usuário não voltou ao login")
+            ' The exit from the main window is audited before the connection closes.
+            Assert.Equal(linhasAdmin + 1, CInt(Valor("SELECT COUNT(*) FROM financeiro.rastreamento WHERE login_usuario = 'admin'")))
             programa.EntrarEEsperar("maria", "maria123")
             Assert.Equal("Maria", c.Principal()("usuario"))
             Assert.False(programa.Terminou())

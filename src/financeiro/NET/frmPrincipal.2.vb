@@ -339,13 +339,14 @@ Partial Public Class frmPrincipal
     End Sub
 
     ''' <summary>
-    ''' The connection is closed before the login form is shown, so the next login opens its own
-    ''' connection.
+    ''' The login form is shown before this window closes, so the program goes on. The connection is
+    ''' closed once this window has closed (its FormClosing still audits the exit), so the next
+    ''' login opens its own connection.
     ''' </summary>
     Private Sub TrocarDeUsuárioToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles TrocarDeUsuárioToolStripMenuItem1.Click
-        Modulos.classMySQL.Desconectar()
         frmLogin.Show()
         Me.Close()
+        Modulos.classMySQL.Desconectar()
     End Sub
 
     Private Sub UsuáriosToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles UsuáriosToolStripMenuItem.Click
