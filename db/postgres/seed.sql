@@ -313,3 +313,33 @@ INSERT INTO caixa_movimento (empresa_id, caixa_id, tipo, historico, data, hora, 
  (1, -1, 8, 6, CURRENT_DATE - 8, '15:00', CURRENT_DATE + 15, 640.00, 0, 1, false, 9, 9, 7002, 1, 1, 2101, 4, 'FORNECEDOR GAMA S/A', '33.444.555/0001-10', 'NF 45990', '341', ''),
  (1, 2, 1, 1, CURRENT_DATE, '09:30', CURRENT_DATE, 250.00, 1003, 1, false, 19, 19, 0, 1, 1, 1001, 6, 'CONSUMIDOR', '99999', 'PEDIDO 1003', '', ''),
  (1, 2, 3, 1, CURRENT_DATE, '09:45', CURRENT_DATE + 30, 180.00, 1004, 1, false, 0, 0, 0, 1, 1, 1201, 2, 'CLIENTE ALFA LTDA', '22.333.444/0001-05', 'PEDIDO 1004', '', '');
+
+-- Cash desk (Fa_10_10), payment entry (Fa_10_11, Fa_10_11_1) and payment programming (Fi_26_00).
+-- Payment types of caixa_movimento.tipo (tabelasitens 25) by the numbers the cash desk gives them:
+-- 1 cash, 2 debit card, 3 credit card, 4 cheque, 5 store credit, 6 bank slip, 8 duplicata, 30 PIX.
+UPDATE tabelasitens SET descricao = 'CARTAO DE DEBITO' WHERE tabela_id = 25 AND item = 2;
+UPDATE tabelasitens SET descricao = 'CHEQUE' WHERE tabela_id = 25 AND item = 4;
+UPDATE tabelasitens SET descricao = 'CREDIARIO' WHERE tabela_id = 25 AND item = 5;
+UPDATE tabelasitens SET descricao = 'DUPLICATA' WHERE tabela_id = 25 AND item = 8;
+INSERT INTO tabelasitens (tabela_id, item, descricao) VALUES (25, 6, 'BOLETO BANCARIO'), (25, 30, 'PIX');
+-- Fa_11_00 opens a register for a day from the cash desk. Fa_10_11 and Fi_26_00 are opened by the
+-- screens that hand them a payment (Fa_10_10 ...), not from the program list.
+INSERT INTO menus_itens (menu_id, ordem, programa, descricao) VALUES (1, 6, 'Fa_11_00', 'Abertura de caixa');
+DELETE FROM menus_itens WHERE programa IN ('Fa_10_11', 'Fi_26_00');
+-- Instalments of the payment entry: up to 12 (item 38); PIX: 60 s of waiting, production (item 109).
+INSERT INTO empresa_parametro (empresa_id, item, campo_valor, campo_string, status, usuario, grupo, tabela) VALUES
+ (1, 109, 60, '1', false, 4, 0, 1);
+-- A Santander account with the company's PIX key (the bank's PIX service: stubs/PixBanco).
+INSERT INTO banco (record_id, banco, nome, agencia, dig_agencia, conta, dig_conta) VALUES (4, '033', 'BANCO SANTANDER S.A.', '0003', '', '13000123', '4');
+SELECT setval('banco_record_id_seq', 4);
+INSERT INTO contas (empresa_id, descricao, auxiliar, filho, sub_conta, tipo, titulos, situacao, grupo, contabil, financeiro, padrao) VALUES
+ (1, 'BANCO SANTANDER C/C', 1003, 1, false, 11, false, 3, 7, true, true, false);
+INSERT INTO empresa_bancos (empresa_id, auxiliar, banco, agencia, conta, chave_pix, tipo_chave_pix) VALUES
+ (1, 1003, '033', '0003', '13000123', 'pix@empresademo.com.br', 4);
+-- Order 1005, open, for CLIENTE ALFA: 10 x 15,00 with 10% IPI and 2 x 25,00 with 5,00 of ICMS-ST:
+-- 200,00 of goods + 20,00 of taxes = 220,00.
+INSERT INTO pedido (empresa_id, pedido, uso, tipo, emissao, entrega, hora, cliente_id, cgc_cic, vendedor, itens, situacao, caixa, cfo, tabela, plano_pagamento, plano_pagamento_id, cambio) VALUES
+ (1, 1005, 1, 1, CURRENT_DATE, CURRENT_DATE, '10:15', 2, '22.333.444/0001-05', 1, 2, true, 0, '5102', 1, 1, 1, 1);
+INSERT INTO pedido_item (empresa_id, pedido, uso, item, status, tipo, codigo, produto, produto_id, estoque_id, unidade, unidade_nro, quantidade, unitario, ipi, valor_icms_st, aliquota, cfo, marca) VALUES
+ (1, 1005, 1, 1, true, 1, '0001', 'PARAFUSO SEXTAVADO 10MM', 1, 1, 'UN', 1, 10, 15.00, 10, 0, 18, '5102', 'GAMA'),
+ (1, 1005, 1, 2, true, 1, '0002', 'PORCA SEXTAVADA 10MM', 2, 2, 'UN', 1, 2, 25.00, 0, 5.00, 18, '5102', 'GAMA');

@@ -193,8 +193,8 @@ namespace dataset
                 Coluna("empresa_id", typeof(int));
                 Coluna("plano", typeof(short));
                 Coluna("descricao", typeof(string));
-                Coluna("juro", typeof(decimal));
-                Coluna("desconto", typeof(decimal));
+                Coluna("juro", typeof(double));
+                Coluna("desconto", typeof(double));
                 Coluna("web", typeof(bool));
                 ChaveNegativa();
             }

@@ -225,6 +225,7 @@ namespace financeiro
         private void calculaImpostos()
         {
             Calcular_Impostos = new Calculos_Nota();
+            Calcular_Impostos.CalculaPedido(dt_pedido_item);
 
             // For a walk-in client ("CONSUMIDOR") no tax is computed, and valor_impostos keeps
             // whatever value it already had.

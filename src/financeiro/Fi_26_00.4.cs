@@ -16,8 +16,6 @@ namespace financeiro
 {
     public partial class Fi_26_00 : Form_pai2
     {
-        bool sispag;
-
         private void TelaPadraoSispag()
         {
             sispag = true;

@@ -1,5 +1,6 @@
 // Mestre.Properties.Settings: the settings the screens read: the company (SettingEmpresa), the user
-// (SettingUsuario), the company's CNPJ (SettingCnpj) and the PostgreSQL connection.
+// (SettingUsuario), the company's CNPJ (SettingCnpj), the PostgreSQL connection and the banks' PIX service
+// (PixBancoUrl; PixCertificado / PixCertificadoSenha: Banco do Brasil's client certificate).
 using System.Configuration;
 
 namespace Mestre.Properties
@@ -39,6 +40,27 @@ namespace Mestre.Properties
         public string ConnectionString
         {
             get { return (string)this["ConnectionString"]; }
+        }
+
+        [ApplicationScopedSetting]
+        [DefaultSettingValue("http://127.0.0.1:8095/")]
+        public string PixBancoUrl
+        {
+            get { return (string)this["PixBancoUrl"]; }
+        }
+
+        [ApplicationScopedSetting]
+        [DefaultSettingValue("")]
+        public string PixCertificado
+        {
+            get { return (string)this["PixCertificado"]; }
+        }
+
+        [ApplicationScopedSetting]
+        [DefaultSettingValue("")]
+        public string PixCertificadoSenha
+        {
+            get { return (string)this["PixCertificadoSenha"]; }
         }
     }
 }
