@@ -326,6 +326,9 @@ INSERT INTO tabelasitens (tabela_id, item, descricao) VALUES (25, 6, 'BOLETO BAN
 -- screens that hand them a payment (Fa_10_10 ...), not from the program list.
 INSERT INTO menus_itens (menu_id, ordem, programa, descricao) VALUES (1, 6, 'Fa_11_00', 'Abertura de caixa');
 DELETE FROM menus_itens WHERE programa IN ('Fa_10_11', 'Fi_26_00');
+-- Payment form rules (mensagens 27: plan id | the plan's days | from value | to value): plan 2
+-- (30/60 days) is offered from 500,00 on.
+UPDATE mensagens SET descricao = '2|30/60|500|999999' WHERE empresa_id = 1 AND tipo = '27';
 -- Instalments of the payment entry: up to 12 (item 38); PIX: 60 s of waiting, production (item 109).
 INSERT INTO empresa_parametro (empresa_id, item, campo_valor, campo_string, status, usuario, grupo, tabela) VALUES
  (1, 109, 60, '1', false, 4, 0, 1);

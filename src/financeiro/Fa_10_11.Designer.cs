@@ -80,6 +80,7 @@ namespace financeiro
             panel_intervalo = Painel("panel_intervalo", 190, 124, 170, 48);
             label15 = Rotulo("Parcelas", 6, 4);
             txtCondicao = Mascara("txtCondicao", "99", 6, 20, 50);
+            txtCondicao.Text = "1";
             label16 = Rotulo("Intervalo", 80, 4);
             txtIntervalo = Mascara("txtIntervalo", "999", 80, 20, 50);
             panel_intervalo.Controls.AddRange(new Control[] { label15, txtCondicao, label16, txtIntervalo });
@@ -87,6 +88,7 @@ namespace financeiro
             panel_dia_fixo = Painel("panel_dia_fixo", 370, 124, 150, 48);
             label7 = Rotulo("Parcelas", 6, 4);
             txtParcelas_dia = Mascara("txtParcelas_dia", "99", 6, 20, 50);
+            txtParcelas_dia.Text = "1";
             label12 = Rotulo("Dia", 80, 4);
             txtDiaFixo = Mascara("txtDiaFixo", "99", 80, 20, 50);
             panel_dia_fixo.Controls.AddRange(new Control[] { label7, txtParcelas_dia, label12, txtDiaFixo });
@@ -218,7 +220,8 @@ namespace financeiro
 
         private static RadioButton Opcao(string nome, int x, int y)
         {
-            return new RadioButton { Name = nome, Location = new Point(x, y), Size = new Size(18, 18) };
+            // Out of the tab order: a radio button that gets the focus checks itself.
+            return new RadioButton { Name = nome, Location = new Point(x, y), Size = new Size(18, 18), TabStop = false };
         }
 
         private static Meus_Controles.painel_com_bordas Painel(string nome, int x, int y, int largura, int altura)

@@ -113,10 +113,12 @@ namespace financeiro
             comboPlano = new ComboBox { Name = "comboPlano", Location = new Point(4, 28), Size = new Size(170, 21), DropDownStyle = ComboBoxStyle.DropDownList, DataSource = bsPlanos, DisplayMember = "parcelas", ValueMember = "plano" };
             label5 = Rotulo("Parcelas", 184, 30);
             txtCondicao = Campo("txtCondicao", 240, 28, 40);
+            txtCondicao.Text = "1";
             label6 = Rotulo("Intervalo", 290, 30);
             txtIntervalo = Campo("txtIntervalo", 346, 28, 30);
             label7 = Rotulo("Parcelas", 384, 30);
             txtParcelas_dia = Campo("txtParcelas_dia", 440, 28, 40);
+            txtParcelas_dia.Text = "1";
             label8 = Rotulo("Dia", 486, 30);
             txtDiaFixo = Campo("txtDiaFixo", 516, 28, 40);
             ckInicio = new CheckBox { Name = "ckInicio", Text = "Primeiro vencimento", Location = new Point(4, 56), Size = new Size(150, 20) };
