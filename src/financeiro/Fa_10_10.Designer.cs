@@ -106,7 +106,7 @@ namespace financeiro
             label9 = Rotulo("Falta lançar", 670, 390);
             lblValorDiferenca = Valor("lblValorDiferenca", 670, 406);
             ck_imprimir = new CheckBox { Name = "ck_imprimir", Text = "Imprimir", Location = new Point(190, 440), Size = new Size(100, 22) };
-            btn_finalizar = Botao("btn_finalizar", "Finalizar (F12)", 630, 436, 140);
+            btn_finalizar = Botao("btn_finalizar", "Finalizar", 630, 436, 140);
             btn_finalizar.Click += btn_finalizar_Click;
 
             SuspendLayout();

@@ -109,5 +109,37 @@ namespace Screens.Tests
                 Assert.Equal(new object[] { false, 2 }, new[] { pedido["em_uso"], pedido["caixa"] });
             }
         }
+    
+        [Fact]
+        public void Fa_10_10_oferece_abrir_o_caixa_nao_aberto_no_dia_pelo_Fa_11_00()
+        {
+            using (new Retrato(new[] { "caixa" }))
+            {
+                Tela.LimpaMensagens();
+                var caixa = (financeiro.Fa_10_10)Tela.Executa(() => Principal.Abre().AbrirPrograma("Fa_10_10"));
+                Tela.Processa();
+                try
+                {
+                    Tela.AoAbrir = f => Tela.Chama(f, "btnAbrir_Click", f, EventArgs.Empty);
+                    Tela.Executa(() =>
+                    {
+                        caixa.date_caixa.Value = DateTime.Today.AddDays(1);
+                        Button registro = caixa.group_caixas.Controls.OfType<Button>().First(b => b.Text == "CAIXA 01");
+                        Assert.Equal("nao_aberto", registro.Tag);
+                        Tela.Chama(caixa, "btn_caixa_Click", registro, EventArgs.Empty);
+                    });
+                    Tela.Processa();
+                    Assert.Equal("Caixa não aberto para esta data!!! Deseja abrí-lo agora?", Tela.UltimaMensagem());
+                    long aberto = sql.RetornaScalar("SELECT record_id FROM caixa WHERE descricao = 'CAIXA 01' AND status = true AND abertura_dia = CURRENT_DATE + 1");
+                    Assert.True(aberto > 0);
+                    Assert.Equal((int)aberto, Tela.Executa(() => caixa.group_caixas.Controls.OfType<Button>().First(b => b.Text == "CAIXA 01").Tag));
+                }
+                finally
+                {
+                    Tela.AoAbrir = null;
+                    Tela.Executa(() => { if (!caixa.IsDisposed) caixa.Close(); });
+                }
+            }
+        }
     }
 }
