@@ -27,7 +27,6 @@ namespace financeiro
         public decimal valor_desconto = 0;
         public decimal valor_impostos = 0;
         public int local_x, local_y;
-        public string lista_vendedores = "";
 
         public DataTable dt_pedido = new DataTable();
         public DataTable dt_pedido_item = new DataTable();
