@@ -1,8 +1,13 @@
-// Namespaces that Fi_04_00.2.cs and Fi_23_00.cs name in their using lines but take nothing from (the
-// modules nota, compras, financeiro2 and estoque, and Mestre.classes.access). A using of a namespace that
-// exists nowhere does not compile; these declarations add no type.
-namespace nota { }
-namespace compras { }
-namespace financeiro2.Telas { }
+// Namespaces the screens' files import with "using" but from which they use nothing (Fi_04_00.2.cs,
+// Fi_23_00.cs, Fa_10_11, Fi_26_00): a using of a namespace that exists nowhere does not compile, so each is
+// declared here, empty; these declarations add no type.
 namespace estoque { }
+namespace financeiro2.Telas { }
 namespace Mestre.classes.access { }
+namespace Cobranca_classes { }
+namespace Mestre.Pix.brasil { }
+namespace Mestre.classes.qrcode { }
+namespace Meus_Controles.botoes { }
+namespace Meus_Controles.texto { }
+namespace Meus_Controles.classes { }
+namespace nota.calculos { }
