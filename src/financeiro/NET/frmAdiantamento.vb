@@ -110,7 +110,7 @@ Public Class frmAdiantamento
 
     Private Function LimpaListaContasAPagar()
 
-        For Each item In Me.lvListaContasPagar.Items
+        For Each item In Me.lvListaContasPagar.Items.Cast(Of ListViewItem)().ToArray()
             item.Remove()
         Next
 

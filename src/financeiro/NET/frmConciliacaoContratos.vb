@@ -290,7 +290,7 @@ Public Class frmConciliacaoContratos
     End Sub
 
     Private Function LimpaListaConciliacaoContratos()
-        For Each x In lvListaConciliacaoContratos.Items
+        For Each x In lvListaConciliacaoContratos.Items.Cast(Of ListViewItem)().ToArray()
             x.Remove()
         Next
     End Function

@@ -85,7 +85,7 @@ Public Class frmContasContabil
     End Sub
 
     Private Function LimpaListaContasContabil()
-        For Each item In lvListaContasContabil.Items
+        For Each item In lvListaContasContabil.Items.Cast(Of ListViewItem)().ToArray()
             item.Remove()
         Next
     End Function

@@ -271,7 +271,7 @@ Public Class frmContasPagar
     End Sub
 
     Private Function LimpaListaContasAPagar()
-        For Each itemRemove In Me.lvListaContasPagar.Items
+        For Each itemRemove In Me.lvListaContasPagar.Items.Cast(Of ListViewItem)().ToArray()
             itemRemove.Remove()
         Next
     End Function

@@ -99,7 +99,7 @@ Public Class frmContasReceber
         rs.Close()
     End Sub
     Private Function LimpaListaContasAReceber()
-        For Each li In lvListaContasReceber.Items
+        For Each li In lvListaContasReceber.Items.Cast(Of ListViewItem)().ToArray()
             li.Remove()
         Next
     End Function

@@ -202,7 +202,7 @@ Partial Public Class frmLanctoReceber
 
     Private Sub AdicionarArquivo(ByVal diretorio As String)
         'Limpar a lista
-        For Each itm In lvArquivos.Items
+        For Each itm In lvArquivos.Items.Cast(Of ListViewItem)().ToArray()
             itm.Remove()
         Next
         'percorrer o diretorio

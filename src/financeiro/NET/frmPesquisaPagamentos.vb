@@ -197,7 +197,7 @@ Public Class frmPesquisaPagamentos
 
     Private Function LimpaListaPagamentos()
 
-        For Each Item In lvListaPagamentos.Items
+        For Each Item In lvListaPagamentos.Items.Cast(Of ListViewItem)().ToArray()
             Item.Remove()
         Next
 
