@@ -86,7 +86,7 @@ Partial Public Class frmLanctoReceber
             SelectNextControl(ActiveControl, True, True, True, True)
         ElseIf e.KeyCode = Keys.F3 Then
             ' The method name passed here must match LocalizarLanctoReceber exactly.
-            Call PesquisarLanctoPagar(Me, "LocalizarLanctoReceber")
+            Call PesquisarLanctoReceber(Me, "LocalizarLanctoReceber")
         ElseIf e.KeyCode = Keys.Enter Then
             SelectNextControl(ActiveControl, True, True, True, True)
         End If
