@@ -169,7 +169,7 @@ Partial Class frmCadastroCentroCusto
         Me.chkSaida.Name = "chkSaida"
         Me.chkSaida.Size = New System.Drawing.Size(146, 24)
         Me.chkSaida.TabIndex = 13
-        Me.chkSaida.Text = "Só Lacto Receber"
+        Me.chkSaida.Text = "Só Lanc. Pagar"
         Me.chkSaida.UseVisualStyleBackColor = True
         '
         'chkEntrada
@@ -180,7 +180,7 @@ Partial Class frmCadastroCentroCusto
         Me.chkEntrada.Name = "chkEntrada"
         Me.chkEntrada.Size = New System.Drawing.Size(126, 24)
         Me.chkEntrada.TabIndex = 12
-        Me.chkEntrada.Text = "Só Lanc. Pagar"
+        Me.chkEntrada.Text = "Só Lacto Receber"
         Me.chkEntrada.UseVisualStyleBackColor = True
         '
         'chkAnalitico

@@ -1,0 +1,67 @@
+' Cadastros > Centro de Custos opened from frmPrincipal's menu: a centre ticked by its label for
+' payables only is offered by Lançamento a Pagar's cost-centre search and not by Lançamento a
+' Receber's.
+Imports Modulos
+
+<Collection("Programa")>
+Public Class CentroCustoTests
+
+    Private Shared Function Valor(sql As String, ParamArray valores() As Object) As String
+        Assert.True(classMySQL.Conectar("127.0.0.1", 3307, "financeiro", "financeiro", "financeiro"))
+        Try
+            Dim rs As New ADODB.Recordset
+            Assert.True(classMySQL.ConsultarParametros(sql, rs, valores))
+            If rs.RecordCount = 0 Then Return ""
+            Return Convert.ToString(rs.Fields(0).Value)
+        Finally
+            classMySQL.Desconectar()
+        End Try
+    End Function
+
+    ''' <summary>How many centres the screen's cost-centre search button offers for the filter.</summary>
+    Private Shared Function Oferecidos(l As ControleDosLancamentos, telas As ControleDasTelas, menu As String, form As String, filtro As String) As String
+        l.AbrirMenu(menu)
+        ProgramaDeTeste.Esperar(Function() l.Carregada(form), form & " não abriu")
+        l.Clicar(form, "btPesqCentroCusto")
+        ProgramaDeTeste.Esperar(Function() l.Aberta("frmPesquisaSimples"), "a pesquisa de centros de custo não abriu")
+        l.Definir("frmPesquisaSimples", "txtFiltro", filtro)
+        telas.ClicarEEsperar("frmPesquisaSimples", "btPesquisar")
+        Dim quantos As String = l.Texto("frmPesquisaSimples", "lvResultado")
+        l.Clicar("frmPesquisaSimples", "btFechar")
+        ProgramaDeTeste.Esperar(Function() Not l.Aberta("frmPesquisaSimples"), "a pesquisa não fechou")
+        Return quantos
+    End Function
+
+    <Fact>
+    Public Sub CentroSoDoPagarEOferecidoNoLancamentoAPagarENaoNoAReceber()
+        Dim descricao As String = "TESTE CC " & Guid.NewGuid().ToString("N").Substring(0, 8).ToUpper()
+        Dim form As String = "frmCadastroCentroCusto"
+        Using programa As New ProgramaDeTeste()
+            programa.EntrarEEsperar("admin", "admin")
+            Dim l = programa.Criar(Of ControleDosLancamentos)()
+            Dim telas = programa.Criar(Of ControleDasTelas)()
+            l.AbrirMenu("CentroDeCustosToolStripMenuItem")
+            ProgramaDeTeste.Esperar(Function() l.Aberta(form), form & " não abriu")
+            l.Clicar(form, "btNovo") : l.Sincronizar(form)
+            l.Definir(form, "txtCodigoString", "9.9" & (DateTime.Now.Ticks Mod 10) & "." & (DateTime.Now.Ticks \ 10 Mod 1000).ToString("000"))
+            l.Definir(form, "txtDescricao", descricao)
+            ' The account as LocalizarConta fills it for Matriz (the seed's accounts are Matriz's).
+            l.Definir(form, "txtCodigoConta", "7")
+            l.Definir(form, "txtDescricaoConta", "DESPESAS ADMINISTRATIVAS")
+            l.Definir(form, "txtConta", "3.1.1.02.0001")
+            telas.Marcar(form, "Só Lanc. Pagar", True)
+            telas.Marcar(form, "Só Lacto Receber", False)
+            l.Clicar(form, "btSalvar")
+            ProgramaDeTeste.Esperar(Function()
+                                        l.Responder()
+                                        Return l.Mensagens().Length > 0
+                                    End Function, "salvar não mostrou mensagem")
+            Assert.Equal({"Salvo."}, l.Mensagens())
+            Assert.Equal("0|1", Valor("SELECT CONCAT(entrada, '|', saida) FROM centro_custo WHERE descricao = ?", descricao))
+
+            Assert.Equal("1", Oferecidos(l, telas, "menuMovimentacaoContasPagarLancamento", "frmLanctoPagar", descricao))
+            Assert.Equal("0", Oferecidos(l, telas, "LançamentoToolStripMenuItem", "frmLanctoReceber", descricao))
+        End Using
+    End Sub
+
+End Class
