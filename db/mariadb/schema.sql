@@ -211,7 +211,8 @@ CREATE TABLE IF NOT EXISTS diario_det (
   descricao_historico_padrao VARCHAR(255) NOT NULL DEFAULT '',
   deb_cred CHAR(1) NOT NULL DEFAULT 'D',
   data_bmp DATE NULL,
-  KEY ix_diario_det_diario (id_diario)
+  KEY ix_diario_det_diario (id_diario),
+  CONSTRAINT fk_diario_det_diario FOREIGN KEY (id_diario) REFERENCES diario (id) ON DELETE CASCADE
 ) ENGINE=InnoDB;
 
 -- ---------------------------------------------------------------------------------------------
@@ -720,7 +721,8 @@ CREATE TABLE IF NOT EXISTS diario_det (
   descricao_historico_padrao VARCHAR(255) NOT NULL DEFAULT '',
   deb_cred CHAR(1) NOT NULL DEFAULT 'D',
   data_bmp DATE NULL,
-  KEY ix_diario_det_diario (id_diario)
+  KEY ix_diario_det_diario (id_diario),
+  CONSTRAINT fk_diario_det_diario FOREIGN KEY (id_diario) REFERENCES diario (id) ON DELETE CASCADE
 ) ENGINE=InnoDB;
 
 CREATE TABLE IF NOT EXISTS saldo (
