@@ -20,8 +20,8 @@ Namespace My
         End Sub
 
         Private Sub MyApplication_UnhandledException(sender As Object, e As Global.Microsoft.VisualBasic.ApplicationServices.UnhandledExceptionEventArgs) Handles Me.UnhandledException
-            ' A thread being aborted (its AppDomain unloading) is no error of a screen.
-            If TypeOf e.Exception Is Global.System.Threading.ThreadAbortException Then Exit Sub
+            ' A thread being aborted (its AppDomain unloading) is no error of a screen: it goes on out.
+            If TypeOf e.Exception Is Global.System.Threading.ThreadAbortException Then Throw e.Exception
             MsgBox(e.Exception.Message, MsgBoxStyle.Critical, "Erro")
             e.ExitApplication = False
         End Sub
