@@ -7,18 +7,6 @@ Imports Modulos
 <Collection("Programa")>
 Public Class CadastrosTests
 
-    Private Shared Function Valor(sql As String, ParamArray args() As Object) As String
-        Assert.True(classMySQL.Conectar("127.0.0.1", 3307, "financeiro", "financeiro", "financeiro"))
-        Try
-            Dim rs As New ADODB.Recordset
-            Assert.True(classMySQL.ConsultarParametros(sql, rs, args))
-            If rs.RecordCount = 0 Then Return ""
-            Return Convert.ToString(rs.Fields(0).Value, Globalization.CultureInfo.InvariantCulture)
-        Finally
-            classMySQL.Desconectar()
-        End Try
-    End Function
-
     Private Shared Function Marca() As String
         Return CStr(DateTime.Now.Ticks Mod 100000000)
     End Function
@@ -30,19 +18,6 @@ Public Class CadastrosTests
         l.AbrirMenu(menu)
         ProgramaDeTeste.Esperar(Function() l.Aberta(form), form & " não abriu")
         Return l
-    End Function
-
-    ''' <summary>Clicks and waits for the message box the click gives; returns its caption.</summary>
-    Private Shared Function ClicarEResponder(l As ControleDosLancamentos, form As String, botao As String) As String
-        Dim antes As Integer = l.Mensagens().Length
-        l.Clicar(form, botao)
-        ProgramaDeTeste.Esperar(Function()
-                                    l.Responder()
-                                    Return l.Mensagens().Length > antes
-                                End Function, botao & " não mostrou mensagem")
-        Threading.Thread.Sleep(300)
-        l.Responder()
-        Return l.Mensagens()(antes)
     End Function
 
     ''' <summary>Novo, the given fields (name, value pairs), Salvar; returns the new record's code.</summary>

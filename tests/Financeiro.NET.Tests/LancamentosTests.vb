@@ -5,18 +5,6 @@ Imports Modulos
 <Collection("Programa")>
 Public Class LancamentosTests
 
-    Private Shared Function Valor(sql As String, ParamArray args() As Object) As String
-        Assert.True(classMySQL.Conectar("127.0.0.1", 3307, "financeiro", "financeiro", "financeiro"))
-        Try
-            Dim rs As New ADODB.Recordset
-            Assert.True(classMySQL.ConsultarParametros(sql, rs, args))
-            If rs.RecordCount = 0 Then Return ""
-            Return Convert.ToString(rs.Fields(0).Value, Globalization.CultureInfo.InvariantCulture)
-        Finally
-            classMySQL.Desconectar()
-        End Try
-    End Function
-
     ''' <summary>Logs in as admin and opens the screen of the given menu item.</summary>
     Private Shared Function Abrir(programa As ProgramaDeTeste, menu As String, form As String) As ControleDosLancamentos
         programa.EntrarEEsperar("admin", "admin")
@@ -24,19 +12,6 @@ Public Class LancamentosTests
         l.AbrirMenu(menu)
         ProgramaDeTeste.Esperar(Function() l.Carregada(form), form & " não abriu")
         Return l
-    End Function
-
-    ''' <summary>Clicks and waits for the message box the click gives; returns its caption.</summary>
-    Private Shared Function ClicarEResponder(l As ControleDosLancamentos, form As String, botao As String) As String
-        Dim antes As Integer = l.Mensagens().Length
-        l.Clicar(form, botao)
-        ProgramaDeTeste.Esperar(Function()
-                                    l.Responder()
-                                    Return l.Mensagens().Length > antes
-                                End Function, botao & " não mostrou mensagem")
-        Threading.Thread.Sleep(300)
-        l.Responder()
-        Return l.Mensagens()(antes)
     End Function
 
     Private Shared Sub PreencherCabecalho(l As ControleDosLancamentos, form As String, doc As String)

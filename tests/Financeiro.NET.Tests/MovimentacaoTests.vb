@@ -6,18 +6,6 @@ Imports Modulos
 <Collection("Programa")>
 Public Class MovimentacaoTests
 
-    Private Shared Function Valor(sql As String, ParamArray args() As Object) As String
-        Assert.True(classMySQL.Conectar("127.0.0.1", 3307, "financeiro", "financeiro", "financeiro"))
-        Try
-            Dim rs As New ADODB.Recordset
-            Assert.True(classMySQL.ConsultarParametros(sql, rs, args))
-            If rs.RecordCount = 0 Then Return ""
-            Return Convert.ToString(rs.Fields(0).Value, Globalization.CultureInfo.InvariantCulture)
-        Finally
-            classMySQL.Desconectar()
-        End Try
-    End Function
-
     Private Shared Sub Gravar(sql As String, ParamArray args() As Object)
         Assert.True(classMySQL.Conectar("127.0.0.1", 3307, "financeiro", "financeiro", "financeiro"))
         Try
@@ -40,19 +28,6 @@ Public Class MovimentacaoTests
         ProgramaDeTeste.Esperar(Function() l.Aberta(form), form & " não abriu")
         l.Sincronizar(form)
     End Sub
-
-    ''' <summary>Clicks and waits for the message box the click gives; returns its caption.</summary>
-    Private Shared Function ClicarEResponder(l As ControleDosLancamentos, form As String, botao As String) As String
-        Dim antes As Integer = l.Mensagens().Length
-        l.Clicar(form, botao)
-        ProgramaDeTeste.Esperar(Function()
-                                    l.Responder()
-                                    Return l.Mensagens().Length > antes
-                                End Function, botao & " não mostrou mensagem")
-        Threading.Thread.Sleep(300)
-        l.Responder()
-        Return l.Mensagens()(antes)
-    End Function
 
     ''' <summary>Launches an advance of supplier 1 in frmLanctoAdiantamento (F7); returns its id.</summary>
     Private Shared Function LancarAdiantamento(l As ControleDosLancamentos, doc As String, valor As String) As Integer
