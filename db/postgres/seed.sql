@@ -395,3 +395,23 @@ INSERT INTO pedido (empresa_id, pedido, uso, tipo, emissao, entrega, hora, clien
 INSERT INTO pedido_item (empresa_id, pedido, uso, item, status, tipo, codigo, produto, produto_id, estoque_id, unidade, unidade_nro, quantidade, unitario, ipi, valor_icms_st, aliquota, cfo, marca) VALUES
  (1, 1005, 1, 1, true, 1, '0001', 'PARAFUSO SEXTAVADO 10MM', 1, 1, 'UN', 1, 10, 15.00, 10, 0, 18, '5102', 'GAMA'),
  (1, 1005, 1, 2, true, 1, '0002', 'PORCA SEXTAVADA 10MM', 2, 2, 'UN', 1, 2, 25.00, 0, 5.00, 18, '5102', 'GAMA');
+
+-- Sales order (Ge_23_23). Item 95: the discount rule is on, limited by the company's ceiling (item 37, 10%):
+-- above it a manager (empresa_senhas tipo_usuario 2: ADMIN / admin) authorises through padrao.Pa_20_00.
+-- Item 82: the discount is given on the order's subtotal; 101: total decimals; 108: no financial check;
+-- 93: the price decimals of item 29. Item 34: footer|taxes on the print|default CFOP. Item 36: the fiscal coupon
+-- printer (1 = Daruma, whose stand-in writes to cupom_daruma.txt). Item 58: e-mail server|port|ssl|sender|
+-- password|copy, the local SMTP catcher of scripts/web.sh. Item 5 holds the last order number (1005 is seeded).
+INSERT INTO empresa_parametro (empresa_id, item, campo_valor, campo_string, status, usuario, grupo, tabela) VALUES
+ (1, 95, 1, '', true, 4, 1, 2),
+ (1, 82, 0, '', false, 4, 1, 2),
+ (1, 101, 2, '', false, 4, 1, 2),
+ (1, 108, 0, '', false, 4, 1, 2),
+ (1, 93, -1, '', false, 4, 1, 2),
+ (1, 58, 0, '127.0.0.1|2525|false|vendas@empresademo.com.br||gerencia@empresademo.com.br', false, 4, 1, 2);
+UPDATE empresa_parametro SET campo_string = 'OBRIGADO PELA PREFERENCIA|true|5102' WHERE empresa_id = 1 AND item = 34;
+UPDATE empresa_parametro SET campo_valor = 1 WHERE empresa_id = 1 AND item = 36;
+UPDATE empresa_parametro SET campo_valor = GREATEST(campo_valor, 1005) WHERE empresa_id = 1 AND item = 5;
+-- Tax rules of the order (tabelasitens 40; a client's calcula_impostos picks one), and IPI on the nut.
+INSERT INTO tabelasitens (tabela_id, item, descricao) VALUES (40, 1, 'ICMS E IPI DO PRODUTO');
+UPDATE estoque SET ipi = 10 WHERE empresa_id = 1 AND codigo = '0002';

@@ -102,7 +102,7 @@ namespace dataset
                 Coluna("item", typeof(short));
                 Coluna("status", typeof(bool));
                 Coluna("tipo", typeof(int));
-                Coluna("operacao", typeof(int));
+                Coluna("operacao", typeof(bool));
                 Coluna("codigo", typeof(string));
                 Coluna("produto", typeof(string));
                 Coluna("produto_id", typeof(int));
@@ -127,7 +127,6 @@ namespace dataset
                 Coluna("imp_vii", typeof(double));
                 Coluna("cfo", typeof(string));
                 Coluna("cst", typeof(string));
-                Coluna("cf_codigo", typeof(string));
                 Coluna("marca", typeof(string));
                 Coluna("grade", typeof(string));
                 Coluna("observacao", typeof(string));

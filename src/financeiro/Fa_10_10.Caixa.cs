@@ -164,7 +164,7 @@ namespace financeiro
 
             if (Convert.ToInt32(p["tipo"]) == 2)
                 btn_situacao.Text = "ORÇAMENTO";
-            else if (sql.RetornaScalar("SELECT count(*) FROM caixa_movimento WHERE empresa_id = @empresa AND uso = 1 AND pedido = @pedido", Parametros("pedido", numero)) > 0)
+            else if (sql.RetornaScalar("SELECT count(*) FROM caixa_movimento WHERE empresa_id = @empresa AND uso = 1 AND pedido = @pedido AND nrocomum <> -1", Parametros("pedido", numero)) > 0)
                 btn_situacao.Text = "FINANCEIRO FECHADO";
             else if ((bool)p["em_uso"] && p["nome_maquina_uso"].ToString().Trim() != Environment.MachineName.Trim())
                 btn_situacao.Text = "PEDIDO EM USO";

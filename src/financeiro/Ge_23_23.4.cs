@@ -263,7 +263,7 @@ namespace financeiro
                         DataRow[] ver = Vendedores.Select("numero = " + dts4.pedido.Rows[0]["vendedor"].ToString());
                         if (ver.Length > 0)
                         {
-                            cb_vendedores.SelectedValue = dts4.pedido.Rows[0]["vendedor"].ToString();
+                            cb_vendedores.SelectedValue = dts4.pedido.Rows[0]["vendedor"];
                         }
                         else
                         {
@@ -275,7 +275,7 @@ namespace financeiro
                                 row["nome"] = verificaVendedor[0]["nome"];
                                 row["vendedor_ativo"] = verificaVendedor[0]["vendedor_ativo"];
                                 Vendedores.Rows.Add(row);
-                                cb_vendedores.SelectedValue = dts4.pedido.Rows[0]["vendedor"].ToString(); //Seta Vendedor no combox
+                                cb_vendedores.SelectedValue = dts4.pedido.Rows[0]["vendedor"]; //Seta Vendedor no combox
                             }
                         }
 

@@ -6,7 +6,6 @@ using System.Data;
 using System.Drawing;
 using System.Linq;
 using System.Windows.Forms;
-using System.Windows;
 using System.Media;
 using System.Net.Mail;
 using System.Drawing.Design;

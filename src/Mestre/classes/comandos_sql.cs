@@ -92,6 +92,21 @@ namespace Mestre.classes
             return linhas;
         }
 
+        /// <summary>Runs statements with their bound parameters (@nome) in one transaction.</summary>
+        public long RetornaUpdate(List<KeyValuePair<string, Dictionary<string, object>>> comandos)
+        {
+            long linhas = 0;
+            using (var con = AbreConexao())
+            using (var tr = con.BeginTransaction())
+            {
+                foreach (var c in comandos)
+                    using (var cmd = Comando(con, tr, c.Key, c.Value))
+                        linhas += Math.Max(0, cmd.ExecuteNonQuery());
+                tr.Commit();
+            }
+            return linhas;
+        }
+
         public long RetornaScalar(string sql)
         {
             return RetornaScalar(sql, null);

@@ -1,0 +1,7 @@
+// Namespaces the sales order's files (Ge_23_23.4.cs, .5.cs) import with "using" but from which they use
+// nothing: each is declared here, empty, so that the imports resolve.
+namespace ProjetoNFe.classes_de_apoio { }
+namespace Fiscal { }
+namespace funcoesPAF_AC { }
+namespace Duplo { }
+namespace Utils { }
