@@ -27,6 +27,7 @@ namespace financeiro
         public decimal valor_desconto = 0;
         public decimal valor_impostos = 0;
         public int local_x, local_y;
+        /// <summary>The sellers of the order printed from the cash desk (read by the order print Fa_17_00).</summary>
         public string lista_vendedores = "";
 
         public DataTable dt_pedido = new DataTable();
