@@ -38,7 +38,7 @@ namespace financeiro
         public LinkLabel linkLabel_sefaz;
         public Button btnNovoPedido, btnAddItem, btnFechaPedido, btnOrcamento, btnPesquisaPedido, btnCliente, btnVendedor, btnConcluido, btnGerar, btnImporta, btnRegras,
             btnTrocar, btnEmail, btnCampos, btn_ordem, btn_colunas, btn_duas_vias, btn_danfe, btn_cupom, btn_agrupamento, btn_comissao, btn_estornar, btn_remover_cupom, btnXCupom,
-            btnAvancarN, btnVoltarN, btnAvancarP, btnVoltarP, btnLibUnitario, btnSalvaRodape, btnDesbloquearConfig, btnOk, btnFecharGerente, btnEnvia, btnNaoEnvia, btnCancelar,
+            btnAvancarN, btnVoltarN, btnAvancarP, btnVoltarP, btnLibUnitario, btnSalvaRodape, btnDesbloquearConfig, btnOk, btnFecharGerente, btnConfirmaDesconto, btnEnvia, btnNaoEnvia, btnCancelar,
             button_24, picNtEntradaFechar;
         public ContextMenuStrip contextMenuStrip2;
 
@@ -344,6 +344,7 @@ namespace financeiro
             rbDescValor = Novo<RadioButton>(pnDesconto, "rbDescValor", 8, 4, 80, "Valor");
             txtDescValor = Texto(pnDesconto, "txtDescValor", "Desconto", 8, 26, 90);
             txtDescPercent = Texto(pnDesconto, "txtDescPercent", "%", 108, 26, 90);
+            btnConfirmaDesconto = Botao(pnDesconto, "btnConfirmaDesconto", "OK", 8, 68, btnConfirmaDesconto_Click); btnConfirmaDesconto.Width = 90;
 
             // CPF on the coupon
             panelCpfCupom = Novo<Panel>(this, "panelCpfCupom", 380, 220, 240);

@@ -282,6 +282,35 @@ namespace financeiro
             cbEnderecos.ValueMember = "record_id";
         }
 
+        /// <summary>
+        /// The discount of the item whose discount cell was clicked (pnDesconto): the value typed, or the percentage of
+        /// the item's total. Above the product's ceiling (teto; the company's, item 37, when the product has none) a
+        /// user other than a manager needs the manager's authorisation (Pa_20_00). The rest of the screen is enabled again.
+        /// </summary>
+        private void btnConfirmaDesconto_Click(object sender, EventArgs e)
+        {
+            DataRowView item = (DataRowView)pedido_itemBindingSource.Current;
+            double total = Convert.ToDouble(item["quantidade"]) * Convert.ToDouble(item["unitario"]);
+            double valor = rbDescValor.Checked ? double.Parse(txtDescValor.Text) : Math.Round(total * double.Parse(txtDescPercent.Text) / 100, 2);
+            double teto = TetoDescontoProduto > 0 ? TetoDescontoProduto : TetoDescontoEmpresa;
+            bool liberar = true;
+            if (total > 0 && valor * 100 / total > teto && Mestre.Ge_00_00.mestre.TipoUsuario != 2)
+            {
+                MessageBox.Show("Desconto maior do que o permitido no produto!", "Atenção...", MessageBoxButtons.OK, MessageBoxIcon.Asterisk);
+                financeiro.padrao.Pa_20_00 f = new financeiro.padrao.Pa_20_00();
+                f.ShowDialog();
+                nome_usuario = f.usuario;
+                liberar = f.libera;
+            }
+            if (liberar)
+                item["desconto"] = valor;
+            pnDesconto.Visible = false;
+            lbl_dados.Enabled = cb_clientes.Enabled = txtCgc.Enabled = btnCliente.Enabled = true;
+            panel_botoes.Enabled = tabMae.Enabled = panel_botoes_grid.Enabled = true;
+            CalculaDescontoPorItem();
+            totalpedido();
+        }
+
         /// <summary>Saves the order as a quote (tipo 2), still open for changes.</summary>
         private void btnOrcamento_Click(object sender, EventArgs e)
         {

@@ -67,14 +67,20 @@ namespace Screens.Tests
                 });
                 Assert.Equal(new[] { "12,50", "237,50" }, new[] { tela.txtDesconto.Text, tela.label7.Text });
 
-                // Discounts given item by item (item 82 = 1) make the order's discount their sum.
+                // Discounts given item by item (item 82 = 1) make the order's discount their sum: 3,00 typed in the
+                // first item's panel, within the ceiling of 10% of its 120,00.
                 Tela.Executa(() =>
                 {
                     tela.tipo_desconto_aplicado_parametro82 = 1;
-                    tela.dts4.pedido_item.Rows[0]["desconto"] = 3.0;
                     tela.dts4.pedido_item.Rows[1]["desconto"] = 4.5;
-                    tela.CalculaDescontoPorItem();
+                    tela.pedido_itemBindingSource.Position = 0;
+                    tela.rbDescValor.Checked = true;
+                    tela.txtDescValor.Text = "3,00";
+                    tela.pnDesconto.Visible = true;
+                    tela.panel_botoes.Enabled = false;
+                    tela.btnConfirmaDesconto.PerformClick();
                 });
+                Assert.True(tela.panel_botoes.Enabled);
                 Assert.Equal(new[] { "7,50", "3,00" }, new[] { tela.txtDesconto.Text, tela.txtDescPerc.Text });
                 // Given on the whole order (item 82 = 0), the discount stays when the items change.
                 Tela.Executa(() =>
