@@ -3,7 +3,7 @@
 set -euo pipefail
 cd "$(dirname "$0")/.."
 export LANG=pt_BR.UTF-8 LC_ALL=pt_BR.UTF-8 MONO_IOMAP=all DOTNET_CLI_UI_LANGUAGE=en
-for s in mariadb postgres web pix; do
+for s in mariadb postgres web pix sefaz; do
   scripts/$s.sh start
 done
 dotnet build Financeiro.slnx -nologo -v q
