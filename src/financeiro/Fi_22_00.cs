@@ -131,10 +131,9 @@ namespace financeiro
             {
                 string RegistroFaturamento = sr.ReadLine();
 
-                // The remittance number is every digit in the full chosen path, folder names
-                // included. For example, "C:\ret2\PG0415.ret" gives "20415". It is recomputed for
-                // each line and later used as-is in the sispag queries.
-                label_nro_remessa.Text = string.Join(null, Regex.Split(openFileDialog1.FileName.ToString(), "[^\\d]"));
+                // The remittance number is every digit in the chosen file's name, e.g. "PG0415.ret"
+                // gives "0415". It is recomputed for each line and later used as-is in the sispag queries.
+                label_nro_remessa.Text = string.Join(null, Regex.Split(Path.GetFileName(openFileDialog1.FileName.ToString()), "[^\\d]"));
 
                 // Only lines starting with '1' become return rows; every other record type is
                 // skipped. A detail line must be at least 288 characters long, or the Substring

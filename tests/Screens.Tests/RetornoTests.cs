@@ -117,7 +117,8 @@ namespace Screens.Tests
         [Fact]
         public void Fi_22_00_baixa_os_titulos_a_pagar_do_retorno_sispag()
         {
-            string arquivo = Path.Combine(Path.GetTempPath(), "PG0415.ret");
+            // A folder with digits in its name: the remittance number comes from the file's name alone.
+            string arquivo = Path.Combine(Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "ret2")).FullName, "PG0415.ret");
             File.WriteAllText(arquivo, Sispag((7001, 2300.00m), (7002, 640.00m)));
             using (new Retrato(new[] { "corrente", "contrapartida", "sispag", "logs" },
                 "titulos WHERE titulo IN (7001, 7002)", "empresa_parametro WHERE item = 19"))
