@@ -1,5 +1,7 @@
 // Stand-in for the Excel COM interop assembly (Microsoft.Office.Interop.Excel). There is no COM and no Excel here:
 // Application opens the workbook file itself through NPOI (xlsx or xls) and the cells are read from it.
+// Application, the workbook and the worksheet are COM objects to the runtime, as Excel's are, so that the program's
+// Marshal.ReleaseComObject calls on them work (see ObjetoCom).
 using System;
 using System.Collections.Generic;
 using System.IO;
@@ -8,9 +10,87 @@ using NPOI.SS.UserModel;
 
 namespace Microsoft.Office.Interop.Excel
 {
-    [ProgId("Excel.Application")]
-    public class Application
+    /// <summary>Base of the objects the program hands to Marshal.ReleaseComObject. A class derived from a [ComImport]
+    /// class is a COM object to the runtime (Mono: a runtime-callable wrapper; Marshal.IsComObject is true and
+    /// ReleaseComObject counts its references down), while its own members run as written. The IUnknown under it
+    /// comes from IUnknownExcel, which each derived class hands to ExtensibleClassFactory in its static constructor,
+    /// instead of from CoCreateInstance, which this machine lacks. Mono warns once per derived class (on standard
+    /// output) that it can't resolve this class's constructor as an internal call, then builds the object its COM way.</summary>
+    [ComImport, Guid("be28f451-567f-4ed7-be92-d20f07b6f9b2")]
+    public class ObjetoCom
     {
+    }
+
+    /// <summary>The unmanaged IUnknown (vtable and reference count) under each COM object of this file.</summary>
+    internal static class IUnknownExcel
+    {
+        private delegate int QueryInterfaceFn(IntPtr self, ref Guid iid, out IntPtr objeto);
+        private delegate int AddRefReleaseFn(IntPtr self);
+
+        private static readonly Guid IID_IUnknown = new Guid("00000000-0000-0000-C000-000000000046");
+        private static readonly QueryInterfaceFn _queryInterface = QueryInterface;
+        private static readonly AddRefReleaseFn _addRef = AddRef;
+        private static readonly AddRefReleaseFn _release = Release;
+        private static readonly IntPtr _vtable = CriarVtable();
+        private static readonly object _trava = new object();
+
+        private static IntPtr CriarVtable()
+        {
+            IntPtr vtable = Marshal.AllocHGlobal(3 * IntPtr.Size);
+            Marshal.WriteIntPtr(vtable, 0, Marshal.GetFunctionPointerForDelegate(_queryInterface));
+            Marshal.WriteIntPtr(vtable, IntPtr.Size, Marshal.GetFunctionPointerForDelegate(_addRef));
+            Marshal.WriteIntPtr(vtable, 2 * IntPtr.Size, Marshal.GetFunctionPointerForDelegate(_release));
+            return vtable;
+        }
+
+        /// <summary>A new IUnknown with one reference (ObjectCreationDelegate).</summary>
+        internal static IntPtr Criar(IntPtr aggregator)
+        {
+            IntPtr objeto = Marshal.AllocHGlobal(2 * IntPtr.Size);
+            Marshal.WriteIntPtr(objeto, _vtable);
+            Marshal.WriteIntPtr(objeto, IntPtr.Size, (IntPtr)1);
+            return objeto;
+        }
+
+        private static int QueryInterface(IntPtr self, ref Guid iid, out IntPtr objeto)
+        {
+            if (iid != IID_IUnknown)
+            {
+                objeto = IntPtr.Zero;
+                return unchecked((int)0x80004002); // E_NOINTERFACE
+            }
+            AddRef(self);
+            objeto = self;
+            return 0;
+        }
+
+        private static int AddRef(IntPtr self)
+        {
+            lock (_trava)
+            {
+                int n = (int)Marshal.ReadIntPtr(self, IntPtr.Size) + 1;
+                Marshal.WriteIntPtr(self, IntPtr.Size, (IntPtr)n);
+                return n;
+            }
+        }
+
+        private static int Release(IntPtr self)
+        {
+            lock (_trava)
+            {
+                int n = (int)Marshal.ReadIntPtr(self, IntPtr.Size) - 1;
+                Marshal.WriteIntPtr(self, IntPtr.Size, (IntPtr)n);
+                if (n == 0) Marshal.FreeHGlobal(self);
+                return n;
+            }
+        }
+    }
+
+    [ProgId("Excel.Application")]
+    public class Application : ObjetoCom
+    {
+        static Application() { ExtensibleClassFactory.RegisterObjectCreationCallback(IUnknownExcel.Criar); }
+
         private readonly Workbooks _workbooks = new Workbooks();
 
         public Workbooks Workbooks { get { return _workbooks; } }
@@ -65,8 +145,10 @@ namespace Microsoft.Office.Interop.Excel
     {
     }
 
-    public class WorkbookClass : Workbook
+    public class WorkbookClass : ObjetoCom, Workbook
     {
+        static WorkbookClass() { ExtensibleClassFactory.RegisterObjectCreationCallback(IUnknownExcel.Criar); }
+
         private readonly Workbooks _dona;
         private IWorkbook _wb;
         private readonly Sheets _planilhas;
@@ -151,8 +233,10 @@ namespace Microsoft.Office.Interop.Excel
     {
     }
 
-    public class WorksheetClass : Worksheet
+    public class WorksheetClass : ObjetoCom, Worksheet
     {
+        static WorksheetClass() { ExtensibleClassFactory.RegisterObjectCreationCallback(IUnknownExcel.Criar); }
+
         private readonly WorkbookClass _pasta;
         private readonly ISheet _sheet;
 
