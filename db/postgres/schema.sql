@@ -457,7 +457,10 @@ CREATE TABLE estoque (
     cod_class_ibs_cbs varchar(10) DEFAULT '',
     cst_ibs_cbs varchar(10) DEFAULT '',
     adremibs double precision DEFAULT 0,
-    adremcbs double precision DEFAULT 0
+    adremcbs double precision DEFAULT 0,
+    decimaisq smallint DEFAULT 2,
+    decimaisu smallint DEFAULT 2,
+    grade varchar(30) DEFAULT ''
 );
 
 CREATE TABLE estoque_venda (

@@ -397,3 +397,17 @@ INSERT INTO pedido (empresa_id, pedido, uso, tipo, emissao, entrega, hora, clien
 INSERT INTO pedido_item (empresa_id, pedido, uso, item, status, tipo, codigo, produto, produto_id, estoque_id, unidade, unidade_nro, quantidade, unitario, ipi, valor_icms_st, aliquota, cfo, marca) VALUES
  (1, 1005, 1, 1, true, 1, '0001', 'PARAFUSO SEXTAVADO 10MM', 1, 1, 'UN', 1, 10, 15.00, 10, 0, 18, '5102', 'GAMA'),
  (1, 1005, 1, 2, true, 1, '0002', 'PORCA SEXTAVADA 10MM', 2, 2, 'UN', 1, 2, 25.00, 0, 5.00, 18, '5102', 'GAMA');
+
+-- Sales-order tools (Ge_22_00 grouping, Ge_23_01/Ge_23_10 quote, Ge_23_03_1 order-sheet import, Fa_17_00 order print).
+-- The order sheet names its client by the CNPJ without punctuation, as CLIENTE DELTA's is kept. Ge_23_01 is the
+-- quote screen Ge_23_10 reads; Fa_17_00 is opened by the order screen Ge_23_23 with the order it prints.
+INSERT INTO diversos (record_id, nome, razao, cgc_cic, classificacao, matriz, limite_credito) VALUES
+ (8, 'CLIENTE DELTA LTDA', 'DELTA DISTRIBUIDORA LTDA', '55666777000130', 2, 8, 5000);
+SELECT setval('diversos_record_id_seq', 8);
+INSERT INTO diversos_enderecos (empresa_id, tipo_endereco, endereco, numero_imovel, complemento, bairro, cep, cidade, estado) VALUES
+ (8, 1, 'RUA DO COMERCIO', '500', '', 'CENTRO', '13010-000', 'CAMPINAS', 'SP');
+INSERT INTO diversos_contatos (empresa_id, local, tipo, descricao) VALUES (8, 1, 1, '(19) 3222-8000'), (8, 1, 3, 'compras@delta.com.br');
+INSERT INTO empresa_clientes (empresa_id, cliente_id, numero, tipo_cadastro, situacao_cliente, plano_pagamento, tabela, cfo, bloqueio, motivo_bloqueio, comissao_vendedor, desconto, vendedor_ativo, data_implantacao, limite_credito) VALUES
+ (1, 8, 8, 1, 1, 1, 1, '', false, '', 0, 0, false, CURRENT_DATE - 100, 5000);
+INSERT INTO menus_itens (menu_id, ordem, programa, descricao) VALUES (3, 5, 'Ge_23_01', 'Orcamento do pedido aberto');
+DELETE FROM menus_itens WHERE programa = 'Fa_17_00';

@@ -43,7 +43,8 @@ namespace Microsoft.Office.Interop.Excel
             return vtable;
         }
 
-        /// <summary>A new IUnknown with one reference (ObjectCreationDelegate).</summary>
+        /// <summary>A new IUnknown with one reference (ObjectCreationDelegate). Its few bytes are not freed when the count
+        /// reaches 0: the runtime keeps its wrappers by IUnknown address, and may release one more time at finalization.</summary>
         internal static IntPtr Criar(IntPtr aggregator)
         {
             IntPtr objeto = Marshal.AllocHGlobal(2 * IntPtr.Size);
@@ -80,7 +81,6 @@ namespace Microsoft.Office.Interop.Excel
             {
                 int n = (int)Marshal.ReadIntPtr(self, IntPtr.Size) - 1;
                 Marshal.WriteIntPtr(self, IntPtr.Size, (IntPtr)n);
-                if (n == 0) Marshal.FreeHGlobal(self);
                 return n;
             }
         }
