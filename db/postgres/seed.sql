@@ -421,7 +421,8 @@ UPDATE estoque SET ipi = 10 WHERE empresa_id = 1 AND codigo = '0002';
 
 -- Sales-order tools (Ge_22_00 grouping, Ge_23_01/Ge_23_10 quote, Ge_23_03_1 order-sheet import, Fa_17_00 order print).
 -- The order sheet names its client by the CNPJ without punctuation, as CLIENTE DELTA's is kept. Ge_23_01 is the
--- quote screen Ge_23_10 reads; Fa_17_00 is opened by the order screen Ge_23_23 with the order it prints.
+-- quote screen: it opens the report window Ge_23_10 in the layout chosen, and Ge_23_10 reads it. Fa_17_00 is opened by
+-- the order screen Ge_23_23 with the order it prints.
 INSERT INTO diversos (record_id, nome, razao, cgc_cic, classificacao, matriz, limite_credito) VALUES
  (8, 'CLIENTE DELTA LTDA', 'DELTA DISTRIBUIDORA LTDA', '55666777000130', 2, 8, 5000);
 SELECT setval('diversos_record_id_seq', 8);
@@ -431,4 +432,4 @@ INSERT INTO diversos_contatos (empresa_id, local, tipo, descricao) VALUES (8, 1,
 INSERT INTO empresa_clientes (empresa_id, cliente_id, numero, tipo_cadastro, situacao_cliente, plano_pagamento, tabela, cfo, bloqueio, motivo_bloqueio, comissao_vendedor, desconto, vendedor_ativo, data_implantacao, limite_credito) VALUES
  (1, 8, 8, 1, 1, 1, 1, '', false, '', 0, 0, false, CURRENT_DATE - 100, 5000);
 INSERT INTO menus_itens (menu_id, ordem, programa, descricao) VALUES (3, 5, 'Ge_23_01', 'Orcamento do pedido aberto');
-DELETE FROM menus_itens WHERE programa = 'Fa_17_00';
+DELETE FROM menus_itens WHERE programa IN ('Fa_17_00', 'Ge_23_10');

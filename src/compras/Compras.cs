@@ -34,8 +34,6 @@ namespace compras
         public Oc_01_00()
         {
             oc_01_00 = this;
-            dts4.pedido_item.Columns.Add("atualizou_estoque", typeof(bool));
-            dts4.pedido_item.Columns.Add("custo", typeof(bool));
             pedido_itemBindingSource = new BindingSource { DataSource = dts4, DataMember = "pedido_item" };
             grid1.DataSource = pedido_itemBindingSource;
         }

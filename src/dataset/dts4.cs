@@ -80,6 +80,11 @@ namespace dataset
                 Coluna("transferencia", typeof(int));
                 Coluna("possui_nota", typeof(bool));
                 Coluna("possui_cupom", typeof(bool));
+                // Set by the screens that build an order (Ge_22_00, Ge_23_03_1 in Ge_23_23, compras.Oc_01_00); not written to the table.
+                Coluna("status", typeof(bool));
+                Coluna("lancamento", typeof(DateTime));
+                Coluna("destino", typeof(int));
+                Coluna("nrocomum", typeof(int));
                 ChaveNegativa();
             }
 
@@ -114,7 +119,7 @@ namespace dataset
                 Coluna("unitario", typeof(double));
                 Coluna("desconto", typeof(double));
                 Coluna("frete", typeof(double));
-                Coluna("peso", typeof(double));
+                Coluna("peso", typeof(double)).DefaultValue = 0d;
                 Coluna("teto", typeof(double));
                 Coluna("aliquota", typeof(double));
                 Coluna("icmsv", typeof(double));
@@ -136,6 +141,11 @@ namespace dataset
                 Coluna("tempo_produto", typeof(double));
                 Coluna("despesa", typeof(double));
                 Coluna("lotes", typeof(string));
+                // Set by the screens that build an order (Ge_22_00, Ge_23_03_1 in Ge_23_23, compras.Oc_01_00); not written to the table.
+                Coluna("atualizou_estoque", typeof(bool));
+                Coluna("custo", typeof(bool));
+                Coluna("total", typeof(double));
+                Coluna("tabela", typeof(int));
                 ChaveNegativa();
             }
 

@@ -201,6 +201,8 @@ namespace financeiro
             lixeira.Visible = false;
             notas_ref = Coluna<DataGridViewTextBoxColumn>("notas_ref", "Notas ref.", "", 60);
             notas_ref.Visible = false;
+            // The item's cost, filled by the order-sheet import Ge_23_03_1.
+            Coluna<DataGridViewTextBoxColumn>("custo_mercadoria", "Custo", "", 70).Visible = false;
             centro_de_custo = Coluna<DataGridViewButtonColumn>("centro_de_custo", "C. custo", "", 50);
             colRegras = Coluna<DataGridViewButtonColumn>("colRegras", "Regras", "", 50);
             ColLotes = Coluna<DataGridViewButtonColumn>("ColLotes", "Lotes", "", 50);
