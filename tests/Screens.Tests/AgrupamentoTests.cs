@@ -1,0 +1,57 @@
+// The grouping of orders Ge_22_00, opened by Ge_00_00 beside the order screen Ge_23_23: two orders are listed with
+// their total (the same order twice is refused), the CFOP list starts with the four it leaves out and refuses a
+// wrong one, and a repeat count above 100 is refused and set back to 1.
+using System;
+using System.Data;
+using System.Linq;
+using System.Windows.Forms;
+using Xunit;
+
+namespace Screens.Tests
+{
+    [Collection("Telas")]
+    public class AgrupamentoTests
+    {
+        private static void Insere(financeiro.Ge_22_00 agrupamento, string numero)
+        {
+            agrupamento.txtPedido.Text = numero;
+            agrupamento.btnInserir_Click(agrupamento, EventArgs.Empty);
+        }
+
+        [Fact]
+        public void Ge_22_00_lista_os_pedidos_a_agrupar_e_recusa_repeticao_cfop_e_vezes()
+        {
+            var principal = Principal.Abre();
+            Tela.LimpaMensagens();
+            var pedido = (financeiro.Ge_23_23)Tela.Executa(() => principal.AbrirPrograma("Ge_23_23"));
+            var agrupamento = (financeiro.Ge_22_00)Tela.Executa(() => principal.AbrirPrograma("Ge_22_00"));
+            Tela.Processa();
+            try
+            {
+                Tela.Executa(() => { Insere(agrupamento, "1001"); Insere(agrupamento, "1004"); Insere(agrupamento, "1004"); });
+                Assert.Equal(new[] { "1001", "1004" }, Tela.Campo<DataTable>(agrupamento, "dsPedido").Rows.Cast<DataRow>().Select(r => r["pedido"].ToString()));
+                Assert.Equal("1.680,00", Tela.Campo<Label>(agrupamento, "lblTotalPedidos").Text);
+
+                Tela.Executa(() =>
+                {
+                    Tela.Campo<TextBox>(agrupamento, "txtAddCFOP").Text = "59";
+                    Tela.Chama(agrupamento, "btnAddCFOP_Click", agrupamento, EventArgs.Empty);
+                });
+                Assert.Equal(new[] { "5910", "5911", "6910", "6911" }, Tela.Campo<DataTable>(agrupamento, "dtCFOPs").Rows.Cast<DataRow>().Select(r => r["cfop"].ToString()));
+
+                Tela.Executa(() =>
+                {
+                    agrupamento.txtRepetir.Text = "101";
+                    agrupamento.btnAgrupar_Click(agrupamento, EventArgs.Empty);
+                });
+                Assert.Equal("1", agrupamento.txtRepetir.Text);
+                Assert.Equal(new[] { "Pedido já inserido !", "CFOP inválida", "Não é possível repetir o pedido mais de 100 vezes." }, Tela.Mensagens.ToArray());
+            }
+            finally
+            {
+                Tela.Executa(() => { if (!agrupamento.IsDisposed) agrupamento.Close(); if (!pedido.IsDisposed) pedido.Close(); });
+                Tela.Processa();
+            }
+        }
+    }
+}
