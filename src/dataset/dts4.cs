@@ -118,7 +118,7 @@ namespace dataset
                 Coluna("quantidade", typeof(double));
                 Coluna("unitario", typeof(double));
                 Coluna("desconto", typeof(double));
-                Coluna("frete", typeof(double));
+                Coluna("frete", typeof(double)).DefaultValue = 0d;
                 Coluna("peso", typeof(double)).DefaultValue = 0d;
                 Coluna("teto", typeof(double));
                 Coluna("aliquota", typeof(double));

@@ -110,6 +110,8 @@ namespace financeiro
         public void monta_grid(bool novo)
         {
             grid1.DataSource = pedido_itemBindingSource;
+            pedido_itemBindingSource.ListChanged -= item_adicionado;
+            pedido_itemBindingSource.ListChanged += item_adicionado;
             bool aberto = novo || dts4.pedido.Rows.Count == 0 || !Convert.ToBoolean(dts4.pedido.Rows[0]["situacao"]);
             foreach (DataGridViewColumn c in grid1.Columns)
                 c.ReadOnly = !(aberto && (c == quantidade || c == unitario || c == desconto || c == cfo));
@@ -118,6 +120,14 @@ namespace financeiro
             desconto.Visible = tipo_desconto == 1;
             excluir_item.Visible = aberto;
             ColLotes.Visible = controla_lote;
+        }
+
+        /// <summary>Mono's DataView tells of an item added through the binding source (AddNew, then EndEdit, as
+        /// Ge_22_00 adds them) twice, and the grid shows a second, empty row for it: the grid is read again.</summary>
+        private void item_adicionado(object sender, System.ComponentModel.ListChangedEventArgs e)
+        {
+            if (e.ListChangedType == System.ComponentModel.ListChangedType.ItemAdded && grid1.Rows.Count > pedido_itemBindingSource.Count)
+                pedido_itemBindingSource.ResetBindings(false);
         }
 
         /// <summary>Fills the tax rules ("código-descrição") the client's calcula_impostos picks from.</summary>

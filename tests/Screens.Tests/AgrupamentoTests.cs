@@ -1,6 +1,7 @@
 // The grouping of orders Ge_22_00, opened by Ge_00_00 beside the order screen Ge_23_23: two orders are listed with
 // their total (the same order twice is refused), the CFOP list starts with the four it leaves out and refuses a
-// wrong one, and a repeat count above 100 is refused and set back to 1.
+// wrong one, and a repeat count above 100 is refused and set back to 1; grouped once, the new order in Ge_23_23
+// holds the items of both, the product they share as one item.
 using System;
 using System.Data;
 using System.Linq;
@@ -46,6 +47,17 @@ namespace Screens.Tests
                 });
                 Assert.Equal("1", agrupamento.txtRepetir.Text);
                 Assert.Equal(new[] { "Pedido já inserido !", "CFOP inválida", "Não é possível repetir o pedido mais de 100 vezes." }, Tela.Mensagens.ToArray());
+
+                // Grouped once into a new order in Ge_23_23 (answering "Deseja criar o pedido?"): the repeated
+                // product 0002 of both orders becomes one item, none of their CFOP 5102 being in the list left out.
+                Tela.Executa(() =>
+                {
+                    Tela.Campo<CheckBox>(agrupamento, "ckAgrupa").Checked = true;
+                    agrupamento.btnAgrupar_Click(agrupamento, EventArgs.Empty);
+                });
+                Assert.Equal("Deseja criar o pedido?", Tela.UltimaMensagem());
+                Assert.Equal(new[] { "0001 1000", "0002 800" }, pedido.dts4.pedido_item.Rows.Cast<DataRow>().Select(r => r["codigo"] + " " + r["quantidade"]));
+                Assert.Equal(new[] { "0001", "0002" }, pedido.grid1.Rows.Cast<DataGridViewRow>().Select(r => r.Cells["codigo"].Value.ToString()));
             }
             finally
             {
