@@ -118,15 +118,20 @@ Public Class FerramentasTests
             c.ClicarMenu("RastreamentoDeOperaçõesToolStripMenuItem")
             ProgramaDeTeste.Esperar(Function() c.Aberta("frmRastreamento"), "frmRastreamento não abriu")
             Dim hoje As String = Format(Today, "dd/MM/yyyy")
-            Dim linhas = c.Linhas("frmRastreamento", "lvRastreamento")
-            Assert.Contains(linhas, Function(l) l.StartsWith(hoje) AndAlso l.Contains("|maria|Entrou no Modulo Financeiro.|" & Environment.MachineName & "|"))
-            Assert.Contains(linhas, Function(l) l.Contains("|admin|Entrou no Modulo Financeiro.|"))
-            Assert.Contains(linhas, Function(l) l.Contains("|maria|Saiu do Modulo Financeiro.|"))
+            ' Mono pumps messages while the list fills (its scroll bar appears), so the list is read until it is whole.
+            ProgramaDeTeste.Esperar(Function()
+                                        Dim linhas = c.Linhas("frmRastreamento", "lvRastreamento")
+                                        Return linhas.Any(Function(l) l.StartsWith(hoje) AndAlso l.Contains("|maria|Entrou no Modulo Financeiro.|" & Environment.MachineName & "|")) AndAlso
+                                            linhas.Any(Function(l) l.Contains("|admin|Entrou no Modulo Financeiro.|")) AndAlso
+                                            linhas.Any(Function(l) l.Contains("|maria|Saiu do Modulo Financeiro.|"))
+                                    End Function, "a lista não mostrou as entradas e saídas dos dois usuários")
 
             c.Digitar("frmRastreamento", "cmbUsuario", "maria")
             c.Clicar("frmRastreamento", "btPesquisar")
-            ProgramaDeTeste.Esperar(Function() c.Linhas("frmRastreamento", "lvRastreamento").All(Function(l) l.Contains("|maria|")), "o filtro de usuário não foi aplicado")
-            Assert.NotEmpty(c.Linhas("frmRastreamento", "lvRastreamento"))
+            ProgramaDeTeste.Esperar(Function()
+                                        Dim linhas = c.Linhas("frmRastreamento", "lvRastreamento")
+                                        Return linhas.Any() AndAlso linhas.All(Function(l) l.Contains("|maria|"))
+                                    End Function, "o filtro de usuário não foi aplicado")
 
             c.Definir("frmRastreamento", "dtpInicial", "Value", Today.AddDays(-3))
             c.Definir("frmRastreamento", "dtpFinal", "Value", Today.AddDays(-1))
