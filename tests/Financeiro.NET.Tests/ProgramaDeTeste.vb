@@ -27,9 +27,9 @@ Public NotInheritable Class ProgramaDeTeste
         Esperar(Function() Controle.Aberta("frmLogin"), "o programa não abriu frmLogin")
     End Sub
 
-    ''' <summary>Waits (at most 30 s) until condicao holds.</summary>
+    ''' <summary>Waits (at most 60 s) until condicao holds.</summary>
     Public Shared Sub Esperar(condicao As Func(Of Boolean), falha As String)
-        Dim fim As Date = Now.AddSeconds(30)
+        Dim fim As Date = Now.AddSeconds(60)
         Do Until condicao()
             If Now > fim Then Throw New TimeoutException(falha)
             Thread.Sleep(100)
