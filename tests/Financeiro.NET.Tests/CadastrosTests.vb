@@ -336,7 +336,7 @@ Public Class ControleDosCadastros
     Inherits MarshalByRefObject
 
     Private Shared Function Achar(nomeTipo As String) As Form
-        Return Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.GetType().Name = nomeTipo AndAlso Not f.IsDisposed AndAlso f.Visible)
+        Return Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.GetType().Name = nomeTipo AndAlso Not f.IsDisposed AndAlso f.Visible AndAlso LoadConcluido(f))
     End Function
 
     Private Shared Function Nos(f As Form, item As String) As TreeNode()

@@ -16,6 +16,15 @@ Public Module Comum
         End Try
     End Function
 
+    ''' <summary>
+    ''' True once the form's Load has ended. Mono makes a window visible before its Load ends and pumps
+    ''' messages inside Load (a window or scroll bar shown), so a test's call could run in the middle of it.
+    ''' </summary>
+    Public Function LoadConcluido(f As Form) As Boolean
+        Dim campo = GetType(Form).GetField("is_loaded", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        Return campo Is Nothing OrElse CBool(campo.GetValue(f))
+    End Function
+
     ''' <summary>Clicks and waits for the message box the click gives; returns its caption.</summary>
     Public Function ClicarEResponder(l As ControleDosLancamentos, form As String, botao As String) As String
         Dim antes As Integer = l.Mensagens().Length

@@ -10,7 +10,7 @@ Public Class ControleDosLancamentos
     Private Const Campos As BindingFlags = BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic
 
     Private Shared Function Achar(nomeTipo As String) As Form
-        Return Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.GetType().Name = nomeTipo AndAlso Not f.IsDisposed AndAlso f.Visible)
+        Return Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.GetType().Name = nomeTipo AndAlso Not f.IsDisposed AndAlso f.Visible AndAlso LoadConcluido(f))
     End Function
 
     Private Shared Function Membro(f As Form, nome As String) As Object

@@ -19,7 +19,7 @@ Public Class ControleDosRelatorios
     End Function
 
     Private Shared Function Achar(nomeTipo As String) As Form
-        Return Formularios().FirstOrDefault(Function(f) f.GetType().Name = nomeTipo AndAlso Not f.IsDisposed AndAlso f.Visible)
+        Return Formularios().FirstOrDefault(Function(f) f.GetType().Name = nomeTipo AndAlso Not f.IsDisposed AndAlso f.Visible AndAlso LoadConcluido(f))
     End Function
 
     Private Shared Function Membro(f As Object, nome As String) As Object

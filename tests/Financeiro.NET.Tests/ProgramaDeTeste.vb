@@ -76,7 +76,7 @@ Public Class ControleDoPrograma
     End Function
 
     Private Shared Function Achar(nomeTipo As String) As Form
-        Return Formularios().FirstOrDefault(Function(f) f.GetType().Name = nomeTipo AndAlso Not f.IsDisposed)
+        Return Formularios().FirstOrDefault(Function(f) f.GetType().Name = nomeTipo AndAlso Not f.IsDisposed AndAlso LoadConcluido(f))
     End Function
 
     Public Function Aberta(nomeTipo As String) As Boolean
