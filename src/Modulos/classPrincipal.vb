@@ -224,6 +224,20 @@ Namespace Modulos
             Next
         End Sub
 
+        ''' <summary>
+        ''' A register's Excluir: with a record loaded (codigo), asks, deletes its row from tabela, records
+        ''' the trail and clears the form.
+        ''' </summary>
+        Public Sub ExcluirCadastro(frm As Form, codigo As String, tabela As String, rastreamento As String)
+            If codigo.Length = 0 Then Exit Sub
+            If MsgBox("Deseja excluir o registro atual?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Atenção") <> MsgBoxResult.Yes Then Exit Sub
+            If ExecutarParametros("DELETE FROM " & tabela & " WHERE id=?", CInt(codigo)) Then
+                GravaRastreamento(rastreamento)
+                LimparForm(frm)
+                MsgBox("Registro excluído com sucesso.", MsgBoxStyle.Information, "Concluído")
+            End If
+        End Sub
+
         ''' <summary>KeyPress filter: digits and control keys only (flag: a minus sign too).</summary>
         Public Sub SomenteInteger(ByRef keyChar As Char, ctl As Control, Optional flag As Boolean = False)
             If Char.IsControl(keyChar) OrElse Char.IsDigit(keyChar) Then Exit Sub

@@ -79,15 +79,7 @@ Public Class frmCadastroUsuarios
     End Sub
 
     Private Sub BtExcluir_Click(sender As System.Object, e As System.EventArgs) Handles btExcluir.Click
-        If txtCodigo.Text.Length > 0 Then
-            If MsgBox("Deseja excluir o registro atual?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Atenção") = DialogResult.Yes Then
-                If ExecutarParametros("DELETE FROM `selteza`.`usuarios` WHERE id=?", CInt(txtCodigo.Text)) Then
-                    GravaRastreamento("Excluiu o Usuário " & txtLogin.Text)
-                    LimparForm(Me)
-                    MsgBox("Registro excluído com sucesso.", MsgBoxStyle.Information, "Concluído")
-                End If
-            End If
-        End If
+        ExcluirCadastro(Me, txtCodigo.Text, "`selteza`.`usuarios`", "Excluiu o Usuário " & txtLogin.Text)
     End Sub
 
     Private Sub txtPerfil_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs) Handles txtPerfil.KeyPress

@@ -80,15 +80,7 @@ Public Class frmConfiguracoes
     End Sub
 
     Private Sub BtExcluir_Click(sender As System.Object, e As System.EventArgs) Handles btExcluir.Click
-        If txtCodigo.Text.Length > 0 Then
-            If MsgBox("Deseja excluir o registro atual?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Atenção") = DialogResult.Yes Then
-                If ExecutarParametros("DELETE FROM `configuracoes` WHERE id=?", CInt(txtCodigo.Text)) Then
-                    GravaRastreamento("Excluiu a Configuração " & txtNome.Text)
-                    LimparForm(Me)
-                    MsgBox("Registro excluído com sucesso.", MsgBoxStyle.Information, "Concluído")
-                End If
-            End If
-        End If
+        ExcluirCadastro(Me, txtCodigo.Text, "`configuracoes`", "Excluiu a Configuração " & txtNome.Text)
     End Sub
 End Class
 End Namespace

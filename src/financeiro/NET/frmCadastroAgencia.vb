@@ -87,15 +87,7 @@ Public Class frmCadastroAgencia
     End Sub
 
     Private Sub BtExcluir_Click(sender As System.Object, e As System.EventArgs) Handles btExcluir.Click
-        If txtCodigo.Text.Length > 0 Then
-            If MsgBox("Deseja excluir o registro atual?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Atenção") = DialogResult.Yes Then
-                If ExecutarParametros("DELETE FROM `agencia` WHERE id=?", CInt(txtCodigo.Text)) Then
-                    GravaRastreamento("Excluiu a Agência " & txtAgencia.Text)
-                    LimparForm(Me)
-                    MsgBox("Registro excluído com sucesso.", MsgBoxStyle.Information, "Concluído")
-                End If
-            End If
-        End If
+        ExcluirCadastro(Me, txtCodigo.Text, "`agencia`", "Excluiu a Agência " & txtAgencia.Text)
     End Sub
 
     Private Sub frmCadastroAgencia_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load

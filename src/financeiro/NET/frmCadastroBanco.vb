@@ -68,15 +68,7 @@ Public Class frmCadastroBanco
     End Sub
 
     Private Sub BtExcluir_Click(sender As System.Object, e As System.EventArgs) Handles btExcluir.Click
-        If txtCodigo.Text.Length > 0 Then
-            If MsgBox("Deseja excluir o registro atual?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Atenção") = DialogResult.Yes Then
-                If ExecutarParametros("DELETE FROM `banco` WHERE id=?", CInt(txtCodigo.Text)) Then
-                    GravaRastreamento("Excluiu o Banco " & txtNumero.Text)
-                    LimparForm(Me)
-                    MsgBox("Registro excluído com sucesso.", MsgBoxStyle.Information, "Concluído")
-                End If
-            End If
-        End If
+        ExcluirCadastro(Me, txtCodigo.Text, "`banco`", "Excluiu o Banco " & txtNumero.Text)
     End Sub
 
     Private Sub txtNumero_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs) Handles txtNumero.KeyPress

@@ -121,15 +121,7 @@ Public Class frmCadastroContaCorrente
     End Sub
 
     Private Sub BtExcluir_Click(sender As System.Object, e As System.EventArgs) Handles btExcluir.Click
-        If txtCodigo.Text.Length > 0 Then
-            If MsgBox("Deseja excluir o registro atual?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Atenção") = DialogResult.Yes Then
-                If ExecutarParametros("DELETE FROM `conta_corrente` WHERE id=?", CInt(txtCodigo.Text)) Then
-                    GravaRastreamento("Excluiu a Conta Corrente " & txtContaCorrente.Text)
-                    LimparForm(Me)
-                    MsgBox("Registro excluído com sucesso.", MsgBoxStyle.Information, "Concluído")
-                End If
-            End If
-        End If
+        ExcluirCadastro(Me, txtCodigo.Text, "`conta_corrente`", "Excluiu a Conta Corrente " & txtContaCorrente.Text)
     End Sub
 
     Private Sub frmCadastroContaCorrente_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load

@@ -60,15 +60,7 @@ Public Class frmCadastroContrato
     End Sub
 
     Private Sub BtExcluir_Click(sender As System.Object, e As System.EventArgs) Handles btExcluir.Click
-        If txtCodigo.Text.Length > 0 Then
-            If MsgBox("Deseja excluir o registro atual?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Atenção") = DialogResult.Yes Then
-                If ExecutarParametros("DELETE FROM `contrato` WHERE id=?", CInt(txtCodigo.Text)) Then
-                    GravaRastreamento("Excluiu o Contrato " & txtContrato.Text)
-                    LimparForm(Me)
-                    MsgBox("Registro excluído com sucesso.", MsgBoxStyle.Information, "Concluído")
-                End If
-            End If
-        End If
+        ExcluirCadastro(Me, txtCodigo.Text, "`contrato`", "Excluiu o Contrato " & txtContrato.Text)
     End Sub
 
     Private Sub frmCadastroContrato_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load

@@ -62,15 +62,7 @@ Public Class frmCadastroHistorico
     End Sub
 
     Private Sub BtExcluir_Click(sender As System.Object, e As System.EventArgs) Handles btExcluir.Click
-        If txtCodigo.Text.Length > 0 Then
-            If MsgBox("Deseja excluir o registro atual?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Atenção") = DialogResult.Yes Then
-                If ExecutarParametros("DELETE FROM " & strBD_Contab & ".`historico_padrao` WHERE id=?", CInt(txtCodigo.Text)) Then
-                    GravaRastreamento("Excluiu o Histórico " & txtCodigo.Text)
-                    LimparForm(Me)
-                    MsgBox("Registro excluído com sucesso.", MsgBoxStyle.Information, "Concluído")
-                End If
-            End If
-        End If
+        ExcluirCadastro(Me, txtCodigo.Text, strBD_Contab & ".`historico_padrao`", "Excluiu o Histórico " & txtCodigo.Text)
     End Sub
 
     Private Sub frmCadastroHistorico_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load

@@ -69,15 +69,7 @@ Public Class frmCadastroTipoCusto
     End Sub
 
     Private Sub BtExcluir_Click(sender As System.Object, e As System.EventArgs) Handles btExcluir.Click
-        If txtCodigo.Text.Length > 0 Then
-            If MsgBox("Deseja excluir o registro atual?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Atenção") = DialogResult.Yes Then
-                If ExecutarParametros("DELETE FROM `tipo_custo` WHERE id=?", CInt(txtCodigo.Text)) Then
-                    GravaRastreamento("Excluiu o Tipo de Custo " & txtCodigo.Text)
-                    LimparForm(Me)
-                    MsgBox("Registro excluído com sucesso.", MsgBoxStyle.Information, "Concluído")
-                End If
-            End If
-        End If
+        ExcluirCadastro(Me, txtCodigo.Text, "`tipo_custo`", "Excluiu o Tipo de Custo " & txtCodigo.Text)
     End Sub
 
     Private Sub txtPercentual_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs) Handles txtPercentual.KeyPress
