@@ -56,7 +56,9 @@ namespace Screens.Tests
                     Tela.LimpaMensagens();
                     Form tela = Tela.Executa(() => principal.AbrirPrograma(programa));
                     Tela.Processa();
-                    Assert.True(tela != null ? Tela.Executa(() => tela.Visible) : Tela.Mensagens.Count == 1, programa);
+                    // Not opened: one message, the screen's own or Ge_00_00's answer, never an error while opening.
+                    Assert.True(tela != null ? Tela.Executa(() => tela.Visible) : Tela.Mensagens.Count == 1
+                        && !Tela.Mensagens[0].StartsWith("Não foi possível abrir o programa"), programa + ": " + string.Join("\n", Tela.Mensagens));
                     if (tela != null) Tela.Executa(() => tela.Close());
                 }
                 Assert.Contains("Programa Fi_01_10 é aberto por outra tela, que lhe passa os dados.", Tela.Mensagens);

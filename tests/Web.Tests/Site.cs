@@ -36,7 +36,9 @@ namespace Web.Tests
 
         public static Site Get(string path)
         {
-            return Send(path, new HttpRequestMessage(HttpMethod.Get, path));
+            var page = Send(path, new HttpRequestMessage(HttpMethod.Get, path));
+            Assert.True(page.Status == HttpStatusCode.OK, page.Html);
+            return page;
         }
 
         static Site Send(string path, HttpRequestMessage request)
