@@ -68,9 +68,10 @@ Public Class ListasTests
         Assert.All(linhas, Sub(linha) Assert.Contains(doc, linha))
     End Sub
 
-    ''' <summary>A second and a third search show exactly the rows of the last filter. A list its Load
-    ''' fills (cheiaAoAbrir) is searched once those rows are in.</summary>
-    Private Shared Sub Lista(menu As String, form As String, lista As String, cheiaAoAbrir As Boolean, Optional botao As String = "btPesquisar", Optional contabil As Boolean = False)
+    ''' <summary>A second and a third search show exactly the rows of the last filter, and one that finds
+    ''' nothing empties the list and its total (when given). A list its Load fills (cheiaAoAbrir) is searched
+    ''' once those rows are in.</summary>
+    Private Shared Sub Lista(menu As String, form As String, lista As String, cheiaAoAbrir As Boolean, Optional botao As String = "btPesquisar", Optional contabil As Boolean = False, Optional total As String = Nothing)
         Dim a As String = "LA" & Guid.NewGuid().ToString("N").Substring(0, 10)
         Dim b As String = "LB" & Guid.NewGuid().ToString("N").Substring(0, 10)
         Lancamentos(a, 2)
@@ -95,17 +96,20 @@ Public Class ListasTests
             Pesquisar(programa, l, form, lista, botao, a, If(contabil, NaoContabilizados(a), 2))
             Pesquisar(programa, l, form, lista, botao, b, If(contabil, NaoContabilizados(b), 3))
             Pesquisar(programa, l, form, lista, botao, a, If(contabil, NaoContabilizados(a), 2))
+            If total IsNot Nothing Then Assert.Equal("20,00", l.Texto(form, total))
+            Pesquisar(programa, l, form, lista, botao, "LZ" & Guid.NewGuid().ToString("N").Substring(0, 10), 0)
+            If total IsNot Nothing Then Assert.Equal("0,00", l.Texto(form, total))
         End Using
     End Sub
 
     <Fact>
     Public Sub ListaAPagarMostraSoAsParcelasDaUltimaPesquisa()
-        Lista("PesquisaLançamentoToolStripMenuItem", "frmContasPagar", "lvListaContasPagar", True)
+        Lista("PesquisaLançamentoToolStripMenuItem", "frmContasPagar", "lvListaContasPagar", True, total:="lblTotalPagar")
     End Sub
 
     <Fact>
     Public Sub ListaAReceberMostraSoAsParcelasDaUltimaPesquisa()
-        Lista("PesquisaLançÀReceberToolStripMenuItem", "frmContasReceber", "lvListaContasReceber", True)
+        Lista("PesquisaLançÀReceberToolStripMenuItem", "frmContasReceber", "lvListaContasReceber", True, total:="lblTotalReceber")
     End Sub
 
     <Fact>

@@ -76,6 +76,8 @@ Public Class frmContasContabil
                     intQtdeItens += 1
                     objRsContasContabil.MoveNext()
                 End While
+            Else
+                LimpaListaContasContabil()
             End If
         Else
             LimpaListaContasContabil()

@@ -162,6 +162,7 @@ Public Class frmContasPagar
                 lblTotalPagar.Text = Format(valorPagar, "Standard")
             Else
                 Call LimpaListaContasAPagar()
+                lblTotalPagar.Text = Format(0, "Standard")
             End If
         End If
         rsLista.Close()

@@ -94,6 +94,7 @@ Public Class frmContasReceber
                 Me.lblTotalReceber.Text = Format(strTotal, "Standard")
             Else
                 LimpaListaContasAReceber()
+                Me.lblTotalReceber.Text = Format(0, "Standard")
             End If
         End If
         rs.Close()
