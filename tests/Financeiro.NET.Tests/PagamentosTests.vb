@@ -110,6 +110,15 @@ Public Class PagamentosTests
             Assert.Equal({"D|2.1.1.01.0001|100.00", "C|1.1.1.02.0001|100.00",
                           "D|3.1.1.01.0001|20.00", "C|4.1.1.01.0001|5.00", "D|2.1.1.01.0001|200.00", "C|1.1.1.02.0001|215.00"},
                          Linhas("SELECT Flag, ContaContabil, Valor FROM contabilidade WHERE Tabela = 5 AND IdTabela = ? ORDER BY Id", idPagto))
+            ' Lista de Pagas finds the payment (made now, at this time of day) in a period that ends today.
+            Dim l = programa.Criar(Of ControleDosLancamentos)()
+            l.AbrirMenu("PagasListagemToolStripMenuItem")
+            ProgramaDeTeste.Esperar(Function() l.Aberta("frmPesquisaPagamentos"), "Lista de Pagas não abriu")
+            l.Definir("frmPesquisaPagamentos", "txtDt_inicio", Today.ToString("dd/MM/yyyy"))
+            l.Definir("frmPesquisaPagamentos", "txtDt_fim", Today.ToString("dd/MM/yyyy"))
+            l.Definir("frmPesquisaPagamentos", "txtNumLancto", CStr(a))
+            programa.Criar(Of ControleDasTelas)().ClicarEEsperar("frmPesquisaPagamentos", "btPesquisar")
+            Assert.Equal(1, l.Linhas("frmPesquisaPagamentos", "lvListaPagamentos").Length)
 
             c.Chamar("frmPagamento", "LocalizarPagto", idPagto)
             Assert.Equal(Format(idPagto, "00000"), c.Texto("frmPagamento", "txtCodigoPrincipal"))
