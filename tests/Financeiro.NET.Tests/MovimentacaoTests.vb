@@ -241,6 +241,18 @@ Public Class MovimentacaoTests
             Dim idOutro As String = Valor("select IdOutro from transferencia where IdTransferencia = ?", id)
             Assert.Equal("1|2|50.00", Valor("select concat(o.IdConta, '|', a.IdConta, '|', a.ValorTotal) from transferencia t join outros o on o.IdOutro = t.IdOutro join outras a on a.IdOutra = t.IdOutra where t.IdTransferencia = ?", id))
             Assert.Equal("D|1.1.1.02.0002|50.00;C|1.1.1.02.0001|50.00", Valor("select group_concat(concat(Flag, '|', ContaContabil, '|', Valor) order by Id separator ';') from contabilidade where Tabela = 5 and IdTabela = ?", idOutro))
+
+            ' Relatórios > Contas Pagas of today leaves the transfer out: it pays no bill.
+            Dim r = programa.Criar(Of ControleDosRelatorios)()
+            r.Clicar("frmPrincipal", "ContasPagasToolStripMenuItem1")
+            ProgramaDeTeste.Esperar(Function() r.Aberta("frmListContasPagas"), "frmListContasPagas não abriu")
+            r.Imprimir("frmListContasPagas", Today, Today, 0, True)
+            Dim texto As String = Nothing
+            ProgramaDeTeste.Esperar(Function()
+                                        texto = r.Resultado()
+                                        Return texto IsNot Nothing
+                                    End Function, "Contas Pagas não mostrou nada")
+            Assert.DoesNotContain(texto.Split({vbCrLf, vbLf}, StringSplitOptions.None), Function(linha) linha.StartsWith(idOutro & ";"))
         End Using
     End Sub
 

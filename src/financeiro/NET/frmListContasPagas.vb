@@ -1,6 +1,6 @@
 Namespace Financeiro.NET
 ''' <summary>
-''' Relatórios > Contas Pagas > Contas Pagas: the payments (outros) made in the period, to one payee or all.
+''' Relatórios > Contas Pagas > Contas Pagas: the payments (outros, but not the transfers between accounts) made in the period, to one payee or all.
 ''' </summary>
 Public Class frmListContasPagas
 
@@ -15,7 +15,7 @@ Public Class frmListContasPagas
         Dim sql As String = "SELECT Outros.IdOutro AS Pagamento, Outros.Data, tipo_pagamento.descricao AS TipoPagamento, Outros.NumCheque, Outros.Documento, " &
                             "conta_corrente.descricao_banco AS Banco, conta_corrente.conta_corrente AS Conta, Outros.Favorecido, fornec.nome AS NomeFavorecido, Outros.ValorTotal " &
                             "FROM Outros LEFT JOIN tipo_pagamento ON tipo_pagamento.id = Outros.IdTipoPagamentos LEFT JOIN conta_corrente ON conta_corrente.id = Outros.IdConta " &
-                            "LEFT JOIN " & TabelaFornecedor() & " fornec ON Outros.Favorecido = fornec.id WHERE DATE(Outros.Data)" & Entre(valores)
+                            "LEFT JOIN " & TabelaFornecedor() & " fornec ON Outros.Favorecido = fornec.id WHERE Outros.IdOutro NOT IN (SELECT IdOutro FROM transferencia) AND DATE(Outros.Data)" & Entre(valores)
         If Filtrado() Then
             sql &= "AND Outros.Favorecido = ?"
             valores.Add(idFiltro)
