@@ -146,7 +146,7 @@ Namespace Modulos
         End Function
 
         ''' <summary>
-        ''' Data for the report header subreport: one row with the company, the titles, the user
+        ''' Data for the report header subreport: one row with the session's company (login / F12), the titles, the user
         ''' and the date and time.
         ''' </summary>
         Public Function GetCabecalhoRelatorio(titulo As String, subtitulo As String, Optional p3 As String = "") As Object
@@ -160,7 +160,7 @@ Namespace Modulos
 
             Dim empresa As String = ""
             Dim rs As New ADODB.Recordset
-            If Consultar("SELECT razao_social FROM empresa ORDER BY id_empresa LIMIT 1", rs) Then
+            If ConsultarParametros("SELECT razao_social FROM empresa WHERE id_empresa = ?", rs, Financeiro.NET.modLocal.intIdEmpresa) Then
                 If rs.RecordCount > 0 Then empresa = rs.Fields("razao_social").Value.ToString
                 rs.Close()
             End If

@@ -83,6 +83,8 @@ Public Class ProgramaDosRelatorios
         End Try
         Programa = New ProgramaDeTeste()
         Programa.EntrarEEsperar("admin", "admin")
+        ' The session works for Filial (offered first at login), not the register's first company.
+        Assert.Equal("Filial", Programa.Controle.Principal()("empresa"))
         Controle = Programa.Criar(Of ControleDosRelatorios)()
     End Sub
 
@@ -127,7 +129,7 @@ Public Class RelatoriosTests
     Private Sub Conferir(texto As String, quantidade As Integer, total As String)
         Assert.StartsWith("Relatório: rel", texto)
         Assert.Contains("Sub-relatório: cab_retrato.rpt", texto)
-        Assert.Contains("Matriz;", texto)
+        Assert.Contains("Filial;", texto)
         Assert.Equal(quantidade, Linhas(texto).Length)
         Assert.Contains(total, texto)
     End Sub
