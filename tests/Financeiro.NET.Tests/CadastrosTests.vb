@@ -319,11 +319,16 @@ Public Class CadastrosTests
             l.Definir(form, "txtValor", "VALOR " & m)
             Assert.Equal("Salvo.", ClicarEResponder(l, form, "btSalvar"))
             Excluir(l, form, id2, "select count(*) from configuracoes where id = ?")
+            ' A Valor cleared is no value: GetConfig gives Valor Padrão.
+            Cadastrar(l, form, "txtNome", "teste.c." & m, "txtValor", "1", "txtValorPadrao", "PADRAO " & m)
+            l.Definir(form, "txtValor", "")
+            Assert.Equal("Salvo.", ClicarEResponder(l, form, "btSalvar"))
         End Using
         Assert.True(classMySQL.Conectar("127.0.0.1", 3307, "financeiro", "financeiro", "financeiro"))
         Try
             Assert.Equal("VALOR " & m, classPrincipal.GetConfig("teste.a." & m))
             Assert.Equal("nenhum", classPrincipal.GetConfig("teste.b." & m, "nenhum"))
+            Assert.Equal("PADRAO " & m, classPrincipal.GetConfig("teste.c." & m))
         Finally
             classMySQL.Desconectar()
         End Try

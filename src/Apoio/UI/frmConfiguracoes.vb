@@ -62,7 +62,7 @@ Public Class frmConfiguracoes
             txtNome.Focus()
             Exit Sub
         End If
-        Dim valores() As Object = {Trim(txtNome.Text), txtTipo.Text, txtValor.Text, txtValorPadrao.Text, txtDescricao.Text, txtGrupo.Text, usuario.id, Val(txtCodigo.Text)}
+        Dim valores() As Object = {Trim(txtNome.Text), txtTipo.Text, If(txtValor.Text = "", Nothing, txtValor.Text), txtValorPadrao.Text, txtDescricao.Text, txtGrupo.Text, usuario.id, Val(txtCodigo.Text)}
         Dim campos As String = "nome=?, tipo=?, valor=?, valor_padrao=?, descricao=?, grupo=?, id_usuario=?"
         If txtCodigo.Text.Length > 0 Then
             If Not ExecutarParametros("UPDATE `configuracoes` SET " & campos & " WHERE id=?", valores) Then Exit Sub
