@@ -136,6 +136,11 @@ INSERT IGNORE INTO ctb.plano_contas (id, id_pc_antigo, conta, conta_impressao, d
   (11, 1011, '112010001', '1.1.2.01.0001', 'CLIENTES NACIONAIS', 5, 'A', 1, 1, 1, 1, 1),
   (12, 1012, '411010002', '4.1.1.01.0002', 'JUROS RECEBIDOS', 5, 'A', 1, 1, 1, 1, 1),
   (13, 1013, '311010003', '3.1.1.01.0003', 'DESCONTOS CONCEDIDOS', 5, 'A', 1, 1, 1, 1, 1);
+-- Filial, offered first at login (companies are listed by name), picks the same analytic accounts
+-- as its own (Centro de Custos looks an account up for the session's company); synthetic accounts
+-- below grau 5 are shared by every company.
+INSERT IGNORE INTO ctb.plano_contas (id, id_pc_antigo, conta, conta_impressao, descricao, grau, tipo, ativo, id_empresa, regulatoria, societaria, fiscal)
+  SELECT id + 100, id_pc_antigo, conta, conta_impressao, descricao, grau, tipo, ativo, 2, regulatoria, societaria, fiscal FROM ctb.plano_contas WHERE id_empresa = 1 AND tipo = 'A';
 
 INSERT IGNORE INTO ctb.plano_contas_referencial (id, id_string, descricao, observacao, tipo, id_empresa) VALUES
   (1, '1.01.01.02', 'BANCOS', '', 'A', 1),
@@ -172,3 +177,6 @@ INSERT IGNORE INTO financeiro.recebimentos (IdVencimentos, IdLancamentos, DataVe
   (6012, 601, '2027-01-20', 'NFS 301/2', 400.00, 400.00, 400.00, 400.00, 'N', 'N', 'Aprovado', 1, NOW()),
   (6021, 602, '2026-12-22', 'NFS 302/1', 200.00, 200.00, 200.00, 200.00, 'N', 'N', 'Aprovado', 1, NOW()),
   (6022, 602, '2027-01-22', 'NFS 302/2', 200.00, 200.00, 200.00, 200.00, 'N', 'N', 'Aprovado', 1, NOW());
+INSERT IGNORE INTO financeiro.recebervalor (IdReceberValor, IdLancamento, IdChave, Custo, Valor, Sinal, IdUsuario, DataInclusao) VALUES
+  (601, 601, 1, 'VALOR DOCUMENTO', 800.00, '+', 1, NOW()),
+  (602, 602, 1, 'VALOR DOCUMENTO', 400.00, '+', 1, NOW());

@@ -45,10 +45,9 @@ Public Class CentroCustoTests
             l.Clicar(form, "btNovo") : l.Sincronizar(form)
             l.Definir(form, "txtCodigoString", "9.9" & (DateTime.Now.Ticks Mod 10) & "." & (DateTime.Now.Ticks \ 10 Mod 1000).ToString("000"))
             l.Definir(form, "txtDescricao", descricao)
-            ' The account as LocalizarConta fills it for Matriz (the seed's accounts are Matriz's).
-            l.Definir(form, "txtCodigoConta", "7")
-            l.Definir(form, "txtDescricaoConta", "DESPESAS ADMINISTRATIVAS")
-            l.Definir(form, "txtConta", "3.1.1.02.0001")
+            ' The account search's pick, found for the company offered first at login.
+            l.Chamar(form, "LocalizarConta", 1007) : l.Sincronizar(form)
+            Assert.Equal("3.1.1.02.0001", l.Texto(form, "txtConta"))
             telas.Marcar(form, "Só Lanc. Pagar", True)
             telas.Marcar(form, "Só Lacto Receber", False)
             l.Clicar(form, "btSalvar")
