@@ -690,40 +690,11 @@ CREATE TABLE IF NOT EXISTS rel_orcamento_sintetico (
   IdUsuario INT NOT NULL DEFAULT 0
 ) ENGINE=InnoDB;
 
--- Local journal and balances (modLocal saldo routines) -------------------------------------------
-CREATE TABLE IF NOT EXISTS diario (
-  id INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
-  data DATE NULL,
-  tipo CHAR(1) NOT NULL DEFAULT 'R',
-  partida CHAR(1) NOT NULL DEFAULT 'S',
-  anomes INT NOT NULL DEFAULT 0,
-  id_lote INT NOT NULL DEFAULT 0,
-  id_string_lote VARCHAR(30) NOT NULL DEFAULT '',
-  conciliado TINYINT NOT NULL DEFAULT 0,
-  obs TEXT,
-  id_origem INT NOT NULL DEFAULT 0,
-  descricao_origem VARCHAR(50) NOT NULL DEFAULT '',
-  string_origem VARCHAR(50) NOT NULL DEFAULT '',
-  id_usuario INT NOT NULL DEFAULT 0,
-  nome_usuario VARCHAR(100) NOT NULL DEFAULT '',
-  data_hora_usuario DATETIME NULL,
-  KEY ix_diario_data (data)
-) ENGINE=InnoDB;
-
-CREATE TABLE IF NOT EXISTS diario_det (
-  id INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
-  id_diario INT NOT NULL DEFAULT 0,
-  id_conta INT NOT NULL DEFAULT 0,
-  descricao_conta VARCHAR(150) NOT NULL DEFAULT '',
-  conta_formatada VARCHAR(30) NOT NULL DEFAULT '',
-  valor DECIMAL(15,2) NOT NULL DEFAULT 0,
-  id_historico_padrao INT NOT NULL DEFAULT 0,
-  descricao_historico_padrao VARCHAR(255) NOT NULL DEFAULT '',
-  deb_cred CHAR(1) NOT NULL DEFAULT 'D',
-  data_bmp DATE NULL,
-  KEY ix_diario_det_diario (id_diario),
-  CONSTRAINT fk_diario_det_diario FOREIGN KEY (id_diario) REFERENCES diario (id) ON DELETE CASCADE
-) ENGINE=InnoDB;
+-- Journal and balances (modLocal saldo routines) -------------------------------------------------
+-- The routines read diario/diario_det of this database; Exportação Contábil writes the journal into
+-- the accounting database (integracao.bd.ContabSELTEZA), so both name the same one journal.
+CREATE OR REPLACE VIEW diario AS SELECT * FROM contabil.diario;
+CREATE OR REPLACE VIEW diario_det AS SELECT * FROM contabil.diario_det;
 
 CREATE TABLE IF NOT EXISTS saldo (
   id INT NOT NULL AUTO_INCREMENT PRIMARY KEY,

@@ -18,7 +18,7 @@ Public Class ExportacaoContabTests
         End Try
     End Function
 
-    Private Shared Sub Exportar(l As ControleDosLancamentos, form As String)
+    Friend Shared Sub Exportar(l As ControleDosLancamentos, form As String)
         l.Clicar(form, "btPesquisar")
         l.Sincronizar(form)
         ProgramaDeTeste.Esperar(Function() l.Texto(form, "lvItem") <> "0", "o período não foi listado")

@@ -110,6 +110,9 @@ Public Class MovimentacaoTests
         Dim adiantamento As Integer = NovoPagar(doc, 1000, True)
         Dim nota1 As Integer = NovoPagar(doc & "/1", 600, False)
         Dim nota2 As Integer = NovoPagar(doc & "/2", 400, False)
+        ' nota2's first instalment was paid: Pagamento marks the whole payable Finalizado.
+        Gravar("insert into vencimentos (IdLancamentos, DataVencimento, Documento, ValorDocumento, ValorTotal, ValorPagar, ValorSemAcres, Pago, Finalizado, Status) values (?, curdate(), ?, 100, 100, 100, 100, 'S', 'S', 'Aprovado')", nota2, doc & "/2-1")
+        Gravar("update pagar set Finalizado = 'S' where IdLancamento = ?", nota2)
         Const form As String = "frmBaixarAdiantamento"
         Using programa As New ProgramaDeTeste()
             Dim l = Abrir(programa, "ListaAdiantamentoEmAbertoToolStripMenuItem1", form)
@@ -151,15 +154,22 @@ Public Class MovimentacaoTests
         Dim inicio As Date = New Date(CInt(aberto) \ 100, CInt(aberto) Mod 100, 1)
         Dim mesAno As String = Format(inicio, "MM/yyyy")
         Dim seguinte As String = Format(inicio.AddMonths(1), "yyyyMM")
-        ' A journal entry of the open month's last day: 500 from the bank account to the suppliers' account.
+        ' A posting of the open month's last day, 500 from the bank account to the suppliers' account,
+        ' put into the journal by Exportação Contábil.
         Dim ultimoDia As Date = inicio.AddMonths(1).AddDays(-1)
-        Gravar("insert into diario (data, tipo, anomes) values (?, 'R', ?)", ultimoDia, CInt(aberto))
-        Dim idDiario As String = Valor("select max(id) from diario")
-        Gravar("insert into diario_det (id_diario, id_conta, conta_formatada, valor, deb_cred) values (?, 5, '211010001', 500, 'D'), (?, 3, '111020001', 500, 'C')", idDiario, idDiario)
+        For Each lado As Object() In {New Object() {"D", 5, "2.1.1.01.0001"}, New Object() {"C", 3, "1.1.1.02.0001"}}
+            Gravar("insert into contabilidade (Tabela, IdTabela, IdContabil, ContaContabil, Descricao, Data, Flag, Complemento, Valor) values (1, 99998, ?, ?, 'POSICAO', ?, ?, 'POSICAO MENSAL', 500)", lado(1), lado(2), ultimoDia, lado(0))
+        Next
         Try
             Using programa As New ProgramaDeTeste()
                 programa.EntrarEEsperar("admin", "admin")
                 Dim l = programa.Criar(Of ControleDosLancamentos)()
+                AbrirOutra(l, "ContabilidadeToolStripMenuItem", "frmExportacaoContab")
+                ProgramaDeTeste.Esperar(Function() l.Texto("frmExportacaoContab", "txtMesAnoContabil") <> "", "frmExportacaoContab não carregou")
+                l.Definir("frmExportacaoContab", "dtpInicio", Format(ultimoDia, "dd/MM/yyyy"))
+                l.Definir("frmExportacaoContab", "dtpFim", Format(ultimoDia, "dd/MM/yyyy"))
+                ExportacaoContabTests.Exportar(l, "frmExportacaoContab")
+                programa.Controle.FecharTudoMenosPrincipal()
                 ' The menu item stays hidden; its click still opens the screen.
                 Assert.False(programa.Controle.ItemVisivel(menu))
                 programa.Controle.ClicarItemOculto(menu)
@@ -199,8 +209,8 @@ Public Class MovimentacaoTests
             Gravar("update contabil.configuracoes set valor = ? where nome = 'ano_mes'", aberto)
             Gravar("delete from saldo where anomes = ?", CInt(aberto))
             Gravar("delete from saldo_diario where anomes = ?", CInt(aberto))
-            Gravar("delete from diario_det where id_diario = ?", idDiario)
-            Gravar("delete from diario where id = ?", idDiario)
+            Gravar("delete from contabilidade where Tabela = 1 and IdTabela = 99998")
+            Gravar("delete from contabil.diario where id_origem = 1 and data = ?", ultimoDia)
         End Try
     End Sub
 

@@ -104,7 +104,7 @@ Partial Public Class frmBaixarAdiantamento
         txtIdLancNF.Text = ""
         If Trim(txtCodigoPrincipal.Text) = "" Or LblStatus.Text <> "" Then Exit Sub
         If ConsultarParametros("select p.IdLancamento, p.NumeroDocumento, p.Descricao, p.Fornecedor, sum(v.ValorPagar) as ValorAberto from pagar p join vencimentos v on v.IdLancamentos = p.IdLancamento and v.Pago = 'N' " &
-                               "where p.IdLancamento = ? and p.adiantamento = 'N' and p.Finalizado = 'N' group by p.IdLancamento, p.NumeroDocumento, p.Descricao, p.Fornecedor", rs, id) Then
+                               "where p.IdLancamento = ? and p.adiantamento = 'N' group by p.IdLancamento, p.NumeroDocumento, p.Descricao, p.Fornecedor", rs, id) Then
             If rs.RecordCount = 0 Then
                 MsgBox("Lançamento não encontrado ou já pago!", MsgBoxStyle.Exclamation)
                 Exit Sub
