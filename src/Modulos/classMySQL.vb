@@ -52,9 +52,10 @@ Namespace Modulos
 
         ''' <summary>
         ''' Runs a statement on the kept connection (START TRANSACTION, COMMIT and ROLLBACK too) and
-        ''' hands back the number of rows it affected. Any error returns False.
+        ''' hands back the number of rows it affected. Any error returns False; with mostrarErro (every
+        ''' first-commit call passes True) the user is shown the database's message too.
         ''' </summary>
-        Public Function Executar(sql As String, Optional p2 As Boolean = True, Optional p3 As Boolean = True, Optional ByRef linhasAfetadas As Object = Nothing) As Boolean
+        Public Function Executar(sql As String, Optional mostrarErro As Boolean = True, Optional p3 As Boolean = True, Optional ByRef linhasAfetadas As Object = Nothing) As Boolean
             Try
                 Dim afetados As Object = 0
                 conexao.Execute(sql, afetados)
@@ -62,9 +63,15 @@ Namespace Modulos
                 Return True
             Catch ex As Exception
                 Trace.WriteLine("classMySQL.Executar: " & ex.Message & " [" & sql & "]")
+                If mostrarErro Then MostrarRecusa(ex)
                 Return False
             End Try
         End Function
+
+        ''' <summary>Tells the user that the database refused a statement, with the database's own message.</summary>
+        Private Sub MostrarRecusa(ex As Exception)
+            MsgBox("O banco de dados recusou a gravação:" & vbNewLine & vbNewLine & ex.Message, MsgBoxStyle.Critical, "Erro")
+        End Sub
 
         ''' <summary>Builds a command whose ? marks take the given values, in order.</summary>
         Private Function CriarComando(sql As String, valores() As Object) As ADODB.Command
@@ -100,6 +107,7 @@ Namespace Modulos
                 Return True
             Catch ex As Exception
                 Trace.WriteLine("classMySQL.ExecutarParametros: " & ex.Message & " [" & sql & "]")
+                MostrarRecusa(ex)
                 Return False
             End Try
         End Function

@@ -205,6 +205,11 @@ Public Class CadastrosTests
             Assert.Equal("Salvo.", ClicarEResponder(l, form, "btSalvar"))
             Assert.Equal("BANCO C|1", Valor("select concat(descricao, '|', ativo) from banco where id = ?", numero))
             Excluir(l, form, id2, "select count(*) from banco where id = ?")
+            ' A number that exists is refused, and the user is told so with the database's message.
+            l.Clicar(form, "btNovo") : l.Sincronizar(form)
+            l.Definir(form, "txtNumero", "237") : l.Definir(form, "txtDescricao", "BANCO D")
+            l.Clicar(form, "btSalvar")
+            Assert.StartsWith("Erro: O banco de dados recusou a gravação", programa.Controle.EsperarMensagem("Duplicate entry '237'"))
 
             l.AbrirMenu("AgênciaToolStripMenuItem")
             ProgramaDeTeste.Esperar(Function() l.Aberta("frmCadastroAgencia"), "frmCadastroAgencia não abriu")
@@ -259,6 +264,10 @@ Public Class CadastrosTests
             Assert.Equal("Salvo.", ClicarEResponder(l, form, "btSalvar"))
             Assert.Equal("senha3|0|S", Valor("select concat(senha, '|', perfil_menus, '|', ativo) from selteza.usuarios where id = ?", CInt(id1)))
             Excluir(l, form, id2, "select count(*) from selteza.usuarios where id = ?")
+            l.Clicar(form, "btNovo") : l.Sincronizar(form)
+            l.Definir(form, "txtNome", "OUTRO ADMIN") : l.Definir(form, "txtLogin", "admin") : l.Definir(form, "txtSenha", "x")
+            l.Clicar(form, "btSalvar")
+            Assert.StartsWith("Erro: O banco de dados recusou a gravação", programa.Controle.EsperarMensagem("Duplicate entry 'admin'"))
         End Using
         Using programa As New ProgramaDeTeste()
             programa.EntrarEEsperar("ua" & m, "senha3")

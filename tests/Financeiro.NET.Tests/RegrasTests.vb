@@ -45,7 +45,7 @@ Public Class RegrasTests
 
         Assert.True(classMySQL.Executar("UPDATE t_teste SET v = 0 WHERE v = 999", True, True, linhas))
         Assert.Equal(0, CInt(linhas))
-        Assert.False(classMySQL.Executar("UPDATE tabela_que_nao_existe SET v = 1"))
+        Assert.False(classMySQL.Executar("UPDATE tabela_que_nao_existe SET v = 1", False))
     End Sub
 
     <Fact>
