@@ -20,7 +20,7 @@ INSERT IGNORE INTO financeiro.empresa (id_empresa, razao_social, cnpj) VALUES
 INSERT IGNORE INTO financeiro.configuracoes (nome, tipo, valor, valor_padrao, descricao, grupo) VALUES
   ('id_permissao_usuario_consulta', 'Número Inteiro', '2', '2', 'Perfil de menus somente consulta', 'sistema'),
   ('id_permissao_usuario_ADM', 'Número Inteiro', '3', '3', 'Perfil de menus administrador', 'sistema'),
-  ('ctb.plano_contas.unico', 'String', 'S', 'S', 'Plano de contas único para todas as empresas (S/N)', 'contabil'),
+  ('ctb.plano_contas.unico', 'String', 'N', 'S', 'Plano de contas único para todas as empresas (S/N)', 'contabil'),
   ('sistema.versaoBancoDados', 'String', '0', '0', 'Última atualização do banco de dados', 'sistema'),
   ('sistema.versaoBancoDados.View', 'Número Inteiro', '0', '0', 'Última atualização das views do banco de dados', 'sistema'),
   ('sistema.versaoExecutavel', 'String', '0.0.0.0', '0.0.0.0', 'Versão do executável', 'sistema'),
@@ -136,9 +136,9 @@ INSERT IGNORE INTO ctb.plano_contas (id, id_pc_antigo, conta, conta_impressao, d
   (11, 1011, '112010001', '1.1.2.01.0001', 'CLIENTES NACIONAIS', 5, 'A', 1, 1, 1, 1, 1),
   (12, 1012, '411010002', '4.1.1.01.0002', 'JUROS RECEBIDOS', 5, 'A', 1, 1, 1, 1, 1),
   (13, 1013, '311010003', '3.1.1.01.0003', 'DESCONTOS CONCEDIDOS', 5, 'A', 1, 1, 1, 1, 1);
--- Filial, offered first at login (companies are listed by name), picks the same analytic accounts
--- as its own (Centro de Custos looks an account up for the session's company); synthetic accounts
--- below grau 5 are shared by every company.
+-- Filial, offered first at login (companies are listed by name), has its own copy of the analytic
+-- accounts (each company keeps its chart: ctb.plano_contas.unico 'N'; Centro de Custos looks an account
+-- up for the session's company); synthetic accounts below grau 5 are shared by every company.
 INSERT IGNORE INTO ctb.plano_contas (id, id_pc_antigo, conta, conta_impressao, descricao, grau, tipo, ativo, id_empresa, regulatoria, societaria, fiscal)
   SELECT id + 100, id_pc_antigo, conta, conta_impressao, descricao, grau, tipo, ativo, 2, regulatoria, societaria, fiscal FROM ctb.plano_contas WHERE id_empresa = 1 AND tipo = 'A';
 
@@ -169,6 +169,9 @@ INSERT IGNORE INTO financeiro.vencimentos (IdVencimentos, IdLancamentos, DataVen
   (5012, 501, '2027-01-10', 'NF 1001/2', 500.00, 500.00, 500.00, 500.00, 'N', 'N', 'Aprovado', 1, NOW()),
   (5021, 502, '2026-12-15', 'NF 2002/1', 300.00, 300.00, 300.00, 300.00, 'N', 'N', 'Aprovado', 1, NOW()),
   (5022, 502, '2027-01-15', 'NF 2002/2', 300.00, 300.00, 300.00, 300.00, 'N', 'N', 'Aprovado', 1, NOW());
+INSERT IGNORE INTO financeiro.pagarvalor (IdPagarValor, IdLancamento, IdChave, Custo, Valor, Sinal, IdUsuario, DataInclusao) VALUES
+  (501, 501, 1, 'VALOR DOCUMENTO', 1000.00, '+', 1, NOW()),
+  (502, 502, 1, 'VALOR DOCUMENTO', 600.00, '+', 1, NOW());
 INSERT IGNORE INTO financeiro.receber (IdLancamento, NumeroDocumento, DataLancamento, DataEmissao, Fornecedor, Descricao, TipoDocumento, ValorDocumento, Finalizado, IdUsuario, DataInclusao) VALUES
   (601, 'NFS 301', '2026-12-01', '2026-12-01', 3, 'PRESTAÇÃO DE SERVIÇOS', 1, 800.00, 'N', 1, NOW()),
   (602, 'NFS 302', '2026-12-03', '2026-12-03', 3, 'CONSULTORIA', 1, 400.00, 'N', 1, NOW());
