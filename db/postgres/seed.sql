@@ -395,7 +395,7 @@ INSERT INTO empresa_bancos (empresa_id, auxiliar, banco, agencia, conta, chave_p
 -- 200,00 of goods + 20,00 of taxes = 220,00.
 INSERT INTO pedido (empresa_id, pedido, uso, tipo, emissao, entrega, hora, cliente_id, cgc_cic, vendedor, itens, situacao, caixa, cfo, tabela, plano_pagamento, plano_pagamento_id, cambio) VALUES
  (1, 1005, 1, 1, CURRENT_DATE, CURRENT_DATE, '10:15', 2, '22.333.444/0001-05', 1, 2, true, 0, '5102', 1, 1, 1, 1);
-INSERT INTO pedido_item (empresa_id, pedido, uso, item, status, tipo, codigo, produto, produto_id, estoque_id, unidade, unidade_nro, quantidade, unitario, ipi, valor_icms_st, aliquota, cfo, marca) VALUES
+INSERT INTO pedido_item (empresa_id, pedido, uso, item, status, tipo, codigo, produto, produto_id, estoque_id, unidade, unidade_nro, quantidade, unitario, ipi, icms_st, aliquota, cfo, marca) VALUES
  (1, 1005, 1, 1, true, 1, '0001', 'PARAFUSO SEXTAVADO 10MM', 1, 1, 'UN', 1, 10, 15.00, 10, 0, 18, '5102', 'GAMA'),
  (1, 1005, 1, 2, true, 1, '0002', 'PORCA SEXTAVADA 10MM', 2, 2, 'UN', 1, 2, 25.00, 0, 5.00, 18, '5102', 'GAMA');
 

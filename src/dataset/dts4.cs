@@ -125,13 +125,11 @@ namespace dataset
                 Coluna("icmsv", typeof(double));
                 Coluna("icms_percentual", typeof(double));
                 Coluna("ipi", typeof(double));
-                Coluna("valor_ipi", typeof(double));
-                Coluna("valor_icms_st", typeof(double));
+                Coluna("icms_st", typeof(double));
                 Coluna("pis", typeof(double));
                 Coluna("cofins", typeof(double));
                 Coluna("imp_vii", typeof(double));
                 Coluna("cfo", typeof(string));
-                Coluna("cst", typeof(string));
                 Coluna("marca", typeof(string));
                 Coluna("grade", typeof(string));
                 Coluna("observacao", typeof(string));

@@ -432,7 +432,7 @@ namespace financeiro
                 r["item"] = ++n;
                 var it = new Dictionary<string, object>();
                 foreach (string c in new[] { "empresa_id", "pedido", "uso", "item", "status", "tipo", "operacao", "codigo", "produto", "produto_id", "estoque_id", "tipo_produto",
-                    "unidade", "unidade_nro", "quantidade", "unitario", "desconto", "frete", "peso", "teto", "aliquota", "icmsv", "ipi", "valor_ipi", "valor_icms_st", "pis", "cofins",
+                    "unidade", "unidade_nro", "quantidade", "unitario", "desconto", "frete", "peso", "teto", "aliquota", "icmsv", "ipi", "icms_st", "pis", "cofins",
                     "imp_vii", "cfo", "marca", "grade", "observacao", "conta_despesa", "decimaisq", "decimaisu", "despesa", "lotes" })
                     it[c] = r[c] == DBNull.Value && r.Table.Columns[c].DataType != typeof(string) ? (object)0 : r[c] == DBNull.Value ? "" : r[c];
                 it["status"] = true;

@@ -15,7 +15,8 @@ namespace nota
 
         public Config Configuracoes = new Config();
 
-        /// <summary>The items the totals were worked out from.</summary>
+        /// <summary>The items the totals were worked out from, each with its tax line: situacao_tributaria (the ICMS CST,
+        /// origin 0: 010 when the item bears ICMS-ST, else 000), valor_ipi and valor_icms_st.</summary>
         public DataTable NotaItem3 = new DataTable();
 
         public double V_Icms_cabeca;
@@ -25,24 +26,31 @@ namespace nota
 
         /// <summary>
         /// Totals the taxes of the live items (status true): the item's value is quantidade × unitario less its
-        /// discount; IPI is valor_ipi when given, else the value × ipi %; ICMS is the value × aliquota %; the ST
-        /// is valor_icms_st, whose base is the value plus IPI.
+        /// discount; IPI is the value × ipi %; ICMS is the value × aliquota %; the ST is the item's icms_st, whose
+        /// base is the value plus IPI.
         /// </summary>
         public void CalculaPedido(DataTable itens)
         {
             V_Icms_cabeca = V_Icms_s_cabeca = B_Icms_s_cabeca = total_ipi_cabeca = 0;
             NotaItem3 = itens.Copy();
-            foreach (DataRow r in itens.Rows)
+            NotaItem3.Columns.Add("situacao_tributaria", typeof(string));
+            NotaItem3.Columns.Add("valor_ipi", typeof(double));
+            NotaItem3.Columns.Add("valor_icms_st", typeof(double));
+            foreach (DataRow r in NotaItem3.Rows)
             {
                 if (r.RowState == DataRowState.Deleted) continue;
                 if (itens.Columns.Contains("status") && r["status"] is bool && !(bool)r["status"]) continue;
                 double valor = Numero(r, "quantidade") * Numero(r, "unitario") - Numero(r, "desconto");
-                double ipi = Numero(r, "valor_ipi") > 0 ? Numero(r, "valor_ipi") : Math.Round(valor * Numero(r, "ipi") / 100, 2);
+                double ipi = Math.Round(valor * Numero(r, "ipi") / 100, 2);
+                double st = Numero(r, "icms_st");
+                r["situacao_tributaria"] = st > 0 ? "010" : "000";
+                r["valor_ipi"] = ipi;
+                r["valor_icms_st"] = st;
                 total_ipi_cabeca += ipi;
                 V_Icms_cabeca += Math.Round(valor * Numero(r, "aliquota") / 100, 2);
-                if (Numero(r, "valor_icms_st") > 0)
+                if (st > 0)
                 {
-                    V_Icms_s_cabeca += Numero(r, "valor_icms_st");
+                    V_Icms_s_cabeca += st;
                     B_Icms_s_cabeca += valor + ipi;
                 }
             }

@@ -91,12 +91,12 @@ namespace Screens.Tests
         public void Calculos_Nota_soma_ipi_icms_e_st_dos_itens_ativos()
         {
             var itens = new DataTable();
-            foreach (string c in new[] { "quantidade", "unitario", "desconto", "ipi", "valor_ipi", "aliquota", "valor_icms_st" })
+            foreach (string c in new[] { "quantidade", "unitario", "desconto", "ipi", "aliquota", "icms_st" })
                 itens.Columns.Add(c, typeof(double));
             itens.Columns.Add("status", typeof(bool));
-            itens.Rows.Add(10, 15, 0, 10, 0, 18, 0, true);      // IPI 10% of 150,00; ICMS 27,00
-            itens.Rows.Add(2, 25, 10, 0, 4, 12, 5, true);       // IPI given: 4,00; ICMS 12% of 40,00; ST 5,00 on 44,00
-            itens.Rows.Add(100, 100, 0, 10, 0, 18, 50, false);  // cancelled item: left out
+            itens.Rows.Add(10, 15, 0, 10, 18, 0, true);      // IPI 10% of 150,00; ICMS 27,00
+            itens.Rows.Add(2, 25, 10, 10, 12, 5, true);      // IPI 10% of 40,00; ICMS 12% of 40,00; ST 5,00 on 44,00
+            itens.Rows.Add(100, 100, 0, 10, 18, 50, false);  // cancelled item: left out
             var calculo = new nota.Calculos_Nota();
             calculo.CalculaPedido(itens);
             Assert.Equal(new[] { 19.00, 31.80, 5.00, 44.00 },

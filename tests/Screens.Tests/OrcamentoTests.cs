@@ -30,7 +30,7 @@ namespace Screens.Tests
         }
 
         [Fact]
-        public void Ge_23_10_mostra_o_orcamento_em_dois_modelos()
+        public void Ge_23_10_mostra_o_orcamento_em_tres_modelos()
         {
             using (new Retrato(new[] { "pedido", "pedido_item" }, "empresa_parametro WHERE item = 5 AND empresa_id = 1"))
             {
@@ -72,6 +72,12 @@ namespace Screens.Tests
                 Assert.StartsWith("Relatório: Fa_17_10", semValores);
                 Assert.Contains("imprime_valores = False", semValores);
                 Assert.Contains("PORCA SEXTAVADA 10MM", semValores);
+
+                string impostos = Imprime(orcamento, 4);
+                Assert.StartsWith("Relatório: Fa_17_17", impostos);
+                // Layout 4: each item with its CST, IPI and ICMS-ST (the nut's IPI is 10% of 10 x 0,60).
+                Assert.Contains(";cst;valor_ipi;valor_icms_st", impostos);
+                Assert.EndsWith(";000;0,6;0", impostos.Split('\n').Single(l => l.Contains(";PORCA SEXTAVADA 10MM;")).TrimEnd('\r'));
             }
             finally
             {
