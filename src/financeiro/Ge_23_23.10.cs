@@ -16,6 +16,16 @@ namespace financeiro
     public partial class Ge_23_23
     {
 
+        /// <summary>Keeps the seller's commission (ComissaoAtual, restored when the manager's password fails or the
+        /// panel is closed) and opens the manager's panel that authorises the new one typed in txtcomissaoVendedor.</summary>
+        private void btn_comissao_Click(object sender, EventArgs e)
+        {
+            ComissaoAtual = double.Parse(string.IsNullOrEmpty(txtcomissaoVendedor.Text) ? "0" : txtcomissaoVendedor.Text);
+            txtSenha.Clear();
+            panelUserSenha.Visible = true;
+            txtcomissaoVendedor.Focus();
+        }
+
         private void btnOk_Click(object sender, EventArgs e)
         {
             if (txtSenha.Text.Trim().Length > 0)

@@ -303,7 +303,7 @@ namespace financeiro
             btnRegras = Botao(panel_botoes, "btnRegras", "Regras", 706, 2); btnRegras.Width = 50;
             btnTrocar = Botao(panel_botoes, "btnTrocar", "Trocar", 758, 2); btnTrocar.Width = 50;
             label28 = Novo<Label>(panel_botoes, "label28", 810, 0, 10);
-            btn_comissao = Botao(panel_botoes, "btn_comissao", "Comissão", 822, 2); btn_comissao.Width = 60;
+            btn_comissao = Botao(panel_botoes, "btn_comissao", "Comissão", 822, 2, btn_comissao_Click); btn_comissao.Width = 60;
             lbl_comissao = Novo<Label>(panel_botoes, "lbl_comissao", 822, 0, 10);
             btn_estornar = Botao(panel_botoes, "btn_estornar", "Estornar", 884, 2); btn_estornar.Width = 56;
             btn_estornar.Visible = false;

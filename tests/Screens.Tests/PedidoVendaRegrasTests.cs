@@ -126,18 +126,20 @@ namespace Screens.Tests
             var tela = AbrePedido();
             try
             {
-                // The seller's commission changed with the manager's password (comboUsuario: empresa_senhas) is
-                // told by e-mail (item 58: the local SMTP catcher).
+                // The seller's commission changed through "Comissão" with the manager's password (comboUsuario:
+                // empresa_senhas) is told by e-mail (item 58: the local SMTP catcher); a wrong password restores it.
                 Tela.LimpaMensagens();
+                string comissao = Tela.Executa(() => tela.txtcomissaoVendedor.Text);
                 Tela.Executa(() =>
                 {
-                    tela.panelUserSenha.Visible = true;
+                    tela.btn_comissao.PerformClick();
                     tela.comboUsuario.SelectedIndex = 0;
                     tela.txtcomissaoVendedor.Text = "5";
                     tela.txtSenha.Text = "errada";
                     tela.btnOk.PerformClick();
                 });
                 Assert.Equal("Senha Incorreta!", Tela.UltimaMensagem());
+                Assert.Equal(double.Parse(comissao), double.Parse(Tela.Executa(() => tela.txtcomissaoVendedor.Text)));
                 Tela.Executa(() =>
                 {
                     tela.txtcomissaoVendedor.Text = "5";
