@@ -119,6 +119,8 @@ namespace financeiro
                             {
                                 Pedidos = new DataTable();
                                 Pedidos.Merge(con.RetornaDataSet("SELECT n.nota, cx.pedido, n.data_emissao as emissao, n.itens, n.estornada as situacao, d.nome,  d.cgc_cic, n.total as valor_pedido, p.caixa, n.cliente_id, cx.convenio_id  FROM nota n, caixa_movimento cx, diversos d, pedido p  WHERE n.empresa_id = cx.empresa_id AND n.modelo_nota = cx.modelo_nota AND cx.cupom = n.nota AND n.uso = 7 AND p.pedido = cx.pedido AND p.empresa_id  = cx.empresa_id AND p.uso = cx.uso  AND d.record_id  = n.cliente_id AND n.empresa_id = " + Empresa + " and cx.parcela = 1 and cx.cupom = " + txtPedido.Text).Tables[0], true, MissingSchemaAction.Add);
+                                // A note has no order type (tipo, read below and by ColorirGrid): its rows get 0.
+                                Pedidos.Columns.Add(new DataColumn("tipo", typeof(int)) { DefaultValue = 0 });
                             }
                         }
                         for (int i = 0; i < dsPedido.Rows.Count; i++)
