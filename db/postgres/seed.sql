@@ -391,13 +391,13 @@ INSERT INTO contas (empresa_id, descricao, auxiliar, filho, sub_conta, tipo, tit
  (1, 'BANCO SANTANDER C/C', 1003, 1, false, 11, false, 3, 7, true, true, false);
 INSERT INTO empresa_bancos (empresa_id, auxiliar, banco, agencia, conta, chave_pix, tipo_chave_pix) VALUES
  (1, 1003, '033', '0003', '13000123', 'pix@empresademo.com.br', 4);
--- Order 1005, open, for CLIENTE ALFA: 10 x 15,00 with 10% IPI and 2 x 25,00 with 5,00 of ICMS-ST:
--- 200,00 of goods + 20,00 of taxes = 220,00.
+-- Order 1005, open, for CLIENTE ALFA: 10 x 15,00 and 2 x 25,00 with 10% IPI (the nut's rate, set below) and 5,00 of
+-- ICMS-ST: 200,00 of goods + 10,00 of taxes = 210,00.
 INSERT INTO pedido (empresa_id, pedido, uso, tipo, emissao, entrega, hora, cliente_id, cgc_cic, vendedor, itens, situacao, caixa, cfo, tabela, plano_pagamento, plano_pagamento_id, cambio) VALUES
  (1, 1005, 1, 1, CURRENT_DATE, CURRENT_DATE, '10:15', 2, '22.333.444/0001-05', 1, 2, true, 0, '5102', 1, 1, 1, 1);
 INSERT INTO pedido_item (empresa_id, pedido, uso, item, status, tipo, codigo, produto, produto_id, estoque_id, unidade, unidade_nro, quantidade, unitario, ipi, icms_st, aliquota, cfo, marca) VALUES
- (1, 1005, 1, 1, true, 1, '0001', 'PARAFUSO SEXTAVADO 10MM', 1, 1, 'UN', 1, 10, 15.00, 10, 0, 18, '5102', 'GAMA'),
- (1, 1005, 1, 2, true, 1, '0002', 'PORCA SEXTAVADA 10MM', 2, 2, 'UN', 1, 2, 25.00, 0, 5.00, 18, '5102', 'GAMA');
+ (1, 1005, 1, 1, true, 1, '0001', 'PARAFUSO SEXTAVADO 10MM', 1, 1, 'UN', 1, 10, 15.00, 0, 0, 18, '5102', 'GAMA'),
+ (1, 1005, 1, 2, true, 1, '0002', 'PORCA SEXTAVADA 10MM', 2, 2, 'UN', 1, 2, 25.00, 10, 5.00, 18, '5102', 'GAMA');
 
 -- Sales order (Ge_23_23). Item 95: the discount rule is on, limited by the company's ceiling (item 37, 10%):
 -- above it a manager (empresa_senhas tipo_usuario 2: ADMIN / admin) authorises through padrao.Pa_20_00.

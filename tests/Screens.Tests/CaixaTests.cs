@@ -51,7 +51,7 @@ namespace Screens.Tests
                     });
                     Tela.Processa();
                     Assert.Equal("ABERTO", caixa.btn_situacao.Text);
-                    Assert.Equal(new[] { "220,00", "220,00" }, new[] { caixa.lblTotal.Text, caixa.lblValorDiferenca.Text });
+                    Assert.Equal(new[] { "210,00", "210,00" }, new[] { caixa.lblTotal.Text, caixa.lblValorDiferenca.Text });
                     Assert.True(Convert.ToBoolean(sql.RetornaDataSet("SELECT em_uso FROM pedido WHERE pedido = 1005").Tables[0].Rows[0][0]));
 
                     // Credit card: 100,00 in two instalments 30 days apart.
@@ -66,14 +66,14 @@ namespace Screens.Tests
                     };
                     Tela.Executa(() => ClicaPagamento(caixa, 3));
                     Tela.Processa();
-                    Assert.Equal("120,00", caixa.lblValorDiferenca.Text);
+                    Assert.Equal("110,00", caixa.lblValorDiferenca.Text);
 
                     Tela.AoAbrir = null;
                     Tela.LimpaMensagens();
                     Tela.Executa(() => Tela.Chama(caixa, "btn_finalizar_Click", caixa, EventArgs.Empty));
-                    Assert.Equal("A soma dos pagamentos (100,00) não confere com o total do pedido (220,00)!", Tela.UltimaMensagem());
+                    Assert.Equal("A soma dos pagamentos (100,00) não confere com o total do pedido (210,00)!", Tela.UltimaMensagem());
 
-                    // Cash: 150,00 received for the 120,00 left.
+                    // Cash: 150,00 received for the 110,00 left.
                     string troco = null;
                     Tela.AoAbrir = f =>
                     {
@@ -83,7 +83,7 @@ namespace Screens.Tests
                     };
                     Tela.Executa(() => ClicaPagamento(caixa, 1));
                     Tela.Processa();
-                    Assert.Equal("30,00", troco);
+                    Assert.Equal("40,00", troco);
                     Assert.Equal("0,00", caixa.lblValorDiferenca.Text);
 
                     Tela.AoAbrir = null;
@@ -98,11 +98,11 @@ namespace Screens.Tests
                 }
 
                 DataTable mov = sql.RetornaDataSet("SELECT tipo, valor, vencimento, caixa_id, auxiliar, parcela, parcelas, nrocomum FROM caixa_movimento WHERE pedido = 1005 ORDER BY tipo, parcela").Tables[0];
-                Assert.Equal(new[] { "1 120 2 1001 1/1", "3 50 2 1201 1/2", "3 50 2 1201 2/2" },
+                Assert.Equal(new[] { "1 110 2 1001 1/1", "3 50 2 1201 1/2", "3 50 2 1201 2/2" },
                     mov.Rows.Cast<DataRow>().Select(r => $"{r["tipo"]} {r["valor"]} {r["caixa_id"]} {r["auxiliar"]} {r["parcela"]}/{r["parcelas"]}"));
                 Assert.Equal(new[] { DateTime.Today, DateTime.Today.AddDays(30), DateTime.Today.AddDays(60) }, mov.Rows.Cast<DataRow>().Select(r => (DateTime)r["vencimento"]));
                 DataTable razao = sql.RetornaDataSet("SELECT auxiliar_conta, valor, contra FROM corrente WHERE pedido = 1005 ORDER BY numero").Tables[0];
-                Assert.Equal(new[] { "1001 120 False", "3101 -120 True", "1201 100 False", "3101 -100 True" },
+                Assert.Equal(new[] { "1001 110 False", "3101 -110 True", "1201 100 False", "3101 -100 True" },
                     razao.Rows.Cast<DataRow>().Select(r => $"{r["auxiliar_conta"]} {r["valor"]} {r["contra"]}"));
                 Assert.Equal(4, sql.RetornaScalar("SELECT count(*) FROM contrapartida WHERE nrocomum IN (SELECT nrocomum FROM corrente WHERE pedido = 1005)"));
                 DataRow pedido = sql.RetornaDataSet("SELECT em_uso, caixa FROM pedido WHERE pedido = 1005").Tables[0].Rows[0];

@@ -78,7 +78,7 @@ namespace Screens.Tests
                     Assert.Equal("0,00", caixa.lblValorDiferenca.Text);
                     Tela.Executa(() => Tela.Chama(caixa, "btn_finalizar_Click", caixa, EventArgs.Empty));
                     Assert.Equal("Financeiro do pedido 1005 gravado!", Tela.UltimaMensagem());
-                    Assert.Equal(220.0, Convert.ToDouble(sql.RetornaDataSet("SELECT sum(valor) FROM caixa_movimento WHERE pedido = 1005 AND tipo = 30 AND auxiliar = 1003").Tables[0].Rows[0][0]));
+                    Assert.Equal(210.0, Convert.ToDouble(sql.RetornaDataSet("SELECT sum(valor) FROM caixa_movimento WHERE pedido = 1005 AND tipo = 30 AND auxiliar = 1003").Tables[0].Rows[0][0]));
                 }
                 finally
                 {
