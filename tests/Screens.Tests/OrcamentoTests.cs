@@ -32,7 +32,7 @@ namespace Screens.Tests
         [Fact]
         public void Ge_23_10_mostra_o_orcamento_em_tres_modelos()
         {
-            using (new Retrato(new[] { "pedido", "pedido_item" }, "empresa_parametro WHERE item = 5 AND empresa_id = 1"))
+            using (new Retrato(new[] { "pedido", "pedido_item" }, "empresa_parametro WHERE item = 5 AND empresa_id = 1", "pedido WHERE pedido = 1005"))
             {
             var principal = Principal.Abre();
             Tela.LimpaMensagens();
@@ -73,11 +73,18 @@ namespace Screens.Tests
                 Assert.Contains("imprime_valores = False", semValores);
                 Assert.Contains("PORCA SEXTAVADA 10MM", semValores);
 
+                // Layout 4, for order 1005 read back into Ge_23_23: each item with its CST, IPI and ICMS-ST (the nut's
+                // IPI is 10% of 2 x 25,00; its ST 5,00).
+                Tela.Executa(() =>
+                {
+                    pedido.txtPedido.Text = "1005";
+                    pedido.txtPedido_Validating(pedido.txtPedido, new CancelEventArgs());
+                });
                 string impostos = Imprime(orcamento, 4);
                 Assert.StartsWith("Relatório: Fa_17_17", impostos);
-                // Layout 4: each item with its CST, IPI and ICMS-ST (the nut's IPI is 10% of 10 x 0,60).
                 Assert.Contains(";cst;valor_ipi;valor_icms_st", impostos);
-                Assert.EndsWith(";000;0,6;0", impostos.Split('\n').Single(l => l.Contains(";PORCA SEXTAVADA 10MM;")).TrimEnd('\r'));
+                Assert.EndsWith(";010;5;5", impostos.Split('\n').Single(l => l.Contains(";PORCA SEXTAVADA 10MM;")).TrimEnd('\r'));
+                Assert.Contains("st = 5", impostos);
             }
             finally
             {

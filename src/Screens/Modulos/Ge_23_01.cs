@@ -78,9 +78,11 @@ namespace financeiro
             ckImpostos.Checked = pedido.ckImpostos.Checked;
         }
 
-        /// <summary>Opens the report window in the layout chosen.</summary>
+        /// <summary>Opens the report window in the layout chosen, with the taxes of the order as it is now (the report
+        /// window reads them, item by item in layout 4, from Ge_23_23's Calcular_Impostos).</summary>
         private void btnImprimir_Click(object sender, EventArgs e)
         {
+            Ge_23_23.ge_23_00.Calcular_Impostos.CalculaPedido(Ge_23_23.ge_23_00.dts4.pedido_item);
             var relatorio = new Ge_23_10(cbModelo.SelectedIndex);
             if (Mestre.Ge_00_00.mestre != null) relatorio.MdiParent = Mestre.Ge_00_00.mestre;
             relatorio.Show();
