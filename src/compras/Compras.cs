@@ -30,7 +30,7 @@ namespace compras
     {
         public static Oc_01_00 oc_01_00;
         public dataset.dts4 dts4 = new dataset.dts4();
-        public DataGridView grid1 = new DataGridView { AutoGenerateColumns = true, AllowUserToAddRows = false, Dock = DockStyle.Fill };
+        public DataGridView grid1 = new DataGridView { AutoGenerateColumns = false, AllowUserToAddRows = false, Dock = DockStyle.Fill };
         public BindingSource pedido_itemBindingSource;
         public ToolStripButton tbrNovoProduto = new ToolStripButton();
         public Label lblTotal = new Label { Dock = DockStyle.Bottom, TextAlign = ContentAlignment.MiddleRight };
@@ -38,6 +38,8 @@ namespace compras
         {
             oc_01_00 = this;
             pedido_itemBindingSource = new BindingSource { DataSource = dts4, DataMember = "pedido_item" };
+            foreach (string c in new[] { "item", "codigo", "produto", "unidade", "quantidade", "unitario", "desconto", "ipi" })
+                grid1.Columns.Add(new DataGridViewTextBoxColumn { Name = c, HeaderText = c, DataPropertyName = c });
             grid1.DataSource = pedido_itemBindingSource;
             // Ge_22_00 adds each item with AddNew and fills it through Current. Mono's BindingSource leaves its position
             // where it was, so it is moved to the new item; and Mono's DataView tells of the item twice, the grid then
@@ -78,8 +80,10 @@ namespace compras
             tabPedido.TabPages.Add(itens);
             tabCusto.Controls.Add(lblTotais);
             tbrFechar.Click += (s, e) => Close();
+            var barra = new ToolStrip();
+            barra.Items.Add(tbrFechar);
             Controls.Add(tabPedido);
-            Controls.Add(new ToolStrip(tbrFechar));
+            Controls.Add(barra);
         }
         /// <summary>The items' total (quantity × price less discount) as text.</summary>
         public string TotalGrid()
