@@ -32,7 +32,7 @@ namespace Screens.Tests
         [Fact]
         public void Ge_23_10_mostra_o_orcamento_em_tres_modelos()
         {
-            using (new Retrato(new[] { "pedido", "pedido_item" }, "empresa_parametro WHERE item = 5 AND empresa_id = 1", "pedido WHERE pedido = 1005"))
+            using (new Retrato(new[] { "pedido", "pedido_item", "caixa_movimento" }, "empresa_parametro WHERE item = 5 AND empresa_id = 1", "pedido WHERE pedido = 1005"))
             {
             var principal = Principal.Abre();
             Tela.LimpaMensagens();
@@ -73,8 +73,8 @@ namespace Screens.Tests
                 Assert.Contains("imprime_valores = False", semValores);
                 Assert.Contains("PORCA SEXTAVADA 10MM", semValores);
 
-                // Layout 4, for order 1005 read back into Ge_23_23: each item with its CST, IPI and ICMS-ST (the nut's
-                // IPI is 10% of 2 x 25,00; its ST 5,00).
+                // Layout 4, for order 1005 read back into Ge_23_23 (which gives the closed order with no payment a
+                // caixa_movimento row): each item with its CST, IPI and ICMS-ST (the nut's IPI is 10% of 2 x 25,00; its ST 5,00).
                 Tela.Executa(() =>
                 {
                     pedido.txtPedido.Text = "1005";
