@@ -1,4 +1,5 @@
 // Mestre.Program: starts the main window Ge_00_00; a program name given on the command line is opened at once.
+// An error a screen leaves unhandled is shown and the program goes on.
 using System;
 using System.Windows.Forms;
 
@@ -11,10 +12,17 @@ namespace Mestre
         {
             Application.EnableVisualStyles();
             Application.SetCompatibleTextRenderingDefault(false);
-            var principal = new Ge_00_00();
+            var principal = Inicia();
             if (args.Length > 0)
                 principal.Shown += (s, e) => principal.AbrirPrograma(args[0]);
             Application.Run(principal);
+        }
+
+        /// <summary>The main window, on a thread whose unhandled errors are shown.</summary>
+        public static Ge_00_00 Inicia()
+        {
+            Application.ThreadException += (s, e) => MessageBox.Show(e.Exception.Message, "Erro", MessageBoxButtons.OK, MessageBoxIcon.Error);
+            return new Ge_00_00();
         }
     }
 }

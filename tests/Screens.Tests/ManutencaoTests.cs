@@ -108,6 +108,15 @@ namespace Screens.Tests
                         Tela.Chama(tela, "btnModificarCliente_Click", tela, EventArgs.Empty);
                         // Behind the support password: the panel it hides once the password is right.
                         Tela.Campo<Panel>(tela, "pnSenha").Visible = false;
+                    });
+                    // Modificar clicked before both holders are chosen throws (Fi_23_00.cs:678): the error is shown and
+                    // the program goes on.
+                    Tela.Executa(() => Tela.Clica(Tela.Campo<Control>(tela, "btnModificarTitulos")));
+                    Tela.Processa();
+                    Assert.StartsWith("Object reference not set to an instance of an object", Tela.UltimaMensagem());
+
+                    Tela.Executa(() =>
+                    {
                         Tela.Chama(tela, "botaoGrad22_Click", tela, EventArgs.Empty);
                         Tela.Chama(tela, "botaoGrad21_Click", tela, EventArgs.Empty);
                     });

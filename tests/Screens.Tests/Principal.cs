@@ -1,4 +1,4 @@
-// Test helper: the main window Ge_00_00, opened once on the UI thread as the program opens it.
+// Test helper: the main window Ge_00_00, opened once on the UI thread as the program opens it (Program.Inicia).
 using Mestre;
 
 namespace Screens.Tests
@@ -13,7 +13,8 @@ namespace Screens.Tests
             {
                 principal = Tela.Executa(() =>
                 {
-                    var f = new Ge_00_00 { WindowState = System.Windows.Forms.FormWindowState.Normal };
+                    var f = Program.Inicia();
+                    f.WindowState = System.Windows.Forms.FormWindowState.Normal;
                     f.Show();
                     return f;
                 });

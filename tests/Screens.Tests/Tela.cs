@@ -117,6 +117,17 @@ namespace Screens.Tests
             }
         }
 
+        /// <summary>Posts a left click to the control, as the mouse does: it runs in the message loop, under its error handler.</summary>
+        public static void Clica(Control controle)
+        {
+            var xplat = typeof(Control).Assembly.GetType("System.Windows.Forms.XplatUI");
+            var msg = typeof(Control).Assembly.GetType("System.Windows.Forms.Msg");
+            var posta = xplat.GetMethod("PostMessage", BindingFlags.Static | BindingFlags.NonPublic | BindingFlags.Public, null, new[] { typeof(IntPtr), msg, typeof(IntPtr), typeof(IntPtr) }, null);
+            IntPtr ponto = (IntPtr)((controle.Height / 2 << 16) | controle.Width / 2);
+            posta.Invoke(null, new object[] { controle.Handle, Enum.ToObject(msg, 0x201), (IntPtr)1, ponto });
+            posta.Invoke(null, new object[] { controle.Handle, Enum.ToObject(msg, 0x202), IntPtr.Zero, ponto });
+        }
+
         public static string UltimaMensagem()
         {
             lock (Mensagens) return Mensagens.Count == 0 ? null : Mensagens[Mensagens.Count - 1];
