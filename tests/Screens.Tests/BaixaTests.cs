@@ -33,6 +33,13 @@ namespace Screens.Tests
                     baixou = true;
                     caixa.combo_conta.SelectedValue = 1002;
                     caixa.combo_forma_pagto.SelectedValue = 1;
+                    // 5002 with 5,00 of interest, 5102 with 10,00 of discount.
+                    foreach (DataRow r in caixa.dt_titulos.Rows)
+                    {
+                        bool juros = (int)r["titulo"] == 5002;
+                        r[juros ? "juros" : "desconto"] = juros ? 5.0 : 10.0;
+                        r["total"] = Convert.ToDouble(r["valor"]) + (juros ? 5.0 : -10.0);
+                    }
                     // The helper closes the dialog when this returns: the first close is held back and
                     // Baixar is clicked once the dialog's own loop runs again, as a user would click it.
                     FormClosingEventHandler adia = null;
@@ -72,10 +79,11 @@ namespace Screens.Tests
 
                     DataTable titulos = sql.RetornaDataSet("SELECT saldo, baixas FROM titulos WHERE record_id IN (3, 102)").Tables[0];
                     Assert.All(titulos.Rows.Cast<DataRow>(), t => { Assert.Equal(0m, Convert.ToDecimal(t["saldo"])); Assert.Equal(1, Convert.ToInt32(t["baixas"])); });
-                    Assert.Equal(1300m, Convert.ToDecimal(sql.RetornaDataSet("SELECT valor FROM corrente WHERE auxiliar_conta = 1002 AND contra = true AND titulo = 0 AND historico = 'RECEBIMENTO' AND situacao = true ORDER BY record_id DESC LIMIT 1").Tables[0].Rows[0][0]));
+                    DataRow banco = sql.RetornaDataSet("SELECT valor, nrocomum FROM corrente WHERE auxiliar_conta = 1002 AND contra = true AND titulo = 0 AND historico = 'RECEBIMENTO' AND situacao = true ORDER BY record_id DESC LIMIT 1").Tables[0].Rows[0];
+                    Assert.Equal(1295m, Convert.ToDecimal(banco["valor"]));
 
-                    // Fi_04_00 finds the settlement of 5002 and reverses it: the title gets its 850,00 back and the
-                    // bank entry keeps the 450,00 of 5102.
+                    // Fi_04_00 finds the settlement of 5002 and reverses it: the title gets its 850,00 back, the
+                    // bank entry keeps the rest and the settlement's active entries still sum to zero.
                     var estorno = (financeiro.Fi_04_00)Tela.Executa(() => Principal.Abre().AbrirPrograma("Fi_04_00"));
                     Tela.Processa();
                     try
@@ -98,7 +106,8 @@ namespace Screens.Tests
                     }
                     Assert.Equal(new[] { 850m, 0m }, sql.RetornaDataSet("SELECT saldo FROM titulos WHERE record_id IN (3, 102) ORDER BY record_id").Tables[0]
                         .Rows.Cast<DataRow>().Select(r => Convert.ToDecimal(r[0])));
-                    Assert.Equal(450m, Convert.ToDecimal(sql.RetornaDataSet("SELECT valor FROM corrente WHERE auxiliar_conta = 1002 AND contra = true AND titulo = 0 AND historico = 'RECEBIMENTO' AND situacao = true ORDER BY record_id DESC LIMIT 1").Tables[0].Rows[0][0]));
+                    Assert.Equal(445m, Convert.ToDecimal(sql.RetornaDataSet("SELECT valor FROM corrente WHERE auxiliar_conta = 1002 AND contra = true AND titulo = 0 AND historico = 'RECEBIMENTO' AND situacao = true ORDER BY record_id DESC LIMIT 1").Tables[0].Rows[0][0]));
+                    Assert.Equal(0m, Convert.ToDecimal(sql.RetornaDataSet("SELECT SUM(valor) FROM corrente WHERE situacao = true AND nrocomum = " + banco["nrocomum"]).Tables[0].Rows[0][0]));
                 }
                 finally
                 {
