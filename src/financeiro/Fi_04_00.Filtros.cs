@@ -127,7 +127,12 @@ namespace financeiro
             {
                 long numero;
                 if (long.TryParse(txt_numero_titulo.textbox_help.Text.Trim(), out numero))
+                {
+                    // Fi_23_00 reverses a title to enter it again: its settlements are reversed first, so that
+                    // the title is found among those without settlements.
+                    if (estorno_pela_tela == 1 && !baixas) EstornaBaixasDoTitulo();
                     return " AND t.titulo = " + numero;
+                }
                 MessageBox.Show("Digite o número do título!", "Atenção!", MessageBoxButtons.OK, MessageBoxIcon.Asterisk);
                 txt_numero_titulo.textbox_help.Focus();
             }
@@ -144,6 +149,16 @@ namespace financeiro
                 txt_complemento.Focus();
             }
             return " AND false";
+        }
+
+        private void EstornaBaixasDoTitulo()
+        {
+            MudaModo(true);
+            btn_pesquisar_Click(this, EventArgs.Empty);
+            ck_selecionar.Checked = true;
+            ck_selecionar_Click(this, EventArgs.Empty);
+            Estornar();
+            MudaModo(false);
         }
 
         /// <summary>Settlements: a closed cash day in salmon (can't be reversed), a partial settlement in yellow, counted in lbl_bx_parcial.</summary>

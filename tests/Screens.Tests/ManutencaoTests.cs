@@ -140,12 +140,16 @@ namespace Screens.Tests
                 }
             }
         }
-            [Fact]
-        public void Fi_23_00_estorna_o_titulo_pelo_Fi_04_00_e_o_relanca_no_Fi_03_01()
+        // CLIENTE ALFA's 5103 (record 103, posting 108, 200,00 against sales) and CLIENTE BETA's 5101 (record 101,
+        // posting 101, 300,00, of which 100,00 was settled by posting 103): reversed whole, with the settlement
+        // first, then entered again.
+        [Theory]
+        [InlineData("22.333.444/0001-05", 5103, 103, 108, 200.0, 2)]
+        [InlineData("123.456.789-09", 5101, 101, 101, 300.0, 3)]
+        public void Fi_23_00_estorna_o_titulo_pelo_Fi_04_00_e_o_relanca_no_Fi_03_01(string titular, int numero, int record, int nrocomum, double valor, int diversos)
         {
-            // CLIENTE ALFA's 5103 (record 103, posting 108, 200,00 against sales): reversed whole, then entered again.
-            using (new Retrato(new[] { "corrente", "contrapartida", "titulos", "caixa_movimento", "logs" }, "titulos WHERE record_id = 103",
-                "corrente WHERE nrocomum = 108", "caixa_movimento WHERE titulo = 5103", "empresa_parametro WHERE item = 19"))
+            using (new Retrato(new[] { "corrente", "contrapartida", "titulos", "caixa_movimento", "logs" }, "titulos WHERE record_id = " + record,
+                "corrente WHERE nrocomum IN (103, " + nrocomum + ")", "caixa_movimento WHERE titulo = " + numero + " OR numero = 103", "empresa_parametro WHERE item = 19"))
             {
                 long ultimoTitulo = sql.RetornaScalar("SELECT MAX(titulo) FROM titulos");
                 bool lancado = false;
@@ -157,7 +161,7 @@ namespace Screens.Tests
                     var busca = f as padrao.Ge_63_00;
                     if (busca != null)
                     {
-                        busca.txtPesquisa.Text = "22.333.444/0001-05";
+                        busca.txtPesquisa.Text = titular;
                         busca.btnPesquisar_Click(busca, EventArgs.Empty);
                         busca.Selecionar();
                     }
@@ -186,7 +190,7 @@ namespace Screens.Tests
                         tela.btnPesquisar_Click(tela, EventArgs.Empty);
                     });
                     Tela.Processa();
-                    int linha = Tela.Executa(() => grade.Rows.Cast<DataGridViewRow>().First(r => Convert.ToInt32(r.Cells["tituloGrid1"].Value) == 5103).Index);
+                    int linha = Tela.Executa(() => grade.Rows.Cast<DataGridViewRow>().First(r => Convert.ToInt32(r.Cells["tituloGrid1"].Value) == numero).Index);
                     Tela.Executa(() =>
                     {
                         grade.CurrentCell = grade.Rows[linha].Cells[2];
@@ -194,13 +198,13 @@ namespace Screens.Tests
                     });
                     Tela.Processa(20);
 
-                    Assert.False((bool)sql.RetornaDataSet("SELECT situacao FROM titulos WHERE record_id = 103").Tables[0].Rows[0][0]);
-                    Assert.Equal(0L, sql.RetornaScalar("SELECT count(*) FROM corrente WHERE nrocomum = 108 AND (situacao OR valor <> 0)"));
+                    Assert.Equal(new object[] { false, 0 }, sql.RetornaDataSet("SELECT situacao, baixas FROM titulos WHERE record_id = " + record).Tables[0].Rows[0].ItemArray);
+                    Assert.Equal(0L, sql.RetornaScalar("SELECT count(*) FROM corrente WHERE nrocomum = " + nrocomum + " AND (situacao OR valor <> 0)"));
                     Assert.Contains("Título nº " + (ultimoTitulo + 1) + " lançado com sucesso!", Tela.Mensagens);
                     DataRow novo = sql.RetornaDataSet("SELECT t.valor, t.saldo, t.posicao, c.diversos_id, c.auxiliar_conta FROM titulos t " +
                         "JOIN corrente c ON c.numero = t.origem WHERE t.titulo = " + (ultimoTitulo + 1)).Tables[0].Rows[0];
-                    Assert.Equal(new object[] { 200.0, 200.0, true, 2, 1101 }, novo.ItemArray);
-                    Assert.Equal(-200m, Convert.ToDecimal(sql.RetornaDataSet("SELECT SUM(c.valor) FROM corrente c JOIN titulos t ON t.nrocomum = c.nrocomum " +
+                    Assert.Equal(new object[] { valor, valor, true, diversos, 1101 }, novo.ItemArray);
+                    Assert.Equal(-(decimal)valor, Convert.ToDecimal(sql.RetornaDataSet("SELECT SUM(c.valor) FROM corrente c JOIN titulos t ON t.nrocomum = c.nrocomum " +
                         "WHERE t.titulo = " + (ultimoTitulo + 1) + " AND c.contra AND c.auxiliar_conta = 3101").Tables[0].Rows[0][0]));
                 }
                 finally
