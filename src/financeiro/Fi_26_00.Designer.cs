@@ -160,8 +160,10 @@ namespace financeiro
             colValor.DefaultCellStyle.Format = "n2";
             grid31.Columns.AddRange(new DataGridViewColumn[] { colParcela, colCNPJ, colBanco, colAgencia, colConta, colCheque, colVencimento, colLinha, colValor });
             grid31.CellContentClick += grid31_CellContentClick;
-            mascara_verifica = new MaskedTextBox { Name = "mascara_verifica", Location = new Point(12, 440), Size = new Size(423, 22), Visible = false };
+            mascara_verifica = new MaskedTextBox { Name = "mascara_verifica", Location = new Point(12, 440), Size = new Size(423, 22), Visible = false, CausesValidation = false };
             mascara_verifica.Validating += mascara_verifica_Validating;
+            // Only a shown box is validated: Mono's Close validates every child, hidden or not.
+            mascara_verifica.VisibleChanged += (s, e) => mascara_verifica.CausesValidation = mascara_verifica.Visible;
             mascara_verifica.KeyDown += mascara_verifica_KeyDown;
 
             btnGerar = Botao("btnGerar", "Gerar (F5)", 12, 470, 110);
