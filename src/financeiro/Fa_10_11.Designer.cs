@@ -52,32 +52,32 @@ namespace financeiro
             txtValor.Validating += txtValor_Validating;
             txtValor.TextChanged += txtValor_TextChanged;
             txtValor.PreviewKeyDown += txtValor_PreviewKeyDown;
-            painel_com_bordas1 = Painel("painel_com_bordas1", 150, 44, 370, 48);
+            painel_com_bordas1 = Painel("painel_com_bordas1", 12, 92, 370, 48);
             label13 = Rotulo("Conta", 6, 4);
             cbConta = new ComboBox { Name = "cbConta", Location = new Point(6, 20), Size = new Size(355, 21), DropDownStyle = ComboBoxStyle.DropDownList, DataSource = bsContas, DisplayMember = "descricao", ValueMember = "auxiliar" };
             cbConta.SelectedIndexChanged += cbConta_SelectedIndexChanged;
             painel_com_bordas1.Controls.AddRange(new Control[] { label13, cbConta });
 
             // The three ways to build the instalments.
-            radioPlano = Opcao("radioPlano", 12, 100);
-            label2 = Rotulo("Plano pré-definido", 32, 102);
-            pictureBox2 = new PictureBox { Name = "pictureBox2", Location = new Point(150, 100), Size = new Size(16, 16) };
-            radioParcelas = Opcao("radioParcelas", 190, 100);
-            label3 = Rotulo("Parcelas / intervalo", 210, 102);
-            pictureBox3 = new PictureBox { Name = "pictureBox3", Location = new Point(330, 100), Size = new Size(16, 16) };
-            radioDiaFixo = Opcao("radioDiaFixo", 370, 100);
-            label4 = Rotulo("Dia fixo", 390, 102);
-            pictureBox1 = new PictureBox { Name = "pictureBox1", Location = new Point(460, 100), Size = new Size(16, 16) };
+            radioPlano = Opcao("radioPlano", 12, 148);
+            label2 = Rotulo("Plano pré-definido", 32, 150);
+            pictureBox2 = new PictureBox { Name = "pictureBox2", Location = new Point(150, 148), Size = new Size(16, 16) };
+            radioParcelas = Opcao("radioParcelas", 190, 148);
+            label3 = Rotulo("Parcelas / intervalo", 210, 150);
+            pictureBox3 = new PictureBox { Name = "pictureBox3", Location = new Point(330, 148), Size = new Size(16, 16) };
+            radioDiaFixo = Opcao("radioDiaFixo", 370, 148);
+            label4 = Rotulo("Dia fixo", 390, 150);
+            pictureBox1 = new PictureBox { Name = "pictureBox1", Location = new Point(460, 148), Size = new Size(16, 16) };
             radioPlano.CheckedChanged += radioPlano_CheckedChanged;
             radioParcelas.CheckedChanged += radioParcelas_CheckedChanged;
             radioDiaFixo.CheckedChanged += radioDiaFixo_CheckedChanged;
 
-            panel_pre_definido = Painel("panel_pre_definido", 12, 124, 170, 48);
+            panel_pre_definido = Painel("panel_pre_definido", 12, 172, 170, 48);
             label1 = Rotulo("Plano", 6, 4);
             comboPlano = new ComboBox { Name = "comboPlano", Location = new Point(6, 20), Size = new Size(155, 21), DropDownStyle = ComboBoxStyle.DropDownList, DataSource = dsPlanos, DisplayMember = "parcelas", ValueMember = "plano" };
             panel_pre_definido.Controls.AddRange(new Control[] { label1, comboPlano });
 
-            panel_intervalo = Painel("panel_intervalo", 190, 124, 170, 48);
+            panel_intervalo = Painel("panel_intervalo", 190, 172, 170, 48);
             label15 = Rotulo("Parcelas", 6, 4);
             txtCondicao = Mascara("txtCondicao", "99", 6, 20, 50);
             txtCondicao.Text = "1";
@@ -85,7 +85,7 @@ namespace financeiro
             txtIntervalo = Mascara("txtIntervalo", "999", 80, 20, 50);
             panel_intervalo.Controls.AddRange(new Control[] { label15, txtCondicao, label16, txtIntervalo });
 
-            panel_dia_fixo = Painel("panel_dia_fixo", 370, 124, 150, 48);
+            panel_dia_fixo = Painel("panel_dia_fixo", 370, 172, 150, 48);
             label7 = Rotulo("Parcelas", 6, 4);
             txtParcelas_dia = Mascara("txtParcelas_dia", "99", 6, 20, 50);
             txtParcelas_dia.Text = "1";
@@ -93,24 +93,24 @@ namespace financeiro
             txtDiaFixo = Mascara("txtDiaFixo", "99", 80, 20, 50);
             panel_dia_fixo.Controls.AddRange(new Control[] { label7, txtParcelas_dia, label12, txtDiaFixo });
 
-            ckInicio = new CheckBox { Name = "ckInicio", Location = new Point(12, 182), Size = new Size(16, 16) };
+            ckInicio = new CheckBox { Name = "ckInicio", Location = new Point(12, 230), Size = new Size(16, 16) };
             ckInicio.CheckedChanged += ckInicio_CheckedChanged;
-            label11 = Rotulo("Primeiro vencimento em", 30, 182);
-            dateInicio = new DateTimePicker { Name = "dateInicio", Location = new Point(180, 178), Size = new Size(120, 22), Format = DateTimePickerFormat.Short, Enabled = false };
-            btn_gerar = Botao("btn_gerar", "Gerar (F5)", 320, 176, 95);
+            label11 = Rotulo("Primeiro vencimento em", 30, 230);
+            dateInicio = new DateTimePicker { Name = "dateInicio", Location = new Point(180, 226), Size = new Size(120, 22), Format = DateTimePickerFormat.Short, Enabled = false };
+            btn_gerar = Botao("btn_gerar", "Gerar (F5)", 320, 224, 95);
             btn_gerar.Click += btn_gerar_Click;
-            btn_salvar = Botao("btn_salvar", "Salvar (F12)", 425, 176, 95);
+            btn_salvar = Botao("btn_salvar", "Salvar (F12)", 425, 224, 95);
             btn_salvar.Click += btn_salvar_Click;
 
             // Card operator and its authorisation code.
-            panel_cartao = Painel("panel_cartao", 12, 206, 400, 48);
+            panel_cartao = Painel("panel_cartao", 12, 254, 400, 48);
             panel_cartao.Visible = false;
             label17 = Rotulo("Operadora do cartão", 6, 4);
             cb_cartao = new ComboBox { Name = "cb_cartao", Location = new Point(6, 20), Size = new Size(280, 21), DropDownStyle = ComboBoxStyle.DropDownList };
             btnCodAutCard = Botao("btnCodAutCard", "Cód. autorização", 292, 18, 100);
             btnCodAutCard.Click += btnCodAutCard_Click;
             panel_cartao.Controls.AddRange(new Control[] { label17, cb_cartao, btnCodAutCard });
-            pnCodAutCart = Painel("pnCodAutCart", 100, 256, 324, 48);
+            pnCodAutCart = Painel("pnCodAutCart", 100, 304, 324, 48);
             pnCodAutCart.Visible = false;
             label20 = Rotulo("Código de autorização", 6, 4);
             txtCodigoAutorizacao = new Meus_Controles.mascara_validar_campos { Name = "txtCodigoAutorizacao", Location = new Point(6, 20), Size = new Size(200, 22) };
@@ -119,7 +119,7 @@ namespace financeiro
             pnCodAutCart.Controls.AddRange(new Control[] { label20, txtCodigoAutorizacao, botaoGrad21 });
 
             // Cheque data (shown for cheques).
-            panel_cheque = Painel("panel_cheque", 12, 206, 508, 48);
+            panel_cheque = Painel("panel_cheque", 12, 254, 508, 48);
             panel_cheque.Visible = false;
             label5 = Rotulo("Banco", 6, 4);
             txtBanco = Campo("txtBanco", "999", 6, 20, 45);
@@ -140,7 +140,7 @@ namespace financeiro
             panel_cheque.Controls.AddRange(new Control[] { label5, txtBanco, label8, txtAgencia, label9, txtConta, label10, txtCheque, btn_dados_cheque, btnLimpaCheque, btnAddParcela });
 
             // Instalments.
-            grid31 = new Meus_Controles.Grid3 { Name = "grid31", Location = new Point(12, 260), Size = new Size(508, 190), AutoGenerateColumns = false, AllowUserToAddRows = false, DataSource = caixamovimentoBindingSource };
+            grid31 = new Meus_Controles.Grid3 { Name = "grid31", Location = new Point(12, 308), Size = new Size(508, 190), AutoGenerateColumns = false, AllowUserToAddRows = false, DataSource = caixamovimentoBindingSource };
             colParcela = Coluna("colParcela", "parcela", "Parcela", true);
             colCNPJ = Coluna("colCNPJ", "cnpj_cic", "CNPJ/CPF", false);
             colBanco = Coluna("colBanco", "banco", "Banco", false);
@@ -153,28 +153,28 @@ namespace financeiro
             colValor.DefaultCellStyle.Format = "n2";
             grid31.Columns.AddRange(new DataGridViewColumn[] { colParcela, colCNPJ, colBanco, colAgencia, colConta, colCheque, colVencimento, colLinha, colValor });
 
-            btnImpostos = new Meus_Controles.Button_2 { Name = "btnImpostos", Text = "Impostos", Location = new Point(12, 456), Size = new Size(90, 26), Visible = false };
+            btnImpostos = new Meus_Controles.Button_2 { Name = "btnImpostos", Text = "Impostos", Location = new Point(12, 504), Size = new Size(90, 26), Visible = false };
             btnImpostos.Click += btnImpostos_Click;
             pic_info = new PictureBox { Name = "pic_info", Location = new Point(500, 48), Size = new Size(16, 16) };
 
             // PIX: QR code, key and the wait for the payment.
-            pnPix = new Panel { Name = "pnPix", Location = new Point(12, 460), Size = new Size(508, 330), Visible = false };
+            pnPix = new Panel { Name = "pnPix", Location = new Point(12, 460), Size = new Size(350, 310), Visible = false };
             picQrcode = new PictureBox { Name = "picQrcode", Location = new Point(0, 0), Size = new Size(200, 200), SizeMode = PictureBoxSizeMode.Zoom };
-            label18 = Rotulo("Chave PIX", 210, 0);
-            txtChavePix = new TextBox { Name = "txtChavePix", Location = new Point(210, 16), Size = new Size(200, 22) };
+            label18 = Rotulo("Chave PIX", 206, 0);
+            txtChavePix = new TextBox { Name = "txtChavePix", Location = new Point(206, 16), Size = new Size(144, 22) };
             txtChavePix.TextChanged += txtChavePix_TextChanged;
-            btnChavesPIX = Botao("btnChavesPIX", "Chaves", 415, 14, 85);
+            btnChavesPIX = Botao("btnChavesPIX", "Chaves", 206, 42, 85);
             btnChavesPIX.Click += btnChavesPIX_Click;
-            label14 = Rotulo("Tipo da chave", 210, 44);
-            cbTipoChave = new ComboBox { Name = "cbTipoChave", Location = new Point(210, 60), Size = new Size(200, 21), DropDownStyle = ComboBoxStyle.DropDownList };
+            label14 = Rotulo("Tipo da chave", 206, 74);
+            cbTipoChave = new ComboBox { Name = "cbTipoChave", Location = new Point(206, 90), Size = new Size(144, 21), DropDownStyle = ComboBoxStyle.DropDownList };
             cbTipoChave.Items.AddRange(new object[] { "CPF", "CNPJ", "Telefone", "Email", "Aleatória" });
             cbTipoChave.SelectedIndexChanged += cbTipoChave_SelectedIndexChanged;
-            btnRegistrarBanco = Botao("btnRegistrarBanco", "Enviar PIX", 210, 92, 120);
+            btnRegistrarBanco = Botao("btnRegistrarBanco", "Enviar PIX", 206, 118, 144);
             btnRegistrarBanco.Click += botaoGrad22_Click;
-            btnCopyQrcode = Botao("btnCopyQrcode", "Copiar código", 340, 92, 120);
+            btnCopyQrcode = Botao("btnCopyQrcode", "Copiar código", 206, 148, 144);
             btnCopyQrcode.Click += btnCopyQrcode_Click;
-            txtQrCodePix = new TextBox { Name = "txtQrCodePix", Location = new Point(0, 210), Size = new Size(500, 50), Multiline = true, ReadOnly = true };
-            lblErro = new Label { Name = "lblErro", Location = new Point(210, 124), Size = new Size(290, 40), ForeColor = Color.Red };
+            txtQrCodePix = new TextBox { Name = "txtQrCodePix", Location = new Point(0, 206), Size = new Size(350, 56), Multiline = true, ReadOnly = true };
+            lblErro = new Label { Name = "lblErro", Location = new Point(0, 266), Size = new Size(350, 40), ForeColor = Color.Red };
             pnAguardandoPagto = new Panel { Name = "pnAguardandoPagto", Location = new Point(0, 264), Size = new Size(500, 60), BorderStyle = BorderStyle.FixedSingle };
             lblAguardandoPagto = new Label { Name = "lblAguardandoPagto", Location = new Point(6, 4), Size = new Size(300, 18), Text = "Aguardando Pagamento..." };
             pbTempoPagto = new ProgressBar { Name = "pbTempoPagto", Location = new Point(6, 26), Size = new Size(380, 20) };
@@ -203,7 +203,7 @@ namespace financeiro
             Text = "Formas de pagamento";
             StartPosition = FormStartPosition.CenterScreen;
             KeyPreview = true;
-            ClientSize = new Size(536, 490);
+            ClientSize = new Size(536, 538);
             Controls.AddRange(new Control[] { pnChavesPIX, pnAguardandoPagto, label6, txtValor, painel_com_bordas1, radioPlano, label2, pictureBox2,
                 radioParcelas, label3, pictureBox3, radioDiaFixo, label4, pictureBox1, panel_pre_definido, panel_intervalo, panel_dia_fixo,
                 ckInicio, label11, dateInicio, btn_gerar, btn_salvar, pnCodAutCart, panel_cartao, panel_cheque, grid31, btnImpostos, pic_info, pnPix });
