@@ -92,8 +92,13 @@ namespace compras
             if (Oc_01_00.oc_01_00 != null)
                 foreach (DataRow r in Oc_01_00.oc_01_00.dts4.pedido_item.Rows)
                     if (r.RowState != DataRowState.Deleted)
-                        total += Convert.ToDouble(r["quantidade"]) * Convert.ToDouble(r["unitario"]) - Convert.ToDouble(r["desconto"] == DBNull.Value ? 0 : r["desconto"]);
+                        total += ValorItem(r);
             return total.ToString("n2");
+        }
+        /// <summary>An item's value: quantity × price less discount.</summary>
+        private static double ValorItem(DataRow r)
+        {
+            return Convert.ToDouble(r["quantidade"]) * Convert.ToDouble(r["unitario"]) - Convert.ToDouble(r["desconto"] == DBNull.Value ? 0 : r["desconto"]);
         }
         /// <summary>Shows the order's totals on the Custo tab: the items (quantity × price less discount), their IPI
         /// (the items' value × ipi %) and the order's total.</summary>
@@ -103,7 +108,7 @@ namespace compras
             foreach (DataRow r in Oc_01_00.oc_01_00.dts4.pedido_item.Rows)
                 if (r.RowState != DataRowState.Deleted)
                 {
-                    double valor = Convert.ToDouble(r["quantidade"]) * Convert.ToDouble(r["unitario"]) - Convert.ToDouble(r["desconto"] == DBNull.Value ? 0 : r["desconto"]);
+                    double valor = ValorItem(r);
                     itens += valor;
                     ipi += Math.Round(valor * Convert.ToDouble(r["ipi"] == DBNull.Value ? 0 : r["ipi"]) / 100, 2);
                 }
