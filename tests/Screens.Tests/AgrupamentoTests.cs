@@ -21,17 +21,32 @@ namespace Screens.Tests
             agrupamento.btnInserir_Click(agrupamento, EventArgs.Empty);
         }
 
+        /// <summary>Opens the order screen Ge_23_23 and the grouping Ge_22_00 from the main window, runs the test on them
+        /// and closes them, with any purchase order window it left open.</summary>
+        private static void ComAsTelas(Action<Mestre.Ge_00_00, financeiro.Ge_23_23, financeiro.Ge_22_00> teste)
+        {
+            var principal = Principal.Abre();
+            Tela.LimpaMensagens();
+            var pedido = (financeiro.Ge_23_23)Tela.Executa(() => principal.AbrirPrograma("Ge_23_23"));
+            var agrupamento = (financeiro.Ge_22_00)Tela.Executa(() => principal.AbrirPrograma("Ge_22_00"));
+            Tela.Processa();
+            try
+            {
+                teste(principal, pedido, agrupamento);
+            }
+            finally
+            {
+                Tela.Executa(() => { foreach (Form f in principal.MdiChildren.OfType<compras.Oc_02_00>()) f.Close(); if (!agrupamento.IsDisposed) agrupamento.Close(); if (!pedido.IsDisposed) pedido.Close(); });
+                Tela.Processa();
+            }
+        }
+
         [Fact]
         public void Ge_22_00_lista_os_pedidos_a_agrupar_e_recusa_repeticao_cfop_e_vezes()
         {
             using (new Retrato(new[] { "pedido", "pedido_item", "caixa_movimento" }, "empresa_parametro WHERE item = 5 AND empresa_id = 1"))
             {
-                var principal = Principal.Abre();
-                Tela.LimpaMensagens();
-                var pedido = (financeiro.Ge_23_23)Tela.Executa(() => principal.AbrirPrograma("Ge_23_23"));
-                var agrupamento = (financeiro.Ge_22_00)Tela.Executa(() => principal.AbrirPrograma("Ge_22_00"));
-                Tela.Processa();
-                try
+                ComAsTelas((principal, pedido, agrupamento) =>
                 {
                     Tela.Executa(() => { Insere(agrupamento, "1001"); Insere(agrupamento, "1004"); Insere(agrupamento, "1004"); });
                     Assert.Equal(new[] { "1001", "1004" }, Tela.Campo<DataTable>(agrupamento, "dsPedido").Rows.Cast<DataRow>().Select(r => r["pedido"].ToString()));
@@ -72,12 +87,7 @@ namespace Screens.Tests
                     Tela.Processa();
                     DataTable itens = new Mestre.classes.comandos_sql().RetornaDataSet("SELECT i.pedido, i.codigo, i.quantidade, p.situacao FROM pedido_item i JOIN pedido p ON p.empresa_id = i.empresa_id AND p.pedido = i.pedido AND p.uso = i.uso WHERE i.empresa_id = 1 AND i.pedido > 1005 ORDER BY i.pedido, i.item").Tables[0];
                     Assert.Equal(new[] { "1006 0001 1000 True", "1006 0002 800 True", "1007 0001 1000 True", "1007 0002 800 True" }, itens.Rows.Cast<DataRow>().Select(r => r["pedido"] + " " + r["codigo"] + " " + r["quantidade"] + " " + r["situacao"]));
-                }
-                finally
-                {
-                    Tela.Executa(() => { if (!agrupamento.IsDisposed) agrupamento.Close(); if (!pedido.IsDisposed) pedido.Close(); });
-                    Tela.Processa();
-                }
+                });
             }
         }
 
@@ -95,12 +105,7 @@ namespace Screens.Tests
                 sql.RetornaUpdate("INSERT INTO nota_item (empresa_id, nota, uso, item, cliente_id, codigo, produto, estoque_id, unidade, quantidade, unitario, cfo) VALUES (1, 45990, 7, 1, 4, '0002', 'PORCA SEXTAVADA 10MM', 2, 'UN', 500, 0.40, '1102')");
                 sql.RetornaUpdate("INSERT INTO caixa_movimento (empresa_id, caixa_id, tipo, historico, data, vencimento, valor, pedido, uso, cupom, modelo_nota, parcela, parcelas, diversos_id) VALUES (1, -1, 8, 6, CURRENT_DATE, CURRENT_DATE, 200, 2001, 7, 45990, 1, 1, 1, 4)");
                 sql.RetornaUpdate("UPDATE pedido SET pedido_original = '900' WHERE empresa_id = 1 AND pedido IN (1001, 1004)");
-                var principal = Principal.Abre();
-                Tela.LimpaMensagens();
-                var pedido = (financeiro.Ge_23_23)Tela.Executa(() => principal.AbrirPrograma("Ge_23_23"));
-                var agrupamento = (financeiro.Ge_22_00)Tela.Executa(() => principal.AbrirPrograma("Ge_22_00"));
-                Tela.Processa();
-                try
+                ComAsTelas((principal, pedido, agrupamento) =>
                 {
                     // "Pedido" of purchase: the first Agrupar opens the purchase order Oc_02_00, the second fills it.
                     Tela.Executa(() =>
@@ -135,12 +140,7 @@ namespace Screens.Tests
                         agrupamento.btnAgrupar_Click(agrupamento, EventArgs.Empty);
                     });
                     Assert.Equal(new[] { "0001 1000", "0002 500", "0002 300" }, pedido.dts4.pedido_item.Rows.Cast<DataRow>().Select(r => r["codigo"] + " " + r["quantidade"]));
-                }
-                finally
-                {
-                    Tela.Executa(() => { foreach (Form f in principal.MdiChildren.OfType<compras.Oc_02_00>()) f.Close(); if (!agrupamento.IsDisposed) agrupamento.Close(); if (!pedido.IsDisposed) pedido.Close(); });
-                    Tela.Processa();
-                }
+                });
             }
         }
     }
