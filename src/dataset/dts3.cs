@@ -69,6 +69,7 @@ namespace dataset
                 Coluna("tipo_usuario", typeof(int));
                 Coluna("dados_adicionais", typeof(string));
                 ChaveNegativa();
+                PrimaryKey = new[] { Columns["record_id"] };
             }
 
             public empresa_senhasRow Newempresa_senhasRow() { return NovaLinha(); }

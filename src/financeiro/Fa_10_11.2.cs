@@ -504,7 +504,7 @@ namespace financeiro
                 
                 try
                 {
-                    this.cbConta.SelectedValue = parametros_pix[1];
+                    this.cbConta.SelectedValue = Convert.ToInt32(parametros_pix[1]);
 
                 }
                 catch (Exception)

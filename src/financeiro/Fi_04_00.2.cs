@@ -130,6 +130,7 @@ namespace financeiro
 
                                             lista_sql_update.Add("UPDATE titulos SET saldo = saldo + " + valor_titulo.ToString().Replace(".", "").Replace(",", ".") + ", baixas = baixas -1 WHERE record_id =" + dt_baixas.Rows[i]["id_titulo"]);
                                             lista_sql_update.Add("UPDATE corrente SET situacao = false WHERE record_id =" + dt_baixas.Rows[i]["record_id"]);
+                                            lista_sql_update.Add("UPDATE corrente j SET situacao = false FROM corrente c WHERE c.situacao = false AND c.titulo > 0 AND c.historico_id NOT IN (10, 11) AND j.situacao = true AND j.empresa_id = c.empresa_id AND j.nrocomum = c.nrocomum AND j.titulo = c.titulo AND j.historico_id IN (10, 11)");
                                         }
                                         // Setting caixa_id to -1 detaches the cash movement from
                                         // any cash day, so it no longer counts in that day's cash.
@@ -384,7 +385,7 @@ namespace financeiro
                                                                 tela.rbCondicaoAReceber.Checked = true;
                                                                 tela.rbCondicaoAReceber_Click(new object(), new EventArgs());
                                                                 tela.comboContaFinanceira.Text = Fi_23_00.fi_23_00.dtValores.Rows[0]["conta_financeira_desp_rec"].ToString();
-                                                                tela.comboContaFinanceira.SelectedValue = Fi_23_00.fi_23_00.dtValores.Rows[0]["aux_financeiro_desp_rec"].ToString();
+                                                                tela.comboContaFinanceira.SelectedValue = Convert.ToInt32(Fi_23_00.fi_23_00.dtValores.Rows[0]["aux_financeiro_desp_rec"]);
                                                                 tela.dataEmissao.Value = Convert.ToDateTime(Fi_23_00.fi_23_00.dtValores.Rows[0]["data_emissao"]);
                                                                 #region insere os valores na dt_gridreceitadespesas da tela de titulos
                                                                 DataRow[] buscatitdiversos = Fi_23_00.fi_23_00.dtValores.Select("diversos_id = 0");
@@ -445,7 +446,7 @@ namespace financeiro
                                                                 tela.rbCondicaoAPagar.Checked = true;
                                                                 tela.rbCondicaoAPagar_Click(new object(), new EventArgs());
                                                                 tela.comboContaFinanceira.Text = Fi_23_00.fi_23_00.dtValores.Rows[0]["conta_financeira_desp_rec"].ToString();
-                                                                tela.comboContaFinanceira.SelectedValue = Fi_23_00.fi_23_00.dtValores.Rows[0]["aux_financeiro_desp_rec"].ToString();
+                                                                tela.comboContaFinanceira.SelectedValue = Convert.ToInt32(Fi_23_00.fi_23_00.dtValores.Rows[0]["aux_financeiro_desp_rec"]);
                                                                 tela.dataEmissao.Value = Convert.ToDateTime(Fi_23_00.fi_23_00.dtValores.Rows[0]["data_emissao"]);
                                                                 #region insere os valores na dt_gridreceitadespesas da tela de titulos
                                                                 DataRow[] buscatitdiversos = Fi_23_00.fi_23_00.dtValores.Select("diversos_id = 0");

@@ -363,13 +363,13 @@ namespace financeiro
 
                             try
                             {
-                                comboCartoes.SelectedValue = infos_banco[1];
+                                comboCartoes.SelectedValue = Convert.ToInt32(infos_banco[1]);
                             }
                             catch (Exception) { }
 
                             try
                             {
-                                comboBancos.SelectedValue = infos_banco[4];
+                                comboBancos.SelectedValue = Convert.ToInt32(infos_banco[4]);
                             }
                             catch (Exception) { }
                         }

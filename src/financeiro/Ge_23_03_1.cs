@@ -402,7 +402,7 @@ namespace financeiro
                         throw new Exception("Selecione o Vendedor!");
                     }
 
-                    Ge_23_23.ge_23_00.cb_vendedores.SelectedValue = txtNVendedor.Text;
+                    Ge_23_23.ge_23_00.cb_vendedores.SelectedValue = Convert.ToInt32(txtNVendedor.Text);
                     Ge_23_23.ge_23_00.txtNumeroVendedor.Text = txtNVendedor.Text;
                     Ge_23_23.ge_23_00.NVendedor = Convert.ToInt32(txtNVendedor.Text);
                     Ge_23_23.ge_23_00.cb_clientes.SelectedValue = txtCgcCic.Text;

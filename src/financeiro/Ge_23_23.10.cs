@@ -35,7 +35,7 @@ namespace financeiro
                     if(Double.Parse(txtcomissaoVendedor.Text) < 100)
                     {
                         panelUserSenha.Visible = false;
-                        padrao.utilitarios.EnviarEmail("Comissão Vendedores", "<b>Pedido de venda: </b>" + txtPedido.Text + "<br><b>% Comissão:</b> " + txtDescPerc.Text + "%<br><br> ", true);
+                        padrao.utilitarios.EnviarEmail("Comissão Vendedores", "<b>Pedido de venda: </b>" + txtPedido.Text + "<br><b>% Comissão:</b> " + txtcomissaoVendedor.Text + "%<br><br> ", true);
                     }
                     else
                     {

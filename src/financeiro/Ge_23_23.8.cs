@@ -359,7 +359,10 @@ namespace financeiro
                 }
                 else
                 {
+                    // Reloading the list selects its first client, whose handler writes that client's number here.
+                    string cgc_digitado = txtCgc.Text;
                     carrega_clientes();
+                    txtCgc.Text = cgc_digitado;
                     DataRow[] nrRows2;
                     nrRows2 = dtClientes.Select("cgc_cic='" + txtCgc.Text.Trim() + "'");
                     if (nrRows2.Count() > 0)

@@ -335,6 +335,9 @@ namespace financeiro
             comboUsuario.ValueMember = "senha";
             txtSenha = Texto(panelUserSenha, "txtSenha", "Senha", 8, 52, 190);
             txtSenha.UseSystemPasswordChar = true;
+            // Only a shown box is validated: Mono's Close validates every child, hidden or not.
+            txtSenha.CausesValidation = false;
+            panelUserSenha.VisibleChanged += (s, e) => txtSenha.CausesValidation = panelUserSenha.Visible;
             btnOk = Botao(panelUserSenha, "btnOk", "OK", 8, 100, btnOk_Click); btnOk.Width = 90;
             btnFecharGerente = Botao(panelUserSenha, "btnFecharGerente", "Fechar", 108, 100, btnFecharGerente_Click); btnFecharGerente.Width = 90;
 

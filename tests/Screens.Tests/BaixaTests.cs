@@ -82,8 +82,8 @@ namespace Screens.Tests
                     DataRow banco = sql.RetornaDataSet("SELECT valor, nrocomum FROM corrente WHERE auxiliar_conta = 1002 AND contra = true AND titulo = 0 AND historico = 'RECEBIMENTO' AND situacao = true ORDER BY record_id DESC LIMIT 1").Tables[0].Rows[0];
                     Assert.Equal(1295m, Convert.ToDecimal(banco["valor"]));
 
-                    // Fi_04_00 finds the settlement of 5002 and reverses it: the title gets its 850,00 back, the
-                    // bank entry keeps the rest and the settlement's active entries still sum to zero.
+                    // Fi_04_00 finds the settlement of 5002 and reverses it: the title gets its 850,00 back, the bank
+                    // entry gives back 855,00 (with the interest) and the settlement's active entries still sum to zero.
                     var estorno = (financeiro.Fi_04_00)Tela.Executa(() => Principal.Abre().AbrirPrograma("Fi_04_00"));
                     Tela.Processa();
                     try
@@ -106,7 +106,7 @@ namespace Screens.Tests
                     }
                     Assert.Equal(new[] { 850m, 0m }, sql.RetornaDataSet("SELECT saldo FROM titulos WHERE record_id IN (3, 102) ORDER BY record_id").Tables[0]
                         .Rows.Cast<DataRow>().Select(r => Convert.ToDecimal(r[0])));
-                    Assert.Equal(445m, Convert.ToDecimal(sql.RetornaDataSet("SELECT valor FROM corrente WHERE auxiliar_conta = 1002 AND contra = true AND titulo = 0 AND historico = 'RECEBIMENTO' AND situacao = true ORDER BY record_id DESC LIMIT 1").Tables[0].Rows[0][0]));
+                    Assert.Equal(440m, Convert.ToDecimal(sql.RetornaDataSet("SELECT valor FROM corrente WHERE auxiliar_conta = 1002 AND contra = true AND titulo = 0 AND historico = 'RECEBIMENTO' AND situacao = true ORDER BY record_id DESC LIMIT 1").Tables[0].Rows[0][0]));
                     Assert.Equal(0m, Convert.ToDecimal(sql.RetornaDataSet("SELECT SUM(valor) FROM corrente WHERE situacao = true AND nrocomum = " + banco["nrocomum"]).Tables[0].Rows[0][0]));
                 }
                 finally

@@ -168,7 +168,6 @@ namespace Screens.Tests
                     var lancamento = f as financeiro.Fi_03_01;
                     if (lancamento == null || lancado) return;
                     lancado = true;
-                    lancamento.comboContaFinanceira.SelectedValue = 1101;
                     // Salvar is clicked once the dialog's own loop runs again (the helper closes it when this returns).
                     FormClosingEventHandler adia = null;
                     adia = (s, e) =>

@@ -95,7 +95,7 @@ namespace Screens.Tests
         }
 
         [Fact]
-        public void Impostos_dos_itens_pela_regra_do_cliente_e_cliente_ausente_recusado()
+        public void Impostos_dos_itens_pela_regra_do_cliente_cnpj_sem_cadastro_no_cliente_padrao_e_cliente_ausente_recusado()
         {
             var tela = AbrePedido();
             try
@@ -112,6 +112,15 @@ namespace Screens.Tests
                     tela.btnFechaPedido.PerformClick();
                 });
                 Assert.Equal("Selecione o Cliente!", Tela.UltimaMensagem());
+
+                // A CNPJ with no client (typed twice) takes the default client, CONSUMIDOR (item 11).
+                for (int i = 0; i < 2; i++)
+                    Tela.Executa(() =>
+                    {
+                        tela.txtCgc.Text = "12.345.678/0001-00";
+                        tela.txtCgc_Validating(tela.txtCgc, new CancelEventArgs());
+                    });
+                Assert.Equal(new object[] { "99999", 6 }, new object[] { tela.cb_clientes.SelectedValue, tela.Cliente_id });
             }
             finally { Fecha(tela); }
         }
@@ -133,7 +142,6 @@ namespace Screens.Tests
                 Tela.Executa(() =>
                 {
                     tela.btn_comissao.PerformClick();
-                    tela.comboUsuario.SelectedIndex = 0;
                     tela.txtcomissaoVendedor.Text = "5";
                     tela.txtSenha.Text = "errada";
                     tela.btnOk.PerformClick();

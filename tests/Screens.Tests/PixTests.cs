@@ -45,22 +45,36 @@ namespace Screens.Tests
                 financeiro.Fa_10_11 pix = null;
                 try
                 {
-                    pix = Tela.Executa(() =>
+                    Tela.Executa(() =>
                     {
                         Tela.Chama(caixa, "btn_caixa_Click", caixa.group_caixas.Controls.OfType<Button>().First(b => b.Text == "CAIXA 01"), EventArgs.Empty);
                         caixa.txt_pedido.Text = "1005";
                         Tela.Chama(caixa, "txt_pedido_Validating", caixa.txt_pedido, new System.ComponentModel.CancelEventArgs());
                         DataGridViewRow linha = caixa.grid_pagamentos.Rows.Cast<DataGridViewRow>().First(r => Convert.ToInt32(r.Cells["tipo"].Value) == 30);
                         caixa.grid_pagamentos.CurrentCell = linha.Cells["valor"];
+                    });
+                    Func<financeiro.Fa_10_11> abre = () => Tela.Executa(() =>
+                    {
                         var f = new financeiro.Fa_10_11(decimal.Parse(caixa.lblValorDiferenca.Text), decimal.Parse(caixa.lblTotal.Text), "PIX", 30,
                             new dataset.dts1.caixa_movimentoDataTable(), "Fa_10_10") { complemento_info = "PEDIDO NRO 1005" };
                         f.Show();
                         return f;
                     });
+                    // The first PIX of the day: the cashier chooses the account, which Enviar keeps in parameter 109;
+                    // the payer does not pay and the cashier closes it.
+                    pix = abre();
+                    Tela.Processa();
+                    Tela.Executa(() =>
+                    {
+                        Tela.Campo<ComboBox>(pix, "cbConta").SelectedValue = 1003;
+                        Tela.Chama(pix, "botaoGrad22_Click", pix, EventArgs.Empty);
+                        pix.Close();
+                    });
+                    // The second takes the remembered account and its key.
+                    pix = abre();
                     Tela.Processa();
                     string codigo = Tela.Executa(() =>
                     {
-                        Tela.Campo<ComboBox>(pix, "cbConta").SelectedValue = 1003;
                         Tela.Chama(pix, "botaoGrad22_Click", pix, EventArgs.Empty);
                         return Tela.Campo<TextBox>(pix, "txtQrCodePix").Text;
                     });

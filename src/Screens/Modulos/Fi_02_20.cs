@@ -4,11 +4,10 @@
 // or out of, the payment type, and may change each title's amount, interest and discount; Baixar posts one
 // settlement per holder in the form the reversal (Fi_04_00) and the title's settlements (Fi_01_10) read:
 // a counter-entry in the chosen account (titulo 0, contra true) and, per title, an entry in the holder's
-// account (titulo = the title's record_id) and its interest (historico 10) and discount (historico 11)
-// entries with titulo 0, all with one nrocomum; the title's saldo falls by the amount and its baixas count
-// rises by one. Fi_04_00 reverses a title by moving the counter-entry by its amount plus the interest and
-// discount listed under that titulo, and closes the title's entry alone: with titulo 0 those stay out of both,
-// so the settlement's active entries still sum to zero.
+// account and its interest (historico 10) and discount (historico 11) entries, all under titulo = the title's
+// record_id and one nrocomum; the title's saldo falls by the amount and its baixas count rises by one.
+// Fi_04_00 reverses a title by moving the counter-entry by its amount plus the interest and discount listed
+// under that titulo, and closes the title's entries.
 using System;
 using System.Collections.Generic;
 using System.Data;
@@ -150,7 +149,7 @@ namespace financeiro
                     if (Convert.ToDouble(r["desconto"]) > 0) partes.Add(Tuple.Create(11, conta_desconto, "DESCONTO", Convert.ToDouble(r["desconto"])));
                     foreach (var parte in partes)
                     {
-                        Entrada(dts1.corrente, ++numero, nrocomum, parte.Item1, parte.Item2, parte.Item3, sinal * parte.Item4, false, parte.Item1 == historico ? titulo_id : 0, (int)r["diversos_id"], pedido);
+                        Entrada(dts1.corrente, ++numero, nrocomum, parte.Item1, parte.Item2, parte.Item3, sinal * parte.Item4, false, titulo_id, (int)r["diversos_id"], pedido);
                         dts1.contrapartida.Rows.Add(null, Empresa, nrocomum, numero, nrocomum);
                         dts1.contrapartida.Rows.Add(null, Empresa, numero, nrocomum, nrocomum);
                     }
