@@ -339,6 +339,8 @@ namespace financeiro
             txtSenha.CausesValidation = false;
             panelUserSenha.VisibleChanged += (s, e) => txtSenha.CausesValidation = panelUserSenha.Visible;
             btnOk = Botao(panelUserSenha, "btnOk", "OK", 8, 100, btnOk_Click); btnOk.Width = 90;
+            // Clicking OK runs it once: the password box's validation (which runs OK too) is for leaving it by keyboard.
+            btnOk.CausesValidation = false;
             btnFecharGerente = Botao(panelUserSenha, "btnFecharGerente", "Fechar", 108, 100, btnFecharGerente_Click); btnFecharGerente.Width = 90;
 
             // Discount of a single item
