@@ -501,7 +501,8 @@ CREATE TABLE IF NOT EXISTS adiantamento (
 CREATE TABLE IF NOT EXISTS adiantamento_nf (
   IdAdiantNF INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
   IdLancAdiantamento INT NOT NULL DEFAULT 0,
-  IdLancNF INT NOT NULL DEFAULT 0
+  IdLancNF INT NOT NULL DEFAULT 0,
+  Valor DECIMAL(15,2) NOT NULL DEFAULT 0
 ) ENGINE=InnoDB;
 
 -- Tax payables (tipodocumento 52) generated from an invoice payable and paid with it.

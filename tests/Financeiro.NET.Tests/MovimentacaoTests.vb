@@ -110,9 +110,9 @@ Public Class MovimentacaoTests
         Dim adiantamento As Integer = NovoPagar(doc, 1000, True)
         Dim nota1 As Integer = NovoPagar(doc & "/1", 600, False)
         Dim nota2 As Integer = NovoPagar(doc & "/2", 400, False)
-        ' nota2's first instalment was paid: Pagamento marks the whole payable Finalizado.
+        ' nota2 (500,00) had its first instalment of 100,00 paid: Pagamento marks the whole payable Finalizado.
         Gravar("insert into vencimentos (IdLancamentos, DataVencimento, Documento, ValorDocumento, ValorTotal, ValorPagar, ValorSemAcres, Pago, Finalizado, Status) values (?, curdate(), ?, 100, 100, 100, 100, 'S', 'S', 'Aprovado')", nota2, doc & "/2-1")
-        Gravar("update pagar set Finalizado = 'S' where IdLancamento = ?", nota2)
+        Gravar("update pagar set Finalizado = 'S', ValorDocumento = 500 where IdLancamento = ?", nota2)
         Const form As String = "frmBaixarAdiantamento"
         Using programa As New ProgramaDeTeste()
             Dim l = Abrir(programa, "ListaAdiantamentoEmAbertoToolStripMenuItem1", form)
@@ -129,9 +129,10 @@ Public Class MovimentacaoTests
             Assert.Equal("2", Valor("select count(*) from adiantamento_nf where IdLancAdiantamento = ? and IdLancNF in (?, ?)", adiantamento, nota1, nota2))
             Assert.Equal("S|S|S", Valor("select concat(min(v.Pago), '|', min(v.Finalizado), '|', min(p.Finalizado)) from vencimentos v join pagar p on p.IdLancamento = v.IdLancamentos where p.IdLancamento in (?, ?)", nota1, nota2))
             Assert.Equal("1000.00|1000.00", Valor("select concat(sum(if(Flag = 'D', Valor, 0)), '|', sum(if(Flag = 'C', Valor, 0))) from contabilidade where Tabela = 7 and IdTabela = ?", adiantamento))
-            ' The entry is proposed in frmContabilizacao, as after a payment.
+            ' The entry is proposed in frmContabilizacao, as after a payment; both read back the amounts settled.
             ProgramaDeTeste.Esperar(Function() l.Aberta("frmContabilizacao"), "frmContabilizacao não abriu")
             Assert.Equal("3", l.Texto("frmContabilizacao", "lvItem"))
+            Assert.Equal({"1.000,00", "1.000,00"}, {l.Texto(form, "txtValorTotNotas"), l.Texto("frmContabilizacao", "txtValorCusto")})
             Assert.DoesNotContain(l.Linhas(form, "lvAdiantamentos"), Function(i) i.StartsWith(Format(adiantamento, "00000") & "|"))
             programa.Controle.FecharTudoMenosPrincipal()
 

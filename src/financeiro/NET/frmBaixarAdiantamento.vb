@@ -1,6 +1,6 @@
 ' frmBaixarAdiantamento: settles a paid advance (frmLanctoAdiantamento, then frmPagamento) against
-' open invoice lançamentos of its supplier: each invoice is linked in adiantamento_nf and its open
-' instalments closed, the advance finalized (Finalizado / FinalizadoAdiantamento), and its
+' open invoice lançamentos of its supplier: each invoice is linked in adiantamento_nf with the amount
+' settled (what was open of it) and its open instalments closed, the advance finalized (Finalizado / FinalizadoAdiantamento), and its
 ' accounting entry written as Tabela 7 (IdTabela = the advance), which frmContabilizacao shows.
 Imports ADODB
 Imports Modulos.classPrincipal
@@ -74,9 +74,9 @@ Partial Public Class frmBaixarAdiantamento
         txtNumeroDocumento.Text = rs.Fields("NumeroDocumento").Value.ToString
         txtValorAdiantamento.Text = Format(rs.Fields("ValorDocumento").Value, "Standard")
         If rs.Fields("Finalizado").Value.ToString = "S" Then LblStatus.Text = "Baixado"
-        If ConsultarParametros("select p.IdLancamento, p.NumeroDocumento, p.Descricao, p.ValorDocumento from adiantamento_nf n join pagar p on p.IdLancamento = n.IdLancNF where n.IdLancAdiantamento = ? order by n.IdAdiantNF", rs, id) Then
+        If ConsultarParametros("select p.IdLancamento, p.NumeroDocumento, p.Descricao, n.Valor from adiantamento_nf n join pagar p on p.IdLancamento = n.IdLancNF where n.IdLancAdiantamento = ? order by n.IdAdiantNF", rs, id) Then
             While Not rs.EOF
-                AdicionarNota(rs.Fields("IdLancamento").Value, rs.Fields("NumeroDocumento").Value.ToString, rs.Fields("Descricao").Value.ToString, CDbl(rs.Fields("ValorDocumento").Value))
+                AdicionarNota(rs.Fields("IdLancamento").Value, rs.Fields("NumeroDocumento").Value.ToString, rs.Fields("Descricao").Value.ToString, CDbl(rs.Fields("Valor").Value))
                 rs.MoveNext()
             End While
         End If
@@ -159,7 +159,7 @@ Partial Public Class frmBaixarAdiantamento
         For Each nota As ListViewItem In lvNotas.Items
             Dim idNF As Double = CDbl(nota.Text)
             Dim historico As String = "BAIXA ADIANT. " & txtNumeroDocumento.Text & " - " & nota.SubItems(1).Text
-            ok = ok And ExecutarParametros("insert into adiantamento_nf (IdLancAdiantamento, IdLancNF) values (?, ?)", id, idNF)
+            ok = ok And ExecutarParametros("insert into adiantamento_nf (IdLancAdiantamento, IdLancNF, Valor) values (?, ?, ?)", id, idNF, CDbl(nota.SubItems(3).Text))
             ok = ok And ExecutarParametros("update vencimentos set Pago = 'S', Finalizado = 'S', DataAlteracao = ? where IdLancamentos = ? and Pago = 'N'", agora, idNF)
             ok = ok And ExecutarParametros("update pagar set Finalizado = 'S' where IdLancamento = ?", idNF)
             ' The invoice's supplier account is debited with what the advance paid of it.

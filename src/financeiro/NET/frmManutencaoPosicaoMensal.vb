@@ -83,6 +83,7 @@ Partial Public Class frmManutencaoPosicaoMensal
         anoMesAberto = valor
         intAnoMesAberto = valor
         txtMesAberto.Text = MesAno(valor)
+        frmPrincipal.labelMesAbertoValor.Text = txtMesAberto.Text
         Return True
     End Function
 
