@@ -1,7 +1,8 @@
 ' frmBaixarAdiantamento: settles a paid advance (frmLanctoAdiantamento, then frmPagamento) against
 ' open invoice lançamentos of its supplier: each invoice is linked in adiantamento_nf with the amount
-' settled (what was open of it) and its open instalments closed, the advance finalized (Finalizado / FinalizadoAdiantamento), and its
-' accounting entry written as Tabela 7 (IdTabela = the advance), which frmContabilizacao shows.
+' settled (what was open of it) and its open instalments closed, the advance finalized (Finalizado /
+' FinalizadoAdiantamento), and its accounting entry written as Tabela 7 (IdTabela = the advance), which
+' frmContabilizacao shows.
 Imports ADODB
 Imports Modulos.classPrincipal
 Imports Modulos.classMySQL
