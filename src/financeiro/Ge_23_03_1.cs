@@ -353,6 +353,13 @@ namespace financeiro
             }
         }
 
+        /// <summary>Closing validates none of the boxes, each validated as the user leaves it (Mono's Close would
+        /// validate every box, the disabled ones filled by the import too, where .NET validates only the one the focus is in).</summary>
+        public override bool ValidateChildren()
+        {
+            return true;
+        }
+
         private void Ge_23_03_1_Shown(object sender, EventArgs e)
         {
             dts5.unidade.Clear();

@@ -494,6 +494,13 @@ namespace financeiro
             ge_79_22.ShowDialog();
         }
 
+        /// <summary>Closing validates none of the boxes, each validated as the user leaves it (Mono's Close would
+        /// validate every box, shown or not, where .NET validates only the one the focus is in).</summary>
+        public override bool ValidateChildren()
+        {
+            return true;
+        }
+
         private void Ge_23_23_FormClosing(object sender, FormClosingEventArgs e)
         {
             if (dts4.pedido.Rows.Count > 0)

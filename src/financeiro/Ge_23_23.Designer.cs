@@ -335,12 +335,9 @@ namespace financeiro
             comboUsuario.ValueMember = "senha";
             txtSenha = Texto(panelUserSenha, "txtSenha", "Senha", 8, 52, 190);
             txtSenha.UseSystemPasswordChar = true;
-            // Only a shown box is validated: Mono's Close validates every child, hidden or not.
-            txtSenha.CausesValidation = false;
-            panelUserSenha.VisibleChanged += (s, e) => txtSenha.CausesValidation = panelUserSenha.Visible;
-            btnOk = Botao(panelUserSenha, "btnOk", "OK", 8, 100, btnOk_Click); btnOk.Width = 90;
-            // Clicking OK runs it once: the password box's validation (which runs OK too) is for leaving it by keyboard.
-            btnOk.CausesValidation = false;
+            // The password box's validation runs OK as the mouse goes down; the click that follows on the hidden button
+            // is not run (Mono, unlike .NET, raises it).
+            btnOk = Botao(panelUserSenha, "btnOk", "OK", 8, 100, (s, e) => { if (btnOk.Visible) btnOk_Click(s, e); }); btnOk.Width = 90;
             btnFecharGerente = Botao(panelUserSenha, "btnFecharGerente", "Fechar", 108, 100, btnFecharGerente_Click); btnFecharGerente.Width = 90;
 
             // Discount of a single item

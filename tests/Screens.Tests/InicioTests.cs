@@ -59,7 +59,12 @@ namespace Screens.Tests
                     // Not opened: one message, the screen's own or Ge_00_00's answer, never an error while opening.
                     Assert.True(tela != null ? Tela.Executa(() => tela.Visible) : Tela.Mensagens.Count == 1
                         && !Tela.Mensagens[0].StartsWith("Não foi possível abrir o programa"), programa + ": " + string.Join("\n", Tela.Mensagens));
-                    if (tela != null) Tela.Executa(() => tela.Close());
+                    if (tela == null) continue;
+                    // Closed at once, as the user does with Ctrl+F4: silently.
+                    Tela.LimpaMensagens();
+                    Tela.Executa(() => tela.Close());
+                    Tela.Processa();
+                    Assert.True(Tela.Mensagens.Count == 0, programa + ": " + string.Join("\n", Tela.Mensagens));
                 }
                 Assert.Contains("Programa Fi_01_10 é aberto por outra tela, que lhe passa os dados.", Tela.Mensagens);
                 Assert.True(Tela.Executa(() => principal.Visible && !principal.IsDisposed));

@@ -72,6 +72,11 @@ namespace Screens.Tests
                     Assert.Equal("Orçamento 1006 gravado!", Tela.UltimaMensagem());
                     Assert.Equal(new[] { "0001", "0002" }, sql.RetornaDataSet("SELECT codigo FROM pedido_item WHERE empresa_id = 1 AND pedido = 1006 ORDER BY item")
                         .Tables[0].Rows.Cast<DataRow>().Select(r => r["codigo"].ToString()));
+
+                    // Done, the import closes without checking the boxes it filled (CNPJ type) as CNPJs.
+                    Tela.LimpaMensagens();
+                    Tela.Executa(() => importacao.Close());
+                    Assert.True(importacao.IsDisposed, string.Join("\n", Tela.Mensagens));
                 }
                 finally
                 {

@@ -137,27 +137,35 @@ namespace Screens.Tests
             {
                 // The seller's commission changed through "Comissão" with the manager's password (comboUsuario:
                 // empresa_senhas) is told by e-mail (item 58: the local SMTP catcher); a wrong password restores it.
+                // As a user: into Senha, then a click on OK (the mouse moves the focus first) or Enter (tabs on).
                 Tela.LimpaMensagens();
                 string comissao = Tela.Executa(() => tela.txtcomissaoVendedor.Text);
-                Tela.Executa(() =>
+                Action<string> senha = s => Tela.Executa(() =>
                 {
                     tela.btn_comissao.PerformClick();
                     tela.txtcomissaoVendedor.Text = "5";
-                    tela.txtSenha.Text = "errada";
-                    tela.btnOk.PerformClick();
+                    tela.txtSenha.Focus();
+                    tela.txtSenha.Text = s;
                 });
-                Assert.Equal("Senha Incorreta!", Tela.UltimaMensagem());
+                Func<int> emails = () => File.Exists(smtp) ? File.ReadAllText(smtp).Substring((int)tamanho).Split(new[] { "To: gerencia@empresademo.com.br" }, StringSplitOptions.None).Length - 1 : 0;
+                senha("errada");
+                Tela.Executa(() => Tela.Clica(tela.btnOk));
+                Tela.Processa();
+                Assert.Equal(new[] { "Senha Incorreta!" }, Tela.Mensagens);
                 Assert.Equal(double.Parse(comissao), double.Parse(Tela.Executa(() => tela.txtcomissaoVendedor.Text)));
-                Tela.Executa(() =>
-                {
-                    tela.txtcomissaoVendedor.Text = "5";
-                    tela.txtSenha.Text = "admin";
-                    tela.btnOk.PerformClick();
-                });
+                // One mail per approval, none at a later click into another box.
+                senha("admin");
+                Tela.Executa(() => Tela.Clica(tela.btnOk));
+                Tela.Processa();
+                Tela.Executa(() => tela.txtFrete.Focus());
+                senha("admin");
+                Tela.Executa(() => tela.SelectNextControl(tela.txtSenha, true, true, true, true));
+                Tela.Executa(() => tela.txtFrete.Focus());
                 Assert.False(tela.panelUserSenha.Visible);
-                for (int i = 0; i < 50 && (!File.Exists(smtp) || !File.ReadAllText(smtp).Substring((int)tamanho).Contains("gerencia@empresademo.com.br")); i++)
+                for (int i = 0; i < 50 && emails() < 2; i++)
                     Thread.Sleep(100);
-                Assert.Contains("gerencia@empresademo.com.br", File.ReadAllText(smtp).Substring((int)tamanho));
+                Thread.Sleep(500);
+                Assert.Equal(2, emails());
 
                 // A coupon opened on the Daruma printer (item 36) with the buyer's CPF.
                 Tela.Executa(() =>
