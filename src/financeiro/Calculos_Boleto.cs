@@ -196,7 +196,7 @@ namespace financeiro
                     Peso = new int[] { 1, 2, 1, 2, 1, 2, 1, 2, 1, 2 };
                     campo = conta.Substring(1, 6);
                     campo += Digitao.ToString();
-                    campo += nosso_numero.Substring(0, 3);
+                    campo += nosso_numero.PadLeft(13, '0').Substring(0, 3);
                     mod10(Peso.Length - 1, campo, 1);
                     bloco2 = campo.Substring(0, 5) + "." + campo.Substring(5) + Dig.ToString();
 
@@ -371,6 +371,10 @@ namespace financeiro
                             data_base = Convert.ToDateTime("07/10/1997");
                             Dif = data_vencimento.Subtract(data_base);
                             fator_vencimento = Convert.ToInt32(Dif.Days.ToString());
+                            if (fator_vencimento > 9999)
+                            {
+                                fator_vencimento = 1000 + (fator_vencimento - 10000);
+                            }
                             if (carteira == "SR")
                                 nosso_numero = "24" + nosso_numero.PadLeft(15, '0');
                             else if (carteira == "RG" || carteira == "CR")
@@ -666,13 +670,13 @@ namespace financeiro
                     campo = banco;
                     campo += "9"; //moeda - 9 -Real
                     campo += "9";
-                    campo += conta.Substring(0, 4);
+                    campo += conta.PadLeft(7, '0').Substring(0, 4);
                     mod10(Peso.Length - 1, campo, 1);
                     bloco1 = campo.Substring(0, 5) + "." + campo.Substring(5) + Dig.ToString();
 
                     Soma = 0;
                     Peso = new int[] { 1, 2, 1, 2, 1, 2, 1, 2, 1, 2 };
-                    campo = conta.Substring(4);
+                    campo = conta.PadLeft(7, '0').Substring(4);
                     campo += nosso_numero.Substring(0, 7);
                     mod10(Peso.Length - 1, campo, 1);
                     bloco2 = campo.Substring(0, 5) + "." + campo.Substring(5) + Dig.ToString();
@@ -738,7 +742,7 @@ namespace financeiro
                     Peso = new int[] { 1, 2, 1, 2, 1, 2, 1, 2, 1, 2 };
                     campo = conta.Substring(1, 6);
                     campo += Digitao.ToString();
-                    campo += nosso_numero.Substring(0, 3);
+                    campo += nosso_numero.PadLeft(13, '0').Substring(0, 3);
                     mod10(Peso.Length - 1, campo, 1);
                     bloco2 = campo.Substring(0, 5) + "." + campo.Substring(5) + Dig.ToString();
 

@@ -7,6 +7,7 @@ using Xunit;
 
 namespace Screens.Tests
 {
+    [Collection("Telas")]
     public class BoletoTests
     {
         private static int Mod10(string s)
@@ -53,6 +54,19 @@ namespace Screens.Tests
             Assert.StartsWith("10901234567", livre);
             Assert.EndsWith("0057123457000", livre);
             Assert.False(string.IsNullOrEmpty(b.codigo_barras));
+        }
+
+        [Fact]
+        public void Caixa_recomeca_o_fator_de_vencimento_em_1000_na_linha_e_no_codigo_de_barras()
+        {
+            var b = new Calculos_Boleto();
+            Tela.LimpaMensagens();
+            Tela.Executa(() => b.calculos("104", "1234", "", "", "12345", new DateTime(2025, 3, 10), 1234.56, "SR", 0, "", "123456", "", "", "", 0));
+
+            Assert.Empty(Tela.Mensagens);
+            Assert.Equal("10160000123456", b.linha_digitavel.Split(' ')[4]);
+            Assert.Equal(44, b.cod_barra_numerico.Length);
+            Assert.Equal("1016", b.cod_barra_numerico.Substring(5, 4));
         }
     }
 }
