@@ -20,7 +20,7 @@ namespace Financeiro.Classes
                     comando.Parameters.AddWithValue("@nome", _login.usuario ?? string.Empty);
                     comando.Parameters.AddWithValue("@senha", _login.senha ?? string.Empty);
 
-                    SqlDataReader reader = comando.ExecuteReader();
+                    using (SqlDataReader reader = comando.ExecuteReader())
                     if (reader.HasRows)
                     {
                         return true;
