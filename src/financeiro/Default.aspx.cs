@@ -154,8 +154,18 @@ namespace Financeiro
                 return false;
 
             }
-            catch (Exception)
+            catch (Exception ex)
             {
+                ElsaTia.Infra.Erros erros;
+
+                erros = new ElsaTia.Infra.Erros
+                {
+                    mensagemLog = "Erro ao alterar conta",
+                    acao = "Cadastro.aspx.cs",
+                    modulo = "Alterar()"
+                };
+
+                erros.NotificarErroCritico(ex);
                 return false;
             }
         }
@@ -205,8 +215,18 @@ namespace Financeiro
                 }
                 return false;
             }
-            catch (Exception)
+            catch (Exception ex)
             {
+                ElsaTia.Infra.Erros erros;
+
+                erros = new ElsaTia.Infra.Erros
+                {
+                    mensagemLog = "Erro ao deletar conta",
+                    acao = "Cadastro.aspx.cs",
+                    modulo = "Deletar()"
+                };
+
+                erros.NotificarErroCritico(ex);
                 return false;
             }
         }
@@ -395,7 +415,11 @@ namespace Financeiro
         /// </summary>
         protected void grdResultado_RowDeleting(object sender, GridViewDeleteEventArgs e)
         {
-            Deletar(Convert.ToInt32(e.Values["IDCONTA"].ToString()));
+            if (!Deletar(Convert.ToInt32(e.Values["IDCONTA"].ToString())))
+            {
+                lblResultado.Text = "Não foi possivel excluir o registro.";
+                lblResultado.Visible = true;
+            }
             PopulaGrid();
         }
 
@@ -424,7 +448,11 @@ namespace Financeiro
                     valor = txtValor.Text
                 };
 
-                Alterar(objCadastro, Convert.ToInt32(lblIDConta.Text));
+                if (!Alterar(objCadastro, Convert.ToInt32(lblIDConta.Text)))
+                {
+                    lblResultado.Text = "Não foi possivel alterar o registro.";
+                    lblResultado.Visible = true;
+                }
 
                 grdResultado.EditIndex = -1;
                 PopulaGrid();
