@@ -606,8 +606,14 @@ namespace financeiro
         private void txtValor_Validating(object sender, CancelEventArgs e)
         {
             // A value above the order total is reset to the outstanding difference. A value of
-            // zero or less only shows a warning and is kept. Text that is not a number makes
-            // decimal.Parse throw.
+            // zero or less only shows a warning and is kept. Text that is not a number is reset
+            // to the outstanding difference.
+            decimal valor_digitado;
+            if (!decimal.TryParse(txtValor.Text, out valor_digitado))
+            {
+                txtValor.Text = valor_diferenca_.ToString("n2");
+                return;
+            }
             if (decimal.Parse(txtValor.Text) > total_pedido_)
             {
                 txtValor.Text = valor_diferenca_.ToString("n2");
