@@ -205,7 +205,7 @@ namespace financeiro
                         {/*****  Dados da Parcela  *****/
                             int INT_Mes = DateTime.Today.Month;
                             int INT_Ano = DateTime.Today.Year;
-                            if (ParcelaEmpresa >= int.Parse(txtParcelas_dia.Text))
+                            if (int.Parse(txtParcelas_dia.Text) > 0 && ParcelaEmpresa >= int.Parse(txtParcelas_dia.Text))
                             {
                                 try
                                 {
@@ -366,7 +366,7 @@ namespace financeiro
                                     Cont++;
                                 }
                             }
-                            if (ParcelaEmpresa >= Cont)
+                            if (Cont > 0 && ParcelaEmpresa >= Cont)
                             {
                                 ValorCaixa = Convert.ToDouble(txtValor.Text);
                                 try
