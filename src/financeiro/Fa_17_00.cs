@@ -140,19 +140,12 @@ namespace financeiro
 
         private void Fa_17_00_FormClosed(object sender, FormClosedEventArgs e)
         {
-            // Only the layout matching the orientation is closed here, while the two-copy layout
-            // is always closed.
-            if (retrato_)
-            {
-                rptPedidoRetrato.Close();
-                rptPedidoRetrato.Dispose();
-            }
+            // Both orientation layouts are closed here, and the two-copy layout is always closed.
+            rptPedidoRetrato.Close();
+            rptPedidoRetrato.Dispose();
 
-            if (!retrato_)
-            {
-                rptPedidoPaisagem.Close();
-                rptPedidoPaisagem.Dispose();
-            }
+            rptPedidoPaisagem.Close();
+            rptPedidoPaisagem.Dispose();
 
             rptPedidoDuasVias.Close();
             rptPedidoDuasVias.Dispose();
@@ -361,6 +354,7 @@ namespace financeiro
                 //tipos de cadastro possíveis para um vendedor
                 for (int h = 0; h < TiposVend.Count; h++)
                 {
+                    int inicioTipo = Vendedor_.Length;
                     dts4.tabelasitens.Clear();
                     // Reads the label for this registration type from table 17. It is used as the
                     // prefix of the line when this type has commission rows.
@@ -406,11 +400,11 @@ namespace financeiro
 
                     Vendedor_ += "\n";
 
-                    // When no other seller was found for this type, the whole text is cleared,
-                    // including lines built for earlier types.
+                    // When no other seller was found for this type, only the text added for this
+                    // type is removed; lines built for earlier types are kept.
                     if (somaRetirada == 0)
                     {
-                        Vendedor_ = "";
+                        Vendedor_ = Vendedor_.Substring(0, inicioTipo);
                     }
                 }
             }
