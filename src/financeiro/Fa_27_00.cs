@@ -58,19 +58,17 @@ namespace financeiro
            
 
             // Both item 63 and item 54 are read only when at least one parameter row exists. With
-            // no rows at all, the printer address stays empty and no missing-parameter message is
-            // shown.
+            // no rows at all, the missing printer parameter message is shown and the form closes.
             if (dtParametros.Rows.Count > 0)
             {
-                // This branch assumes an item 63 row exists whenever any parameter row does. If
-                // only item 54 is present, Rows[0] throws outside the try block below.
+                // If only item 54 is present, pInst is empty and every box keeps its designer text.
                 dv.RowFilter = "item = 63";
 
                 // Field 0 is the payment place and fields 1 to 6 are instructions 1 to 6, matching
                 // the string built when printing. If the stored string has fewer fields, the
                 // out-of-range index exception is swallowed below. Boxes before the missing field
                 // keep their loaded values, and the remaining boxes keep their designer text.
-                string[] pInst = dv.ToTable().Rows[0]["campo_string"].ToString().Split(new char[] { '|' });
+                string[] pInst = dv.ToTable().Rows.Count > 0 ? dv.ToTable().Rows[0]["campo_string"].ToString().Split(new char[] { '|' }) : new string[0];
 
                 try
                 {
@@ -136,6 +134,11 @@ namespace financeiro
                 }
                 else
                     EndImpressora = dv.ToTable().Rows[0]["campo_string"].ToString();
+            }
+            else
+            {
+                MessageBox.Show("Falta parâmetro: IMPRESSORA MATRICIAL BOLETO(54)", "Atenção...", MessageBoxButtons.OK, MessageBoxIcon.Error);
+                Close();
             }
         }
 
