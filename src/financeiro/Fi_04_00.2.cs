@@ -140,7 +140,6 @@ namespace financeiro
                                     // The counter increases even when no open corrente rows were
                                     // found and nothing is written, so the success tooltip can
                                     // still appear.
-                                    registros++;
                                     if (lista_sql_update.Count > 0)
                                     {
                                         // A batch that reports no affected rows is treated as a
@@ -149,6 +148,7 @@ namespace financeiro
                                         long teste_update = sql_update.RetornaUpdate(lista_sql_update);
                                         if (teste_update <= 0) throw new Exception("Erro ao salvar dados!");
                                     }
+                                    registros++;
 
                                 }
                                 else MessageBox.Show("Esta baixa não pode ser estornada pois o caixa ao qual foi destinada já foi fechado!" +
@@ -204,12 +204,13 @@ namespace financeiro
                                 try
                                 {
                                     percentual_baixado = 0;
+                                    lista_sql_update.Clear();
                                     bool situacao_caixa = true;
 
 
                                     // An empty status counts as an open cash day, as in the
-                                    // write-off branch. Here a closed day throws, so the row is
-                                    // counted in error.
+                                    // write-off branch. Here a closed day throws for a selected
+                                    // row, so that row is counted in error.
                                     if (string.IsNullOrEmpty(dt_baixas.Rows[i]["situacao_caixa"].ToString()))
                                     {
                                         situacao_caixa = true;
@@ -219,7 +220,7 @@ namespace financeiro
                                         situacao_caixa = (bool)dt_baixas.Rows[i]["situacao_caixa"];
                                     }
 
-                                    if (situacao_caixa)
+                                    if (situacao_caixa || !(bool)dt_baixas.Rows[i]["selecionado"])
                                     {
                                         if ((bool)dt_baixas.Rows[i]["selecionado"])
                                         {
@@ -309,10 +310,9 @@ namespace financeiro
                                                             // whole number. The per-line share is only compared
                                                             // with the line count and is never written.
                                                             decimal valor_diferenca = Math.Round(diferenca / linhas_corrente_contra.Count());
-                                                            // When the whole-number share is greater than the
-                                                            // number of contra lines, the full difference is
-                                                            // added to every contra line. Otherwise it is added
-                                                            // only to the first one.
+                                                            // Whether or not the whole-number share is greater
+                                                            // than the number of contra lines, the full
+                                                            // difference is added only to the first contra line.
                                                             if (valor_diferenca > linhas_corrente_contra.Count())
                                                             {
                                                                 for (int j = 0; j < linhas_corrente_contra.Count(); j++)
@@ -320,7 +320,7 @@ namespace financeiro
                                                                     decimal val_parcial_contra = 0;
                                                                     decimal val_final_contra = 0;
                                                                     val_parcial_contra = Math.Round(Convert.ToDecimal(linhas_corrente_contra[j]["valor"]) * percentual_baixado / 100, 2);
-                                                                    val_final_contra = Math.Round(Convert.ToDecimal(linhas_corrente_contra[j]["valor"]) - val_parcial_contra + diferenca, 2);
+                                                                    val_final_contra = Math.Round(Convert.ToDecimal(linhas_corrente_contra[j]["valor"]) - val_parcial_contra + (j == 0 ? diferenca : 0), 2);
                                                                     lista_sql_update.Add("UPDATE corrente SET valor = " + val_final_contra.ToString().Replace(".", "").Replace(",", ".") + situacao + " WHERE record_id =" + linhas_corrente_contra[j]["record_id"]);
                                                                 }
                                                             }
@@ -531,9 +531,9 @@ namespace financeiro
                                                     }
 
                                                     // With exactly one cost-centre entry, it is reduced
-                                                    // by the title value. With none, nothing is written
-                                                    // to centro_custo_m.
-                                                    if (dt_ccm.Rows.Count == 1)
+                                                    // by the title value when the bill is reversed. With
+                                                    // none, nothing is written to centro_custo_m.
+                                                    if (dt_ccm.Rows.Count == 1 && (linhas_corrente_propiedade.Length == 0 || msg_confirmado))
                                                     {
                                                         lista_sql_update.Add("UPDATE centro_custo_m SET valor = (valor - " + Convert.ToDouble(dt_baixas.Rows[i]["valor_titulo"]).ToString().Replace(".", "").Replace(",", ".") + ") WHERE record_id = " + dt_ccm.Rows[0]["record_id"] + " AND empresa_id = " + Empresa_id);
                                                     }
@@ -588,14 +588,17 @@ namespace financeiro
                                         "\n\nReabra o caixa para poder realizar o estorno!");
                                     }
 
-                                    // Rows that were not selected also reach this point. They are
-                                    // counted and their update call runs with whatever statements
-                                    // are already in the list.
-                                    registros++;
-                                    long teste_update = sql_update.RetornaUpdate(lista_sql_update);
-                                    // executed is overwritten on every row, so after the loop it
-                                    // reflects only the last row processed.
-                                    executed = teste_update > 0;
+                                    // Rows that were not selected also reach this point. Only
+                                    // selected rows are counted, and their update call runs with
+                                    // the statements built for that row.
+                                    if ((bool)dt_baixas.Rows[i]["selecionado"])
+                                    {
+                                        registros++;
+                                        long teste_update = sql_update.RetornaUpdate(lista_sql_update);
+                                        // executed is overwritten on every selected row, so after
+                                        // the loop it reflects only the last selected row.
+                                        executed = teste_update > 0;
+                                    }
                                 }
                                 catch (Exception ex)
                                 {
