@@ -164,6 +164,7 @@ namespace financeiro
                                 "   AND c.situacao = true   " +
                                 "   AND t.situacao = true  " +
                                 "   AND t.complemento ilike 'IMP.%'"+
+                                "   AND t.posicao = " + checkbox + "" +
                                 "   " + Excluir_Records).Tables[0], true, MissingSchemaAction.Add);
 
 
