@@ -457,9 +457,17 @@ namespace financeiro
                     // In every branch, 06/09/17 mark a settlement that may be posted only if the
                     // matched title's estornado column is true. 03/26/30 are errors, 02 is
                     // pending, and anything else clears all three flags.
+                    if (rbTitulo.Checked)
+                    {
+                        if (nosso_numero > 0L)
+                            dv.RowFilter = "titulo = " + nosso_numero.ToString();
+                    }
+                    else if (!string.IsNullOrEmpty(carteira.Trim()))
+                        dv.RowFilter = "nosso_numero = '" + carteira + "'";
                     if (cod_mov == "06" || cod_mov == "09" || cod_mov == "17")
                     {
-                        pode_baixar = Convert.ToBoolean(dv.ToTable().Rows[0]["estornado"]);
+                        if (dv.ToTable().Rows.Count > 0)
+                            pode_baixar = Convert.ToBoolean(dv.ToTable().Rows[0]["estornado"]);
                         retorno_erro = false;
                         pendente = true;
                     }
@@ -661,11 +669,11 @@ namespace financeiro
                         retorno_erro = false;
                         pendente = false;
                     }
-                    // The settlement is allowed only when the paid amount matches exactly,
-                    // compared as double. Example: 100.00 + 2.00 - 1.00 must equal 101.00. Any
+                    // The settlement is allowed only when the paid amount matches to the cent.
+                    // Example: 100.00 + 2.00 - 1.00 must equal 101.00. Any
                     // other value clears all three flags, so the row can be neither posted nor
                     // treated as error or pending.
-                    if (!(valor_pago == valor_titulo + juros - desconto))
+                    if (Math.Round(valor_pago - (valor_titulo + juros - desconto), 2) != 0.0)
                     {
                         pode_baixar = false;
                         retorno_erro = false;
@@ -773,7 +781,7 @@ namespace financeiro
                         retorno_erro = false;
                         pendente = false;
                     }
-                    if (!(valor_pago == valor_titulo + juros - desconto))
+                    if (Math.Round(valor_pago - (valor_titulo + juros - desconto), 2) != 0.0)
                     {
                         pode_baixar = false;
                         retorno_erro = false;
@@ -872,7 +880,7 @@ namespace financeiro
                         retorno_erro = false;
                         pendente = false;
                     }
-                    if (!(valor_pago == valor_titulo + juros - desconto))
+                    if (Math.Round(valor_pago - (valor_titulo + juros - desconto), 2) != 0.0)
                     {
                         pode_baixar = false;
                         retorno_erro = false;
@@ -1100,8 +1108,8 @@ namespace financeiro
                             vencimento = Convert.ToDateTime(this.linha.Substring(146, 2) + "/" + this.linha.Substring(148, 2) + "/" + this.linha.Substring(150, 2));
                             valor_titulo = Convert.ToDouble(this.linha.Substring(152, 13)) / 100.0;
                             // Convert.ToInt32 limits title numbers to the Int32 range here. A
-                            // larger value throws and the whole line is dropped by the empty catch
-                            // below.
+                            // larger value throws and the catch below drops the whole line with a
+                            // message.
                             titulo = Convert.ToInt32(this.linha.Substring(116, 10));
                             carteira = this.linha.Substring(126, 20);
                             desconto = Convert.ToDouble(this.linha.Substring(240, 13)) / 100.0;
@@ -1131,7 +1139,7 @@ namespace financeiro
                                     dv.RowFilter = "titulo = " + titulo.ToString();
                             }
                             else if (!string.IsNullOrEmpty(carteira))
-                                dv.RowFilter = "nosso_numero = " + carteira;
+                                dv.RowFilter = "nosso_numero = '" + carteira.Trim() + "'";
                             // For 237 and 001, codes 06/09/10 are settlements. 03, 24, 27, 28, 30,
                             // 32 and 35 are errors, and 02 is pending. These lists differ from the
                             // 240 layout.
@@ -1187,7 +1195,7 @@ namespace financeiro
                                     dv.RowFilter = "titulo = " + titulo.ToString();
                             }
                             else if (!string.IsNullOrEmpty(carteira))
-                                dv.RowFilter = "nosso_numero = " + carteira;
+                                dv.RowFilter = "nosso_numero = '" + carteira.Trim() + "'";
                             ocorrenciaSispag = new Mestre.classes.ocorrencia_sispag(this.codigo_banco, cod_mov, 2);
                             for (int index = 0; index < ocorrenciaSispag.arr_cod_movimento.Count; ++index)
                             {
@@ -1248,33 +1256,40 @@ namespace financeiro
                             valor_pago = Convert.ToDouble(this.linha.Substring(253, 13)) / 100.0;
                             valor_liquido = Convert.ToDouble(this.linha.Substring(152, 13)) / 100.0;
                             cod_mov = this.linha.Substring(108, 2);
-                            // For 104 the flags and the occurrence text are written straight to
-                            // dr. The assignments after the switch then overwrite them from the
-                            // local variables, which this case never changes.
+                            // For 104 the flags and the occurrence text are kept in the local
+                            // variables, which the assignments after the switch write to dr.
                             ocorrenciaSispag = new Mestre.classes.ocorrencia_sispag("104", cod_mov, 2);
+
+                            if (rbTitulo.Checked)
+                            {
+                                if (titulo > 0L)
+                                    dv.RowFilter = "titulo = " + titulo.ToString();
+                            }
+                            else if (!string.IsNullOrEmpty(this.linha.Substring(46, 10).Trim()))
+                                dv.RowFilter = "nosso_numero = '" + this.linha.Substring(46, 10).Trim() + "'";
 
                             for (int index = 0; index < ocorrenciaSispag.arr_cod_movimento.Count; ++index)
                             {
                                 if (cod_mov == ocorrenciaSispag.arr_cod_movimento[index].ToString().Substring(0, 2))
-                                    dr["ocorrencia"] = ocorrenciaSispag.arr_cod_movimento[index].ToString().Substring(3);
+                                    movimento = ocorrenciaSispag.arr_cod_movimento[index].ToString().Substring(0, 2) + " - " + ocorrenciaSispag.arr_cod_movimento[index].ToString().Substring(2);
                             }
 
                             if (cod_mov == "99")
                             {
-                                dr["retorno_erro"] = true;
-                                dr["pendente"] = false;
-                                dr["pode_baixar"] = false;
+                                retorno_erro = true;
+                                pendente = false;
+                                pode_baixar = false;
                             }
                             else if (cod_mov == "01")
                             {
-                                dr["retorno_erro"] = false;
-                                dr["pendente"] = true;
-                                dr["pode_baixar"] = false;
+                                retorno_erro = false;
+                                pendente = true;
+                                pode_baixar = false;
                             }
                             else if (cod_mov == "22")
                             {
-                                dr["pendente"] = true;
-                                dr["pode_baixar"] = true;
+                                pendente = true;
+                                pode_baixar = true;
                                 // btn_baixar is enabled directly here, but soma_titulos later sets
                                 // it again from the selected totals.
                                 btn_baixar.Enabled = true;
@@ -1304,7 +1319,7 @@ namespace financeiro
                             else
                             {
                                 if(!string.IsNullOrEmpty(carteira))
-                                    dv.RowFilter = "nosso_numero = " + carteira;
+                                    dv.RowFilter = "nosso_numero = '" + carteira.Trim() + "'";
                             }
 
                             for (int index = 0; index < ocorrenciaSispag.arr_cod_movimento.Count; ++index)
@@ -1371,7 +1386,7 @@ namespace financeiro
                                     dv.RowFilter = "titulo = " + titulo.ToString();
                             }
                             else if (!string.IsNullOrEmpty(carteira))
-                                dv.RowFilter = "nosso_numero = " + carteira;
+                                dv.RowFilter = "nosso_numero = '" + carteira.Trim() + "'";
                             if (cod_mov == "06" || cod_mov == "09" || cod_mov == "10")
                             {
                                 pode_baixar = Convert.ToBoolean(dv.ToTable().Rows[0]["estornado"]);
@@ -1475,8 +1490,9 @@ namespace financeiro
                     dr["tarifa_cobranca"] = tarifa_cobranca;
                     ds.Tables["arquivo_retorno"].Rows.Add(dr);
                 }
-                catch
+                catch (Exception ex)
                 {
+                    MessageBox.Show("Linha não importada: " + ex.Message, "Erro", MessageBoxButtons.OK, MessageBoxIcon.Error);
                     
                 }
             }
@@ -1843,7 +1859,10 @@ namespace financeiro
                                .Select("titulo = " + ds.Tables["arquivo_retorno"].Rows[i]["titulo"].ToString().Trim());
 
 
-                           if (d.Length > 0)
+                           int pos_movimento = caixa_movimentoBindingSource.Find("titulo", ds.Tables["arquivo_retorno"].Rows[i]["titulo"].ToString().Trim());
+                           if (d.Length > 0 && pos_movimento < 0)
+                               this.erro_ += "Título " + ds.Tables["arquivo_retorno"].Rows[i]["titulo"].ToString().Trim() + " sem movimento de caixa.\n";
+                           if (d.Length > 0 && pos_movimento >= 0)
                            {
                                // A face value larger than the balance sets the balance to 0
                                // instead of a negative number. Example: balance 80, value 100
@@ -1855,9 +1874,8 @@ namespace financeiro
 
                                d[0]["baixas"] = Convert.ToInt32(d[0]["baixas"]) + 1;
                                // The cash movement row located by title supplies diversos_id and
-                               // pedido. If the title is not among the loaded movements, Current
-                               // is not that title's row.
-                               caixa_movimentoBindingSource.Position = caixa_movimentoBindingSource.Find("titulo", ds.Tables["arquivo_retorno"].Rows[i]["titulo"].ToString().Trim());
+                               // pedido. Titles without a loaded movement row are excluded above.
+                               caixa_movimentoBindingSource.Position = pos_movimento;
                                desconto = Convert.ToDouble(ds.Tables["arquivo_retorno"].Rows[i]["desconto"]);
                                juros = Convert.ToDouble(ds.Tables["arquivo_retorno"].Rows[i]["acrescimo"]);
                                tarifa_cobranca = Convert.ToDouble(ds.Tables["arquivo_retorno"].Rows[i]["tarifa_cobranca"]);
@@ -1876,8 +1894,8 @@ namespace financeiro
                        }
                    }
                }
-               // erro_ is never set in this form, so grava_dados always runs here and the form
-               // closes afterwards.
+               // erro_ is set only when a selected title has no cash movement row. Otherwise
+               // grava_dados runs here, and the form closes afterwards.
                if (this.erro_ == string.Empty)
                    this.grava_dados();
                else
@@ -1993,7 +2011,7 @@ namespace financeiro
                 rw3 = this.dts1.corrente.NewRow();
                 rw3["empresa_id"] = this.Empresa;
                 rw3["historico_id"] = 11;
-                rw3["valor"] = -desconto;
+                rw3["valor"] = desconto;
                 rw3["data"] = this.dateTimePicker1.Value;
                 rw3["status"] = true;
                 rw3["caixa_id"] = -1;

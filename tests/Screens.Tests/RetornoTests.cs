@@ -26,7 +26,7 @@ namespace Screens.Tests
         // CNAB 240, bank 001: file header (remittance number at 158), then a T segment (movement code,
         // nosso número, title number, due date, face value, title again in the company's field) and a
         // U segment (interest, discount, paid and net amounts) per slip.
-        private static string Cnab240(params (int titulo, decimal valor, decimal juros)[] titulos)
+        private static string Cnab240(params (int titulo, decimal valor, decimal juros, decimal desconto)[] titulos)
         {
             var linhas = new StringBuilder();
             linhas.AppendLine(Campo("00100000" + Campo("", 149) + "000123", 240));
@@ -38,8 +38,8 @@ namespace Screens.Tests
                     Campo("98765", 12, '0', true) + "0" + " " + Campo(t.titulo.ToString("0000000000"), 20) + "7" +
                     Campo(t.titulo.ToString(), 15) + vencimento + Valor(t.valor) + Campo("", 9) +
                     Campo(t.titulo.ToString(), 25, '0', true), 240));
-                linhas.AppendLine(Campo("0010001" + "3" + (seq++).ToString("00000") + "U" + " " + "06" + Valor(t.juros) + Valor(0) +
-                    Valor(0) + Valor(0) + Valor(t.valor + t.juros) + Valor(t.valor + t.juros), 240));
+                linhas.AppendLine(Campo("0010001" + "3" + (seq++).ToString("00000") + "U" + " " + "06" + Valor(t.juros) + Valor(t.desconto) +
+                    Valor(0) + Valor(0) + Valor(t.valor + t.juros - t.desconto) + Valor(t.valor + t.juros - t.desconto), 240));
             }
             return linhas.ToString();
         }
@@ -48,7 +48,7 @@ namespace Screens.Tests
         public void Fi_20_00_baixa_os_titulos_do_arquivo_de_retorno()
         {
             string arquivo = Path.Combine(Path.GetTempPath(), "retorno_fi_20_00.ret");
-            File.WriteAllText(arquivo, Cnab240((5001, 1500.00m, 0m), (5002, 850.00m, 5.00m)));
+            File.WriteAllText(arquivo, Cnab240((5001, 1500.00m, 0m, 10.00m), (5002, 850.00m, 5.00m, 0m)));
             using (new Retrato(new[] { "corrente", "contrapartida", "sispag", "logs" },
                 "titulos WHERE titulo IN (5001, 5002)", "empresa_parametro WHERE item = 19"))
             {
@@ -87,8 +87,11 @@ namespace Screens.Tests
                     DataTable titulos = sql.RetornaDataSet("SELECT titulo, saldo, baixas FROM titulos WHERE titulo IN (5001, 5002) ORDER BY titulo").Tables[0];
                     Assert.All(titulos.Rows.Cast<DataRow>(), t => { Assert.Equal(0m, Convert.ToDecimal(t["saldo"])); Assert.Equal(1, Convert.ToInt32(t["baixas"])); });
                     DataTable banco = sql.RetornaDataSet("SELECT valor FROM corrente WHERE auxiliar_conta = 1002 AND historico = 'RECEBIMENTO SISPAG' ORDER BY valor").Tables[0];
-                    Assert.Equal(new[] { 855.00m, 1500.00m }, banco.Rows.Cast<DataRow>().Select(r => Convert.ToDecimal(r["valor"])));
+                    Assert.Equal(new[] { 855.00m, 1490.00m }, banco.Rows.Cast<DataRow>().Select(r => Convert.ToDecimal(r["valor"])));
                     Assert.Equal(1L, sql.RetornaScalar("SELECT count(*) FROM corrente WHERE auxiliar_conta = 3201 AND valor = -5 AND historico = 'RECEBIMENTO SISPAG'"));
+                    // The discount is a debit on its account, so each settlement's entries sum to zero.
+                    Assert.Equal(1L, sql.RetornaScalar("SELECT count(*) FROM corrente WHERE auxiliar_conta = 4201 AND valor = 10 AND historico = 'RECEBIMENTO SISPAG'"));
+                    Assert.Equal(0m, Convert.ToDecimal(sql.RetornaScalar("SELECT sum(valor) FROM corrente WHERE historico = 'RECEBIMENTO SISPAG'")));
                     Assert.Equal(2L, sql.RetornaScalar("SELECT count(*) FROM sispag WHERE tipo = 'RT' AND baixado = true AND titulo IN (5001, 5002)"));
                 }
                 finally
