@@ -109,6 +109,8 @@ namespace financeiro
 
                 if (openFileDialog1.ShowDialog() == DialogResult.OK)
                 {
+                    ds.Tables["arquivo_retorno"].Clear();
+
                     monta_ocorrencias();
 
                     le_arquivo();
@@ -387,9 +389,9 @@ namespace financeiro
             {
                 if (checkBox_selecionarTodos.Checked)
                 {
-                    // Select-all only checks rows that carry BW and are either found or not yet
-                    // settled. Every other row is unchecked.
-                    if ((bool)ds.Tables["arquivo_retorno"].Rows[i]["pode_baixar"] && ((bool)ds.Tables["arquivo_retorno"].Rows[i]["titulo_localizado"] || (!(bool)ds.Tables["arquivo_retorno"].Rows[i]["baixado"])))
+                    // Select-all only checks rows that carry BW and are not yet settled. Every
+                    // other row is unchecked.
+                    if ((bool)ds.Tables["arquivo_retorno"].Rows[i]["pode_baixar"] && !(bool)ds.Tables["arquivo_retorno"].Rows[i]["baixado"])
                        ds.Tables["arquivo_retorno"].Rows[i]["baixar"] = true;
                     else
                          ds.Tables["arquivo_retorno"].Rows[i]["baixar"] = false;
@@ -644,13 +646,14 @@ namespace financeiro
                             ((DataRowView)titulosBindingSource.Current)["baixas"] = Convert.ToInt32(((DataRowView)titulosBindingSource.Current)["baixas"]) + 1;
 
                             // The cash movement is located by titulo, and the current row provides
-                            // diversos_id.
-                            caixa_movimentoBindingSource.Position = caixa_movimentoBindingSource.Find("titulo", ds.Tables["arquivo_retorno"].Rows[i]["titulo"].ToString().Trim());
+                            // diversos_id, or 0 when no movement is found.
+                            int posicaoMovimento = caixa_movimentoBindingSource.Find("titulo", ds.Tables["arquivo_retorno"].Rows[i]["titulo"].ToString().Trim());
+                            caixa_movimentoBindingSource.Position = posicaoMovimento;
 
 
                             // monta_corrente runs after baixas is incremented, so the
                             // counter-entry records the new settlement count.
-                            monta_corrente(i, Convert.ToInt32(((DataRowView)titulosBindingSource.Current)["record_id"]), Convert.ToInt32(((DataRowView)titulosBindingSource.Current)["baixas"]), Convert.ToInt32(((DataRowView)caixa_movimentoBindingSource.Current)["diversos_id"]));
+                            monta_corrente(i, Convert.ToInt32(((DataRowView)titulosBindingSource.Current)["record_id"]), Convert.ToInt32(((DataRowView)titulosBindingSource.Current)["baixas"]), posicaoMovimento >= 0 ? Convert.ToInt32(((DataRowView)caixa_movimentoBindingSource.Current)["diversos_id"]) : 0);
 
 
                             // Every sispag row with the same titulo is flagged as settled.
