@@ -292,6 +292,11 @@ namespace financeiro
                     " AND t.saldo > 0  " +
                     " AND t.titulo = " + Convert.ToInt64(pega_numero_titulo, CultureInfo.InvariantCulture).ToString(CultureInfo.InvariantCulture) +
                     " AND t.situacao = true").Tables[0], true);
+                if (dtValores.Rows.Count == 0)
+                {
+                    MessageBox.Show("Título não encontrado!", "Informação", MessageBoxButtons.OK, MessageBoxIcon.Asterisk);
+                    return;
+                }
                 // Rows[0] of dtValores must exist here. Its nrocomum drives the cost-centre, entry
                 // and cash lookups below.
                 DataTable dt_centro_c = sql_.RetornaDataSet(
