@@ -224,6 +224,7 @@ namespace financeiro
 
                 lblTotalEsperado.Text = decTotalEsperado.ToString("n2");
             }
+            lblTotalEsperado.Text = String.Empty;
             TotalCentrosCusto();
             VerificaCentrosInformado();
         }
