@@ -70,8 +70,11 @@ namespace financeiro
                     // closes instead of showing an empty card list.
                     if (dtCartao.Rows.Count > 0)
                     {
-                        CartoesBindingSource.DataSource = dtCartao;
-                        comboCartoes.DataSource = CartoesBindingSource;
+                        Invoke((MethodInvoker)delegate
+                        {
+                            CartoesBindingSource.DataSource = dtCartao;
+                            comboCartoes.DataSource = CartoesBindingSource;
+                        });
                         // Only the "A Prazo" form (5) takes the financeiro flag from the first
                         // slip account; every other form clears lanca. With no slip account, lanca
                         // keeps its previous value.
@@ -82,22 +85,28 @@ namespace financeiro
                                 lanca = false;
                     }
                     else
-                        Close();
+                    {
+                        Invoke(new MethodInvoker(Close));
+                        return;
+                    }
                 }
             }
             // When Tipo_conta is 1, the account selector starts on the first slip account's
             // auxiliar, if there is one. Otherwise it starts on ContaPadrao and the user may
             // change it.
-            if (Tipo_conta == 1)
+            Invoke((MethodInvoker)delegate
             {
-                if (dts1.contatitulos.Rows.Count > 0)
-                    bsContas.Position = bsContas.Find("auxiliar", dts1.contatitulos.Rows[0]["auxiliar"]);
-            }
-            else
-            {
-                bsContas.Position = bsContas.Find("auxiliar", ContaPadrao);
-                cbConta.Enabled = true;
-            }
+                if (Tipo_conta == 1)
+                {
+                    if (dts1.contatitulos.Rows.Count > 0)
+                        bsContas.Position = bsContas.Find("auxiliar", dts1.contatitulos.Rows[0]["auxiliar"]);
+                }
+                else
+                {
+                    bsContas.Position = bsContas.Find("auxiliar", ContaPadrao);
+                    cbConta.Enabled = true;
+                }
+            });
         }
 
         /// <summary>
