@@ -64,18 +64,17 @@ namespace financeiro
             {
 
                 // The combo text is built as "bank - name - branch-digit - account-digit", so
-                // splitting on '-' gives six parts. The check below needs more than four, but
-                // index 5 is also read, so a text with exactly five parts would throw. A bank name
-                // that contains '-' shifts every later index.
+                // splitting on '-' gives at least six parts. Branch and account are read from the
+                // last four parts, so a bank name that contains '-' does not move them.
                 String[] conta = comboBancos.Text.Split('-');
 
-                if (conta.Length > 4)
+                if (conta.Length > 5)
                 {
                     txtBanco.Text = conta[0].ToString().Trim();
 
-                    txtAgencia.Text = conta[2].ToString().Trim() + conta[3].ToString().Trim();
+                    txtAgencia.Text = conta[conta.Length - 4].ToString().Trim() + conta[conta.Length - 3].ToString().Trim();
 
-                    txtConta.Text = conta[4].ToString().Trim() + conta[5].ToString().Trim();
+                    txtConta.Text = conta[conta.Length - 2].ToString().Trim() + conta[conta.Length - 1].ToString().Trim();
                 }
             }
 
