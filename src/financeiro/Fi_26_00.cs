@@ -392,7 +392,7 @@ namespace financeiro
                     // this.ano to walk the months.
                     int mes = System.DateTime.Today.Month;
                     int ano = System.DateTime.Today.Year;
-                    if (!(ParcelaEmpresa < int.Parse(txtParcelas_dia.Text)))
+                    if (int.Parse(txtParcelas_dia.Text) > 0 && !(ParcelaEmpresa < int.Parse(txtParcelas_dia.Text)))
                     {
 
                         // data3 is set one month before the first due month, because the loop
@@ -571,7 +571,7 @@ namespace financeiro
                             Linhas++;
                         }
                     }
-                    if (!(ParcelaEmpresa < Linhas))
+                    if (Linhas > 0 && !(ParcelaEmpresa < Linhas))
                     {
                         if (Formulario == "Fa_10_12")
                         {
@@ -649,8 +649,8 @@ namespace financeiro
                             totPar += Math.Round(Convert.ToDouble(dts1.caixa_movimento.Rows[i]["valor"]), 2);
                         }
                         diferenca = Convert.ToDouble(txtValor.Text) - totPar;
-                        // The plan option also puts its rounding remainder on the last row. If the
-                        // plan has no conditions, Linhas is 0 and no row exists to adjust.
+                        // The plan option also puts its rounding remainder on the last row. A plan
+                        // with no conditions does not reach this point.
                         dts1.caixa_movimento.Rows[dts1.caixa_movimento.Rows.Count - 1]["valor"] = Convert.ToDouble(dts1.caixa_movimento.Rows[dts1.caixa_movimento.Rows.Count - 1]["valor"]) + diferenca;
 
                         lancado = ValorPedido;
