@@ -93,14 +93,15 @@ namespace financeiro
                 //inserir pedido
                 if (txtPedido.Text != "0" && !string.IsNullOrEmpty(txtPedido.Text.Trim()))
                 {
-                    if (txtFator.Text != "0" || txtFator.Text.Trim('_').Length > 0 || Convert.ToInt32(txtFator.Text) > 0)
+                    int fatorValor;
+                    if (int.TryParse(txtFator.Text, out fatorValor) && fatorValor > 0)
                     {
                         inserirPedido = true;
                         Mestre.classes.comandos_sql con = new Mestre.classes.comandos_sql();
                         if (rbVenda.Checked && !rbPedidoOriginal.Checked)
                         {
                             Pedidos = con.RetornaDataSet("SELECT p.pedido, p.emissao,p.itens, p.situacao, p.caixa,  d.nome, d.cgc_cic, d1.nome AS nome_vendedor, ec.numero, p.cliente_id, pi.tipo ,Sum(pi.quantidade * pi.unitario) as valor_pedido  FROM pedido p, empresa_clientes ec, diversos d1, diversos d, pedido_item pi  WHERE p.empresa_id = pi.empresa_id AND pi.uso = p.uso AND pi.pedido = p.pedido AND p.empresa_id = ec.empresa_id AND p.vendedor = ec.numero AND ec.cliente_id = d1.record_id AND p.cliente_id = d.record_id AND p.empresa_id = " + Empresa
-                                                + " AND  p.uso = 1 AND p.pedido = " + txtPedido.Text.Trim('_') + " AND ec.tipo_cadastro = 4  GROUP By p.pedido, p.emissao,p.itens, p.situacao, p.caixa, d.nome, d.cgc_cic,d1.nome, ec.numero, p.cliente_id, pi.tipo").Tables[0];
+                                                + " AND  p.uso = 1 AND p.pedido = " + NumeroPedido(txtPedido.Text) + " AND ec.tipo_cadastro = 4  GROUP By p.pedido, p.emissao,p.itens, p.situacao, p.caixa, d.nome, d.cgc_cic,d1.nome, ec.numero, p.cliente_id, pi.tipo").Tables[0];
                         }
                         else
                         {
@@ -108,17 +109,17 @@ namespace financeiro
                             {
                                 Mestre.classes.comandos_sql conn = new Mestre.classes.comandos_sql();
                                 Pedidos = new DataTable();
-                                Pedidos.Merge(conn.RetornaDataSet("SELECT  p.pedido, p.cliente_id, p.emissao,p.itens, p.situacao, p.caixa,  d.nome, d.cgc_cic, d1.nome AS nome_vendedor, ec.numero, d.nome, d.cgc_cic, d1.nome AS nome_vendedor, ec.numero,Sum(pi.quantidade * pi.unitario) as valor_pedido, pi.tipo   FROM pedido p, empresa_clientes ec, diversos d1, diversos d, pedido_item pi    WHERE p.pedido = pi.pedido AND p.empresa_id = pi.empresa_id AND p.uso = pi.uso AND p.empresa_id = ec.empresa_id AND p.vendedor = ec.cliente_id AND ec.cliente_id = d1.record_id AND p.cliente_id = d.record_id AND (p.empresa_id = " + Empresa + ") AND (p.uso = 7) AND (p.pedido = " + txtPedido.Text.Trim() + ")   GROUP By p.pedido, p.emissao,p.itens, p.situacao, p.caixa, d.nome, d.cgc_cic,d1.nome, ec.numero, p.cliente_id, pi.tipo").Tables[0], true, MissingSchemaAction.Add);
+                                Pedidos.Merge(conn.RetornaDataSet("SELECT  p.pedido, p.cliente_id, p.emissao,p.itens, p.situacao, p.caixa,  d.nome, d.cgc_cic, d1.nome AS nome_vendedor, ec.numero, d.nome, d.cgc_cic, d1.nome AS nome_vendedor, ec.numero,Sum(pi.quantidade * pi.unitario) as valor_pedido, pi.tipo   FROM pedido p, empresa_clientes ec, diversos d1, diversos d, pedido_item pi    WHERE p.pedido = pi.pedido AND p.empresa_id = pi.empresa_id AND p.uso = pi.uso AND p.empresa_id = ec.empresa_id AND p.vendedor = ec.cliente_id AND ec.cliente_id = d1.record_id AND p.cliente_id = d.record_id AND (p.empresa_id = " + Empresa + ") AND (p.uso = 7) AND (p.pedido = " + NumeroPedido(txtPedido.Text) + ")   GROUP By p.pedido, p.emissao,p.itens, p.situacao, p.caixa, d.nome, d.cgc_cic,d1.nome, ec.numero, p.cliente_id, pi.tipo").Tables[0], true, MissingSchemaAction.Add);
                             }
                             else if (rbPedidoOriginal.Checked)
                             {
                                 Pedidos = con.RetornaDataSet("SELECT p.pedido, p.emissao,p.itens, p.situacao, p.caixa,  d.nome, d.cgc_cic, d1.nome AS nome_vendedor, ec.numero, p.cliente_id, pi.tipo, p.pedido_original ,Sum(pi.quantidade * pi.unitario) as valor_pedido  FROM pedido p, empresa_clientes ec, diversos d1, diversos d, pedido_item pi  WHERE p.empresa_id = pi.empresa_id AND pi.uso = p.uso AND pi.pedido = p.pedido AND p.empresa_id = ec.empresa_id AND p.vendedor = ec.numero AND ec.cliente_id = d1.record_id AND p.cliente_id = d.record_id AND p.empresa_id = " + Empresa
-                                              + " AND  p.uso = 1 AND p.pedido_original = '" + txtPedido.Text.Trim('_') + "' AND ec.tipo_cadastro = 4  GROUP By p.pedido, p.emissao,p.itens, p.situacao, p.caixa, d.nome, d.cgc_cic,d1.nome, ec.numero, p.cliente_id, pi.tipo,  p.pedido_original").Tables[0];
+                                              + " AND  p.uso = 1 AND p.pedido_original = '" + txtPedido.Text.Trim('_').Replace("'", "''") + "' AND ec.tipo_cadastro = 4  GROUP By p.pedido, p.emissao,p.itens, p.situacao, p.caixa, d.nome, d.cgc_cic,d1.nome, ec.numero, p.cliente_id, pi.tipo,  p.pedido_original").Tables[0];
                             }
                             else
                             {
                                 Pedidos = new DataTable();
-                                Pedidos.Merge(con.RetornaDataSet("SELECT n.nota, cx.pedido, n.data_emissao as emissao, n.itens, n.estornada as situacao, d.nome,  d.cgc_cic, n.total as valor_pedido, p.caixa, n.cliente_id, cx.convenio_id  FROM nota n, caixa_movimento cx, diversos d, pedido p  WHERE n.empresa_id = cx.empresa_id AND n.modelo_nota = cx.modelo_nota AND cx.cupom = n.nota AND n.uso = 7 AND p.pedido = cx.pedido AND p.empresa_id  = cx.empresa_id AND p.uso = cx.uso  AND d.record_id  = n.cliente_id AND n.empresa_id = " + Empresa + " and cx.parcela = 1 and cx.cupom = " + txtPedido.Text).Tables[0], true, MissingSchemaAction.Add);
+                                Pedidos.Merge(con.RetornaDataSet("SELECT n.nota, cx.pedido, n.data_emissao as emissao, n.itens, n.estornada as situacao, d.nome,  d.cgc_cic, n.total as valor_pedido, p.caixa, n.cliente_id, cx.convenio_id  FROM nota n, caixa_movimento cx, diversos d, pedido p  WHERE n.empresa_id = cx.empresa_id AND n.modelo_nota = cx.modelo_nota AND cx.cupom = n.nota AND n.uso = 7 AND p.pedido = cx.pedido AND p.empresa_id  = cx.empresa_id AND p.uso = cx.uso  AND d.record_id  = n.cliente_id AND n.empresa_id = " + Empresa + " and cx.parcela = 1 and cx.cupom = " + NumeroPedido(txtPedido.Text)).Tables[0], true, MissingSchemaAction.Add);
                                 // A note has no order type (tipo, read below and by ColorirGrid): its rows get 0.
                                 Pedidos.Columns.Add(new DataColumn("tipo", typeof(int)) { DefaultValue = 0 });
                             }
@@ -177,11 +178,13 @@ namespace financeiro
                                             DataTable dt_2 = new DataTable();
                                             dt_2.Merge(con.RetornaDataSet("SELECT DISTINCT p.pedido AS pedido_devolucao  FROM pedido p, pedido_item pi  WHERE p.empresa_id = " + Empresa + "  AND p.pedido = pi.pedido  AND p.uso = pi.uso  AND p.empresa_id = pi.empresa_id  AND p.uso = 1  AND p.pedido_original = '" + Pedidos.Rows[i]["pedido"].ToString() + "'  AND pi.tipo = 12").Tables[0], true, MissingSchemaAction.Add);
 
+                                            DataTable pedidos_atuais = Pedidos;
                                             for (int i2 = 0; i2 < dt_2.Rows.Count; i2++)
                                             {
                                                 txtPedido.Text = dt_2.Rows[i2]["pedido_devolucao"].ToString();
                                                 txtPedido_PreviewKeyDown(new Object(), new PreviewKeyDownEventArgs(Keys.Return));
                                             }
+                                            Pedidos = pedidos_atuais;
                                         }
                                     }
                                 }
@@ -204,6 +207,12 @@ namespace financeiro
                         MessageBox.Show("Fator não permitido !", "Atenção...", MessageBoxButtons.OK, MessageBoxIcon.Asterisk);
                     }
                 }
+            }
+
+            private string NumeroPedido(string texto)
+            {
+                long numero;
+                return long.TryParse(texto.Trim().Trim('_'), out numero) ? numero.ToString() : "0";
             }
 
             public void SomaPedidos()
@@ -338,6 +347,8 @@ namespace financeiro
 
                                         for (int j = 0; j < dsPedido.Rows.Count; j++)
                                         {
+                                            if (pedidos_ids.Contains(Convert.ToInt32(dsPedido.Rows[j]["pedido"])))
+                                                continue;
                                             pedidos_ids.Add(Convert.ToInt32(dsPedido.Rows[j]["pedido"]));
                                             Cliente_Ids.Add(Convert.ToInt32(dsPedido.Rows[j]["cliente_id"]));
 
@@ -813,10 +824,14 @@ namespace financeiro
                 int item = 1;
 
                 compras.Oc_01_00.oc_01_00.Novo();
+                List<int> pedidos_lidos = new List<int>();
 
                 //pedido_item
                 for (int j = 0; j < dsPedido.Rows.Count; j++)
                 {
+                    if (pedidos_lidos.Contains(Convert.ToInt32(dsPedido.Rows[j]["pedido"])))
+                        continue;
+                    pedidos_lidos.Add(Convert.ToInt32(dsPedido.Rows[j]["pedido"]));
                     dts4.pedido_item.Clear();
                     dts4.pedido_item.Merge(sql_.RetornaDataSet(
                      "SELECT p.*,(p.quantidade*p.unitario) AS total,e.icmsv,e.aliquota "
