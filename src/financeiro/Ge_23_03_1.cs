@@ -397,7 +397,6 @@ namespace financeiro
                         Type.Missing, Type.Missing, Type.Missing, Type.Missing,
                         Type.Missing, Type.Missing);
                     worksheet = workbook.Worksheets["pedido"];
-                    worksheet = (Microsoft.Office.Interop.Excel.Worksheet)workbook.ActiveSheet;
 
                     // valida os campos de cliente, produto, informa o numero do vendedor, informa o codigo do cliente
                     if (String.IsNullOrEmpty(txtCgcCic.Text))
@@ -562,12 +561,11 @@ namespace financeiro
                                     ((DataRowView)Ge_23_23.ge_23_00.pedido_itemBindingSource.Current)["cfo"] = cfoCliente;
                                 }
 
-                                Ge_23_23.ge_23_00.grid1.Rows[Ge_23_23.ge_23_00.grid1.RowCount - 1].Cells["custo_mercadoria"].Value = ((DataRowView)estoqueBindingSource.Current)["custo_mercadoria"] != null ? (double)((DataRowView)estoqueBindingSource.Current)["custo_mercadoria"] : 0;
+                                Ge_23_23.ge_23_00.grid1.Rows[Ge_23_23.ge_23_00.grid1.RowCount - 1].Cells["custo_mercadoria"].Value = ((DataRowView)estoqueBindingSource.Current)["custo_mercadoria"] != DBNull.Value ? (double)((DataRowView)estoqueBindingSource.Current)["custo_mercadoria"] : 0;
 
                                 conta = conta + 1;
                                 item = item + 1;
                                 
-                                ok = "sim";
                             }
                             else
                             {
@@ -580,7 +578,7 @@ namespace financeiro
                         else
                         {
                             btnGerarPedido.Enabled = false;
-                            ((DataRowView)Ge_23_23.ge_23_00.pedidoBindingSource.Current)["itens"] = item;
+                            ((DataRowView)Ge_23_23.ge_23_00.pedidoBindingSource.Current)["itens"] = item - 1;
                             
                             break;
                         }
@@ -614,7 +612,7 @@ namespace financeiro
                         }
 
                         // verifica o tipo do frete
-                        if (!string.IsNullOrEmpty(frete.ToString()))
+                        if (frete != 0)
                         {
                             Ge_23_23.ge_23_00.cb_frete.SelectedIndex = 1;
                             Ge_23_23.ge_23_00.txtDescPerc.Focus();
@@ -698,7 +696,7 @@ namespace financeiro
                 worksheet = workbook.Worksheets["pedido"];
 
                 // puxa os dados do cliente 
-                string cpf_cnpj = worksheet.Cells[2, 8].Value2;// CPJ
+                string cpf_cnpj = Convert.ToString(worksheet.Cells[2, 8].Value2);// CPJ
                 cpf_cnpj = (cpf_cnpj ?? string.Empty).Replace(".", "").Replace("-", "").Replace("/", "");
                 if (!string.IsNullOrEmpty(cpf_cnpj))
                 {
