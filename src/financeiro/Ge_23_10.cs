@@ -157,7 +157,7 @@ namespace financeiro
                     }
                     // Layout 2 prints payment types in English in the codigo_barra column. Types
                     // not listed, or a tipo that isn't boxed as int, keep their current value.
-                    if (tipo_Relatorio == 2)
+                    if (tipo_Relatorio == 2 && dts1.caixa_movimento.Rows[k].RowState != DataRowState.Deleted && dts1.caixa_movimento.Rows[k].RowState != DataRowState.Detached)
                     {
                         object obj2 = dts1.caixa_movimento.Rows[k]["tipo"];
                         if (obj2 is int)
@@ -272,7 +272,7 @@ namespace financeiro
                 dtFonesSecundarios.Rows.Clear();
                 dtFonesSecundarios.Merge(sql_.RetornaDataSet("SELECT * FROM diversos_contatos  WHERE empresa_id = " + Empresa + " AND local = 2  AND tipo in(1,10)").Tables[0]);
                 // Only layout 5 appends the secondary numbers, joined with "/", to the first
-                // company row. Phone, for example "1111/2222/3333", comes from tipo 2 and WhatsApp
+                // company row. Phone, for example "1111/2222/3333", comes from tipo 1 and WhatsApp
                 // from tipo 10. The query only loads tipo 1 and 10.
                 if (tipo_Relatorio == 5 && dts2.diversos_enderecos.Rows.Count > 0)
                 {
@@ -280,7 +280,7 @@ namespace financeiro
                     List<string> list2 = new List<string>();
                     for (int l = 0; l < dtFonesSecundarios.Rows.Count; l++)
                     {
-                        if (dtFonesSecundarios.Rows[l]["tipo"].ToString() == "2")
+                        if (dtFonesSecundarios.Rows[l]["tipo"].ToString() == "1")
                         {
                             list.Add(dtFonesSecundarios.Rows[l]["descricao"].ToString());
                         }
@@ -552,10 +552,10 @@ namespace financeiro
             dataTable3.Columns.Add("item", typeof(short));
             for (int m = 0; m < dts4.pedido_item.Rows.Count; m++)
             {
-                // Looks up each item's ingredients by parent code and item number, both unquoted,
-                // so the code must be numeric too. Each match becomes a row starting with " - ",
+                // Looks up each item's ingredients by parent code, quoted, and item number,
+                // unquoted. Each match becomes a row starting with " - ",
                 // under the item's code and number.
-                DataRow[] array2 = dtIngredientes.Select("codigo_pai = " + dts4.pedido_item.Rows[m]["codigo"]?.ToString() + " AND item = " + dts4.pedido_item.Rows[m]["item"]?.ToString());
+                DataRow[] array2 = dtIngredientes.Select("codigo_pai = '" + dts4.pedido_item.Rows[m]["codigo"]?.ToString() + "' AND item = " + dts4.pedido_item.Rows[m]["item"]?.ToString());
                 for (int n = 0; n < array2.Length; n++)
                 {
                     DataRow dataRow = dataTable3.NewRow();
