@@ -200,9 +200,9 @@ namespace financeiro
                                 }
                                 else
                                 {
-                                    // With messages off, any delay above zero blocks the sale by
-                                    // setting bloquear, even a delay below the limit.
-                                    if (vDiasAtraso > 0)
+                                    // With messages off, a delay that reaches the limit blocks the
+                                    // sale by setting bloquear.
+                                    if (vDiasAtraso >= vDiasPrazo && vDiasAtraso > 0)
                                     {
                                         MessageBox.Show("Cliente com Parcelas vencidas acima do prazo de " + vDiasPrazo + " Dias!\n" +
                                                         "Título vencido há " + vDiasAtraso + " dias!\n\n" +
