@@ -314,9 +314,10 @@ namespace financeiro
                             }
                         }
                         // Only the first field before ';' is the payment status code. Split always
-                        // returns at least one element, so the else branch never runs, and codes
-                        // outside 1 to 7 leave the previous label text in place.
+                        // returns at least one element, so the else branch never runs. The label
+                        // is cleared first, so codes outside 1 to 7 leave it empty.
                         var pagamento_loja = dts4.pedido.Rows[0]["pagto_loja"].ToString().Split(';');
+                        lblStatusPagSeguro.Text = "";
                         if (pagamento_loja.Length > 0)
                         {
                             if (pagamento_loja[0].ToString() == "1")
@@ -511,8 +512,7 @@ namespace financeiro
                             for (int i = 0; i <dts4.pedido_item.Rows.Count; i++)
                             {
                                 // An item with no expense account gets the default from company
-                                // parameter item 25. Note that the value is written through the
-                                // binding source's current row, not through row i.
+                                // parameter item 25. The value is written to row i.
                                 DataRow[] parametroDespesa = ge_23_00.dts3.empresa_parametro.Select("item = 25");
 
                                 if (parametroDespesa.Length > 0)
@@ -521,7 +521,7 @@ namespace financeiro
                                     
                                     if (Convert.ToInt32(dts4.pedido_item.Rows[i]["conta_despesa"]) == 0)
                                     {
-                                        ((DataRowView)ge_23_00.pedido_itemBindingSource.Current)["conta_despesa"] = parametroDespesa[0]["campo_valor"];
+                                        dts4.pedido_item.Rows[i]["conta_despesa"] = parametroDespesa[0]["campo_valor"];
                                     }
                                 }
                             }
@@ -712,9 +712,9 @@ namespace financeiro
                         {
                             txtPedido.Text = Pedido_Atual.ToString();
                             PEDIDO = true;
+                            chamadaSeta = false;
                             Pesquisa_pedido(false);
                             PEDIDO = false;
-                            chamadaSeta = false;
                         }
                         if (Pedido_Atual == 0)
                         {
@@ -727,9 +727,9 @@ namespace financeiro
                         {
                             txtNota.Text = nota_atual.ToString();
                             NOTA = true;
+                            chamadaSeta = false;
                             Pesquisa_pedido(false);
                             NOTA = false;
-                            chamadaSeta = false;
                         }
                         if (nota_atual == 0)
                         {
