@@ -210,7 +210,7 @@ namespace financeiro
                 // Underscores are stripped from both ends, because the masked field pads with
                 // them. A coupon of exactly "0" means there is no coupon, so the invoice is
                 // checked instead.
-                if (txtCupom.Text.Trim(new Char[] { '_' }) == "0" && txtCupom.Text.Trim(new Char[] { '_' }).Length > 0)
+                if (txtCupom.Text.Trim(new Char[] { '_' }) == "0" && txtCupom.Text.Trim(new Char[] { '_' }).Length > 0 && SomenteDigitos(txtNota.Text).Length > 0)
                 {
                     DataTable v_dt_nota = cs.RetornaDataSet("SELECT nota,status, uso FROM nota " +
                     " WHERE empresa_id = " + Empresa_id.ToString() +
@@ -232,7 +232,7 @@ namespace financeiro
                         }
                     }
                 }
-                if (txtCupom.Text.Trim(new Char[] { '_' }) != "0" && txtCupom.Text.Trim(new Char[] { '_' }).Length > 0)
+                if (txtCupom.Text.Trim(new Char[] { '_' }) != "0" && txtCupom.Text.Trim(new Char[] { '_' }).Length > 0 && SomenteDigitos(txtCupom.Text).Length > 0)
                 {
                     // ECF coupons are never checked here.
                     if (cbTipoCupom.Text != "ECF")
