@@ -508,7 +508,9 @@ namespace financeiro
                 DataRow[] Param82_ = ((System.Data.DataTable)dts3.empresa_parametro).Select(@"item = 82");
                 if (Param82_.Length == 0)
                 {
-                    ConsultaSQL.RetornaUpdate(@"INSERT INTO empresa_parametro(empresa_id,item, status,usuario,grupo,tabela ) VALUES(" + Empresa.ToString() + ", 82, false, 4, 1, 2)");
+                    // The row for item 82 is already inserted above when Param82 was empty.
+                    if (Param82.Length != 0)
+                        ConsultaSQL.RetornaUpdate(@"INSERT INTO empresa_parametro(empresa_id,item, status,usuario,grupo,tabela ) VALUES(" + Empresa.ToString() + ", 82, false, 4, 1, 2)");
                 }
                 else
                 {
