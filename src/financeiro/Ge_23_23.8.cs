@@ -656,6 +656,10 @@ namespace financeiro
             bool liberar = true;
             bool permitir_senha = true;
             Double despercent = 0.0;
+            if (String.IsNullOrEmpty(txtDesconto.Text.Trim()))
+            {
+                txtDesconto.Text = "0,00";
+            }
             despercent = Double.Parse(txtDesconto.Text) * 100 / (Double.Parse(lblProdutos.Text) + Double.Parse(txtFrete.Text));
             txtDescPerc.Text = despercent.ToString("n2");
 
@@ -728,7 +732,7 @@ namespace financeiro
                             }
                         }
 
-                        nrRowsVendedores = Vendedores.Select("numero = " + txtNumeroVendedor.Text);
+                        nrRowsVendedores = string.IsNullOrEmpty(txtNumeroVendedor.Text.Trim()) ? new DataRow[0] : Vendedores.Select("numero = " + txtNumeroVendedor.Text);
                         if (nrRowsVendedores.Length > 0)
                         {
                             desconto_vendedor = Convert.ToDouble(nrRowsVendedores[0]["desconto"]);
@@ -798,7 +802,7 @@ namespace financeiro
                                         {
                                             if ((Convert.ToDouble(txtDescPerc.Text) > desconto_vendedor1))
                                             {
-                                                if (!liberar)
+                                                if (liberar)
                                                 {
                                                     MessageBox.Show("Percentual de desconto superior ao definido para o vendedor vinculado ao usuário autorizador " + nome_usuario + "! Não será possível efetuar o desconto. Entre em contato com o responsável.", "Atenção...",
                                                     MessageBoxButtons.OK, MessageBoxIcon.Asterisk);
@@ -807,7 +811,7 @@ namespace financeiro
                                             }
                                             else
                                             {
-                                                financeiro.padrao.utilitarios.EnviarEmail("Desconto Pedido de Venda", "<b>Pedido de venda liberado: </b>" + txtPedido.Text + "<br>" + "<b>Valor do Desconto:</b> " + txtDescPercent.Text + "%" + "<br>" + "<br> ", true);
+                                                financeiro.padrao.utilitarios.EnviarEmail("Desconto Pedido de Venda", "<b>Pedido de venda liberado: </b>" + txtPedido.Text + "<br>" + "<b>Valor do Desconto:</b> " + txtDescPerc.Text + "%" + "<br>" + "<br> ", true);
                                                 liberar = true;
                                             }
                                         }
