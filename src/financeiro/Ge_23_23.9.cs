@@ -90,9 +90,9 @@ namespace financeiro
                     }
                     else if (tipo_desconto_aplicado_parametro95 == 3) // desconto baseado no vendedor
                     {
-                        // txtNumeroVendedor.Text goes straight into the filter expression, so an
-                        // empty box makes Select throw.
-                        DataRow[] r2 = Vendedores.Select("numero = " + txtNumeroVendedor.Text);
+                        // txtNumeroVendedor.Text goes straight into the filter expression, and an
+                        // empty box selects no seller.
+                        DataRow[] r2 = string.IsNullOrEmpty(txtNumeroVendedor.Text.Trim()) ? new DataRow[0] : Vendedores.Select("numero = " + txtNumeroVendedor.Text);
                         string usuario;
 
                         for (int i = 0; i < Vendedores.Rows.Count; i++)
@@ -170,7 +170,7 @@ namespace financeiro
                                         {
                                             if (Convert.ToDouble(txtDescPerc.Text) > desconto_vendedor1)
                                             {
-                                                if (!esta_liberado)
+                                                if (esta_liberado)
                                                 {
                                                     MessageBox.Show("Percentual de desconto superior ao definido para o vendedor vinculado ao usuário autorizador " + nome_usuario + "! Não será possível efetuar o desconto. Entre em contato com o responsável.", "Atenção...", MessageBoxButtons.OK, MessageBoxIcon.Information);
                                                     esta_liberado = false;
@@ -180,7 +180,7 @@ namespace financeiro
                                             {
                                                 // The e-mail is sent only when the approver's linked
                                                 // seller limit covers the requested percentage.
-                                                utilitarios.EnviarEmail("Desconto Pedido de Venda", "<b>Pedido de venda liberado: </b>" + txtPedido.Text + "<br><b>Valor do Desconto:</b> "+ txtDescPercent.Text +"%<br><br> ", true);
+                                                utilitarios.EnviarEmail("Desconto Pedido de Venda", "<b>Pedido de venda liberado: </b>" + txtPedido.Text + "<br><b>Valor do Desconto:</b> "+ txtDescPerc.Text +"%<br><br> ", true);
                                                 esta_liberado = true;
                                             }
                                         }
@@ -680,7 +680,7 @@ namespace financeiro
 
                     // Composition is read-only when the order is closed, or when it is in use and
                     // not opened from an invoice.
-                    if ((bool)dts4.pedido.Rows[0]["situacao"] || (pedido_uso && !chamada_nota))
+                    if ((dts4.pedido.Rows.Count > 0 && (bool)dts4.pedido.Rows[0]["situacao"]) || (pedido_uso && !chamada_nota))
                     {
 
                         ge_23_45.toolStripAdicionar.Visible = false;
