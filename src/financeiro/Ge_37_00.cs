@@ -113,7 +113,8 @@ namespace financeiro
                 // A user of type 2 gets the preselection but can still pick another cashier.
                 if (Ge_00_00.mestre.TipoUsuario == 2)
                 {
-                    comboCaixa.Text = linha[0]["usuario"].ToString();
+                    if (linha.Length > 0)
+                        comboCaixa.Text = linha[0]["usuario"].ToString();
                 }
                 else
                 {
@@ -410,7 +411,7 @@ namespace financeiro
                     // When no box is ticked, this fixed list of codes is used, so "nothing ticked"
                     // does not mean an empty IN list.
                     if (TIPOS.Trim().Length == 0)
-                        TIPOS = "1,2,3,4,5,6,7,8,9,10,11,25";
+                        TIPOS = "1,2,3,4,5,6,7,8,9,10,11,25,30";
 
 
                     // Movements are grouped by register, then by payment type, then by time.
