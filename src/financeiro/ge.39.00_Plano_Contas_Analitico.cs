@@ -340,7 +340,7 @@ namespace financeiro
                 {
                     contasBindingSource.EndEdit();
                     contasBindingSource.Filter = "descricao like" +
-                        " '%" + txtFiltrar.Text.Trim() + "%' and situacao = 1";
+                        " '%" + txtFiltrar.Text.Trim().Replace("'", "''") + "%' and situacao = 1";
                     contasBindingSource.EndEdit();
                     PintaGrid();
                 }
@@ -348,7 +348,7 @@ namespace financeiro
                 {
                     contasBindingSource.EndEdit();
                     contasBindingSource.Filter = "descricao like" +
-                        " '%" + txtFiltrar.Text.Trim() + "%' and situacao = 2";
+                        " '%" + txtFiltrar.Text.Trim().Replace("'", "''") + "%' and situacao = 2";
                     contasBindingSource.EndEdit();
                     PintaGrid();
                 }
@@ -356,7 +356,7 @@ namespace financeiro
                 {
                     contasBindingSource.EndEdit();
                     contasBindingSource.Filter = "descricao like" +
-                        " '%" + txtFiltrar.Text.Trim() + "%' and situacao = 3";
+                        " '%" + txtFiltrar.Text.Trim().Replace("'", "''") + "%' and situacao = 3";
                     contasBindingSource.EndEdit();
                     PintaGrid();
                 }
@@ -364,7 +364,7 @@ namespace financeiro
                 {
                     contasBindingSource.EndEdit();
                     contasBindingSource.Filter = "descricao like" +
-                        " '%" + txtFiltrar.Text.Trim() + "%' and grupo = 7";
+                        " '%" + txtFiltrar.Text.Trim().Replace("'", "''") + "%' and grupo = 7";
                     contasBindingSource.EndEdit();
                     PintaGrid();
                 }
@@ -372,7 +372,7 @@ namespace financeiro
                 {
                     contasBindingSource.EndEdit();
                     contasBindingSource.Filter = "descricao like" +
-                        " '%" + txtFiltrar.Text.Trim() + "%' and grupo = 3";
+                        " '%" + txtFiltrar.Text.Trim().Replace("'", "''") + "%' and grupo = 3";
                     contasBindingSource.EndEdit();
                     PintaGrid();
                 }
@@ -380,7 +380,7 @@ namespace financeiro
                 {
                     contasBindingSource.EndEdit();
                     contasBindingSource.Filter = "descricao like" +
-                        " '%" + txtFiltrar.Text.Trim() + "%' and grupo = 4";
+                        " '%" + txtFiltrar.Text.Trim().Replace("'", "''") + "%' and grupo = 4";
                     contasBindingSource.EndEdit();
                     PintaGrid();
                 }
@@ -388,7 +388,7 @@ namespace financeiro
                 {
                     contasBindingSource.EndEdit();
                     contasBindingSource.Filter = "descricao like" +
-                        " '%" + txtFiltrar.Text.Trim() + "%'";
+                        " '%" + txtFiltrar.Text.Trim().Replace("'", "''") + "%'";
                     contasBindingSource.EndEdit();
                     PintaGrid();
                 }
@@ -567,7 +567,7 @@ namespace financeiro
         {
             string consulta = "SELECT DISTINCT c.* " +
                                        " FROM corrente c,corrente c2 " +
-                                       " WHERE c.empresa_id = " + 488 + 
+                                       " WHERE c.empresa_id = " + Empresa + 
                                        " AND c2.empresa_id = c.empresa_id " +
                                        " AND c2.auxiliar_conta =" +
                                        grid1.CurrentRow.Cells["auxiliar"].Value?.ToString() +
@@ -575,7 +575,7 @@ namespace financeiro
                                        " ORDER BY c.record_id ";
             DataTable dtCorrente = sql_.RetornaDataSet(consulta).Tables[0];
             consulta = "SELECT * FROM caixa_movimento " +
-                       " WHERE empresa_id=" + 488 + 
+                       " WHERE empresa_id=" + Empresa + 
                        " AND auxiliar =" + grid1.CurrentRow.Cells["auxiliar"].Value?.ToString();
             DataTable dtCaixaMovimento = sql_.RetornaDataSet(consulta).Tables[0];
             if (dtCorrente.Rows.Count > 0)
