@@ -1,7 +1,8 @@
 // Fa_10_11's layout: the controls that Fa_10_11.cs declares, laid out and joined to their handlers
-// (Fa_10_11.2.cs - .4.cs). Top: the value and the account; then the three ways to split it (predefined
-// plan, n instalments every x days, n instalments on a fixed day), the card operator, the cheque data,
-// the instalment grid, and the PIX panel (QR code, key, bank registration and the wait for payment).
+// (Fa_10_11.Abertura.cs, .Parcelas.cs, .Salvar.cs). Top: the value and the account; then the three ways to
+// split it (predefined plan, n instalments every x days, n instalments on a fixed day), the card operator,
+// the cheque data, the instalment grid, and the PIX panel (QR code, key, bank registration and the wait for
+// payment).
 using System;
 using System.Data;
 using System.Drawing;

@@ -1,5 +1,5 @@
 // financeiro.padrao: the same classes under the name that code inside namespace financeiro writes as
-// financeiro.padrao.X (Ge_23_23.8.cs). Once this namespace exists, every "padrao.X" written inside namespace
+// financeiro.padrao.X (Ge_23_23.Cliente.cs). Once this namespace exists, every "padrao.X" written inside namespace
 // financeiro binds here too, while "using padrao;" and Assembly.CreateInstance("padrao.Ge_04_00") find the
 // classes of namespace padrao. Each class here only derives from the one real class in namespace padrao
 // and passes its constructors on, so both names reach the same code (utilitarios' statics through
