@@ -1,4 +1,4 @@
-' The Movimentação screens of issue 12 (adiantamento and its baixa, posição mensal, transferência
+' The Movimentação screens (adiantamento and its baixa, posição mensal, transferência
 ' entre contas, conciliação bancária), each opened from frmPrincipal's menu as the user does and
 ' driven through its own controls, read back from MariaDB.
 Imports Modulos
