@@ -106,5 +106,47 @@ namespace Screens.Tests
                 }
             }
         }
+
+        [Fact]
+        public void Fi_04_00_estorno_de_varios_titulos_abate_o_centro_de_custo_de_cada_um_uma_vez()
+        {
+            // 5102 (posting 106, 450,00) with one cost-centre entry, and 5103 (posting 108) listed after it: both
+            // reversed whole in one run.
+            using (new Retrato(new[] { "centro_custo_m" }, "titulos WHERE record_id IN (102, 103)", "corrente WHERE nrocomum IN (106, 108)"))
+            {
+                sql.RetornaUpdate("INSERT INTO centro_custo_m (empresa_id, auxiliar, auxiliar_c, data, id_pedido, nrocomum, pedido, quantidade, tipo, valor) " +
+                    "VALUES (1, 2, 3101, CURRENT_DATE - 6, 0, 106, 0, 1, 1, 450.00)");
+                Tela.LimpaMensagens();
+                var tela = (financeiro.Fi_04_00)Tela.Executa(() => Principal.Abre().AbrirPrograma("Fi_04_00"));
+                Tela.Processa();
+                try
+                {
+                    Tela.Executa(() =>
+                    {
+                        tela.btn_titulos_Click_1(tela, EventArgs.Empty);
+                        tela.rb_filtros.Checked = true;
+                        tela.rb_periodo_Click(tela.rb_filtros, EventArgs.Empty);
+                        tela.rb_complemento_Click(tela.rb_complemento, EventArgs.Empty);
+                        tela.txt_complemento.Text = "NF 3";
+                        tela.btn_pesquisar_Click(tela, EventArgs.Empty);
+                    });
+                    Assert.Equal(new[] { 5102, 5103 }, tela.dt_baixas.Rows.Cast<DataRow>().Select(r => Convert.ToInt32(r["titulo"])));
+
+                    Tela.Executa(() =>
+                    {
+                        foreach (DataRow r in tela.dt_baixas.Rows) r["selecionado"] = true;
+                        tela.Estornar();
+                    });
+                    Tela.Processa();
+
+                    Assert.Equal(0L, sql.RetornaScalar("SELECT count(*) FROM titulos WHERE record_id IN (102, 103) AND situacao"));
+                    Assert.Equal(0m, Convert.ToDecimal(sql.RetornaDataSet("SELECT valor FROM centro_custo_m WHERE nrocomum = 106").Tables[0].Rows[0][0]));
+                }
+                finally
+                {
+                    Tela.Executa(() => { if (!tela.IsDisposed) tela.Close(); });
+                }
+            }
+        }
     }
 }
