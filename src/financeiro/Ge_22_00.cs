@@ -101,7 +101,7 @@ namespace financeiro
                         if (rbVenda.Checked && !rbPedidoOriginal.Checked)
                         {
                             Pedidos = con.RetornaDataSet("SELECT p.pedido, p.emissao,p.itens, p.situacao, p.caixa,  d.nome, d.cgc_cic, d1.nome AS nome_vendedor, ec.numero, p.cliente_id, pi.tipo ,Sum(pi.quantidade * pi.unitario) as valor_pedido  FROM pedido p, empresa_clientes ec, diversos d1, diversos d, pedido_item pi  WHERE p.empresa_id = pi.empresa_id AND pi.uso = p.uso AND pi.pedido = p.pedido AND p.empresa_id = ec.empresa_id AND p.vendedor = ec.numero AND ec.cliente_id = d1.record_id AND p.cliente_id = d.record_id AND p.empresa_id = " + Empresa
-                                                + " AND  p.uso = 1 AND p.pedido = " + NumeroPedido(txtPedido.Text) + " AND ec.tipo_cadastro = 4  GROUP By p.pedido, p.emissao,p.itens, p.situacao, p.caixa, d.nome, d.cgc_cic,d1.nome, ec.numero, p.cliente_id, pi.tipo").Tables[0];
+                                                + " AND  p.uso = 1 AND p.pedido = " + Ge_23_23.NumeroDocumento(txtPedido.Text) + " AND ec.tipo_cadastro = 4  GROUP By p.pedido, p.emissao,p.itens, p.situacao, p.caixa, d.nome, d.cgc_cic,d1.nome, ec.numero, p.cliente_id, pi.tipo").Tables[0];
                         }
                         else
                         {
@@ -109,7 +109,7 @@ namespace financeiro
                             {
                                 Mestre.classes.comandos_sql conn = new Mestre.classes.comandos_sql();
                                 Pedidos = new DataTable();
-                                Pedidos.Merge(conn.RetornaDataSet("SELECT  p.pedido, p.cliente_id, p.emissao,p.itens, p.situacao, p.caixa,  d.nome, d.cgc_cic, d1.nome AS nome_vendedor, ec.numero, d.nome, d.cgc_cic, d1.nome AS nome_vendedor, ec.numero,Sum(pi.quantidade * pi.unitario) as valor_pedido, pi.tipo   FROM pedido p, empresa_clientes ec, diversos d1, diversos d, pedido_item pi    WHERE p.pedido = pi.pedido AND p.empresa_id = pi.empresa_id AND p.uso = pi.uso AND p.empresa_id = ec.empresa_id AND p.vendedor = ec.cliente_id AND ec.cliente_id = d1.record_id AND p.cliente_id = d.record_id AND (p.empresa_id = " + Empresa + ") AND (p.uso = 7) AND (p.pedido = " + NumeroPedido(txtPedido.Text) + ")   GROUP By p.pedido, p.emissao,p.itens, p.situacao, p.caixa, d.nome, d.cgc_cic,d1.nome, ec.numero, p.cliente_id, pi.tipo").Tables[0], true, MissingSchemaAction.Add);
+                                Pedidos.Merge(conn.RetornaDataSet("SELECT  p.pedido, p.cliente_id, p.emissao,p.itens, p.situacao, p.caixa,  d.nome, d.cgc_cic, d1.nome AS nome_vendedor, ec.numero, d.nome, d.cgc_cic, d1.nome AS nome_vendedor, ec.numero,Sum(pi.quantidade * pi.unitario) as valor_pedido, pi.tipo   FROM pedido p, empresa_clientes ec, diversos d1, diversos d, pedido_item pi    WHERE p.pedido = pi.pedido AND p.empresa_id = pi.empresa_id AND p.uso = pi.uso AND p.empresa_id = ec.empresa_id AND p.vendedor = ec.cliente_id AND ec.cliente_id = d1.record_id AND p.cliente_id = d.record_id AND (p.empresa_id = " + Empresa + ") AND (p.uso = 7) AND (p.pedido = " + Ge_23_23.NumeroDocumento(txtPedido.Text) + ")   GROUP By p.pedido, p.emissao,p.itens, p.situacao, p.caixa, d.nome, d.cgc_cic,d1.nome, ec.numero, p.cliente_id, pi.tipo").Tables[0], true, MissingSchemaAction.Add);
                             }
                             else if (rbPedidoOriginal.Checked)
                             {
@@ -119,7 +119,7 @@ namespace financeiro
                             else
                             {
                                 Pedidos = new DataTable();
-                                Pedidos.Merge(con.RetornaDataSet("SELECT n.nota, cx.pedido, n.data_emissao as emissao, n.itens, n.estornada as situacao, d.nome,  d.cgc_cic, n.total as valor_pedido, p.caixa, n.cliente_id, cx.convenio_id  FROM nota n, caixa_movimento cx, diversos d, pedido p  WHERE n.empresa_id = cx.empresa_id AND n.modelo_nota = cx.modelo_nota AND cx.cupom = n.nota AND n.uso = 7 AND p.pedido = cx.pedido AND p.empresa_id  = cx.empresa_id AND p.uso = cx.uso  AND d.record_id  = n.cliente_id AND n.empresa_id = " + Empresa + " and cx.parcela = 1 and cx.cupom = " + NumeroPedido(txtPedido.Text)).Tables[0], true, MissingSchemaAction.Add);
+                                Pedidos.Merge(con.RetornaDataSet("SELECT n.nota, cx.pedido, n.data_emissao as emissao, n.itens, n.estornada as situacao, d.nome,  d.cgc_cic, n.total as valor_pedido, p.caixa, n.cliente_id, cx.convenio_id  FROM nota n, caixa_movimento cx, diversos d, pedido p  WHERE n.empresa_id = cx.empresa_id AND n.modelo_nota = cx.modelo_nota AND cx.cupom = n.nota AND n.uso = 7 AND p.pedido = cx.pedido AND p.empresa_id  = cx.empresa_id AND p.uso = cx.uso  AND d.record_id  = n.cliente_id AND n.empresa_id = " + Empresa + " and cx.parcela = 1 and cx.cupom = " + Ge_23_23.NumeroDocumento(txtPedido.Text)).Tables[0], true, MissingSchemaAction.Add);
                                 // A note has no order type (tipo, read below and by ColorirGrid): its rows get 0.
                                 Pedidos.Columns.Add(new DataColumn("tipo", typeof(int)) { DefaultValue = 0 });
                             }
@@ -207,12 +207,6 @@ namespace financeiro
                         MessageBox.Show("Fator não permitido !", "Atenção...", MessageBoxButtons.OK, MessageBoxIcon.Asterisk);
                     }
                 }
-            }
-
-            private string NumeroPedido(string texto)
-            {
-                long numero;
-                return long.TryParse(texto.Trim().Trim('_'), out numero) ? numero.ToString() : "0";
             }
 
             public void SomaPedidos()

@@ -744,7 +744,7 @@ namespace financeiro
         /// This turns a masked number into a long, so " 123__ " becomes 123. Null, empty or
         /// non-numeric text gives 0.
         /// </summary>
-        private static long NumeroDocumento(string texto)
+        internal static long NumeroDocumento(string texto)
         {
             long numero;
             return long.TryParse((texto ?? "").Trim().Trim('_'), out numero) ? numero : 0;
