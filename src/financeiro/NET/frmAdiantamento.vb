@@ -35,6 +35,7 @@ Public Class frmAdiantamento
             If Rst.RecordCount > 0 Then
                 txtFornecedor.Text = Rst!nome.Value.ToString
             End If
+            Rst.Close()
         End If
 
     End Sub
@@ -54,6 +55,10 @@ Public Class frmAdiantamento
         ' The date filter applies only when both fields hold digits once the mask slashes and
         ' spaces are removed.
         If Len(Trim(Replace(txtDt_inicio.Text, "/", ""))) > 0 And Len(Trim(Replace(txtDt_fim.Text, "/", ""))) > 0 Then
+            If Not IsDate(txtDt_inicio.Text) Or Not IsDate(txtDt_fim.Text) Then
+                MsgBox("Data inválida.", MsgBoxStyle.Exclamation)
+                Exit Sub
+            End If
 
             strSQL = strSQL & " And Vencimentosbaixa.Databaixa BETWEEN """ & Format(Convert.ToDateTime(txtDt_inicio.Text), "yyyy-MM-dd") & """ AND """ & Format(Convert.ToDateTime(txtDt_fim.Text), "yyyy-MM-dd") & """ "
 
