@@ -15,8 +15,8 @@ Public Class frmCadastroCentroCusto
     Private Sub BtNovo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btNovo.Click
         LimparForm(Me)
         grpDados.Enabled = True
-        btSalvar.Enabled = True
-        btExcluir.Enabled = True
+        btSalvar.Enabled = usuario.perfil_menus <> IdConsulta
+        btExcluir.Enabled = usuario.perfil_menus <> IdConsulta
         ' New cost centres start out active.
         chkAtivo.Checked = True
         txtCodigoString.Focus()
@@ -47,8 +47,8 @@ Public Class frmCadastroCentroCusto
         ' edited.
         LimparForm(Me)
         grpDados.Enabled = True
-        btSalvar.Enabled = True
-        btExcluir.Enabled = True
+        btSalvar.Enabled = usuario.perfil_menus <> IdConsulta
+        btExcluir.Enabled = usuario.perfil_menus <> IdConsulta
         If Consultar(Sql, RS, True, True) Then
             If RS.RecordCount > 0 Then
                 ' The id is zero-padded to five digits; for example, 42 becomes "00042".
@@ -70,9 +70,10 @@ Public Class frmCadastroCentroCusto
     End Sub
 
     Private Sub TxtCodigo_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtCodigo.KeyDown
-        If e.KeyCode = Keys.Enter And txtCodigo.Text.Length > 0 Then
-            ' The text is converted to Double implicitly when passed.
-            Localizar(txtCodigo.Text)
+        Dim idCodigo As Double
+        If e.KeyCode = Keys.Enter And txtCodigo.Text.Length > 0 And Double.TryParse(txtCodigo.Text, idCodigo) Then
+            ' The text is converted to Double before being passed.
+            Localizar(idCodigo)
         ElseIf e.KeyCode = Keys.F3 Then
             PesquisarCentroCusto(Me, "Localizar", "")
         End If
@@ -118,6 +119,8 @@ Public Class frmCadastroCentroCusto
                             If Consultar(strSQL, RS2, True, True) Then
                                 If RS2.RecordCount > 0 Then
                                     MsgBox("Centro de Custo tem vinculo, não poder ser alterado.", MsgBoxStyle.Information)
+                                    RS2.Close()
+                                    RS.Close()
                                     Exit Sub
                                 End If
                             End If
@@ -127,11 +130,14 @@ Public Class frmCadastroCentroCusto
                             If Consultar(strSQL, RS2, True, True) Then
                                 If RS2.RecordCount > 0 Then
                                     MsgBox("Centro de Custo tem vinculo, não poder ser alterado.", MsgBoxStyle.Information)
+                                    RS2.Close()
+                                    RS.Close()
                                     Exit Sub
                                 End If
                             End If
                             RS2.Close()
                         Else
+                            RS.Close()
                             Exit Sub
                         End If
                     End If
@@ -212,9 +218,11 @@ Public Class frmCadastroCentroCusto
                             If RS2.RecordCount > 0 Then
                                 If MsgBox("Existe vinculo no Pagar, só pode alterar o campo ATIVO, deseja continuar ?", MsgBoxStyle.YesNo + MsgBoxStyle.Question, "Atenção") = DialogResult.Yes Then
                                     RS2.Close()
+                                    RS.Close()
                                     GoTo Atualizar
                                 End If
                                 RS2.Close()
+                                RS.Close()
                                 Exit Sub
                             End If
                         End If
@@ -225,9 +233,11 @@ Public Class frmCadastroCentroCusto
                             If RS2.RecordCount > 0 Then
                                 If MsgBox("Existe vinculo no Receber, só pode alterar o campo ATIVO, deseja continuar ?", MsgBoxStyle.YesNo + MsgBoxStyle.Question, "Atenção") = DialogResult.Yes Then
                                     RS2.Close()
+                                    RS.Close()
                                     GoTo Atualizar
                                 End If
                                 RS2.Close()
+                                RS.Close()
                                 Exit Sub
                             End If
                         End If
@@ -320,6 +330,7 @@ Atualizar:
         If Consultar(strSQL, RS, True, True) Then
             If RS.RecordCount > 0 Then
                 MsgBox("Centro de Custo não poder ser excluido.", MsgBoxStyle.Information)
+                RS.Close()
                 Exit Sub
             End If
         End If
@@ -328,6 +339,7 @@ Atualizar:
         If Consultar(strSQL, RS, True, True) Then
             If RS.RecordCount > 0 Then
                 MsgBox("Centro de Custo não poder ser excluido.", MsgBoxStyle.Information)
+                RS.Close()
                 Exit Sub
             End If
         End If
