@@ -13,6 +13,11 @@ Public Class frmConciliacaoContratos
     ''' </summary>
     Dim strPesqOpcaoCC As Boolean
 
+    ''' <summary>
+    ''' Index of the list row the next printed page starts at.
+    ''' </summary>
+    Dim linhaImpressao As Integer
+
     Private Sub frmConciliacaoContratos_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         txtOpcao.ReadOnly = True
@@ -56,7 +61,7 @@ Public Class frmConciliacaoContratos
 
         ' The value range applies only when both bounds are numeric; a single bound is ignored.
         If IsNumeric(txtValorDe.Text) And IsNumeric(txtValorAte.Text) Then
-            SQLString = SQLString & " And Pagar.ValorDocumento BETWEEN " & CDbl(txtValorDe.Text) & " And " & CDbl(txtValorAte.Text)
+            SQLString = SQLString & " And Pagar.ValorDocumento BETWEEN " & CDbl(txtValorDe.Text).ToString(System.Globalization.CultureInfo.InvariantCulture) & " And " & CDbl(txtValorAte.Text).ToString(System.Globalization.CultureInfo.InvariantCulture)
         End If
 
         If Trim(txtNumeroDocumento.Text) <> "" Then
@@ -82,7 +87,7 @@ Public Class frmConciliacaoContratos
             If rst.RecordCount > 0 Then
 
                 btnPesqOpcoes.Enabled = True
-                btnAplicar.Enabled = True
+                btnAplicar.Enabled = (classPrincipal.usuario.perfil_menus <> modLocal.IdConsulta)
 
                 LimpaListaConciliacaoContratos()
                 Item = New ListViewItem
@@ -182,6 +187,7 @@ Public Class frmConciliacaoContratos
                 txtOpcao.Text = rst.Fields("contrato").Value.ToString
             End If
         End If
+        rst.Close()
 
     End Sub
 
@@ -241,6 +247,7 @@ Public Class frmConciliacaoContratos
                 Else
                     MsgBox("Centro de Custo informado não encontrado!", MsgBoxStyle.Information, "Atenção")
                     txtOpcao.Focus()
+                    rst.Close()
                     Exit Sub
                 End If
             End If
@@ -266,9 +273,11 @@ Public Class frmConciliacaoContratos
                 Else
                     MsgBox("Contrato informado não encontrado!", MsgBoxStyle.Information, "Atenção")
                     txtOpcao.Focus()
+                    rst.Close()
                     Exit Sub
                 End If
             End If
+            rst.Close()
 
         End If
 
@@ -327,13 +336,14 @@ Public Class frmConciliacaoContratos
     Private Sub btImprimir_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btImprimir.Click
 
         If PrintDialog1.ShowDialog = DialogResult.OK Then
+            linhaImpressao = 0
             PrintDocument1.Print()
         End If
 
     End Sub
 
     ''' <summary>
-    ''' Everything is drawn on one page. Each row sits one list-font height below the previous,
+    ''' Rows that pass MarginBounds.Bottom go on to the next page. Each row sits one list-font height below the previous,
     ''' starting at MarginBounds.Top; with the default 100-unit margins the first row lands at
     ''' y=100, just under the headers at y=80. Row offsets must match the header offsets.
     ''' </summary>
@@ -377,7 +387,15 @@ Public Class frmConciliacaoContratos
 
         For Each lvLinha As ListViewItem In lvListaConciliacaoContratos.Items
 
+            If lvLinha.Index < linhaImpressao Then Continue For
+
             topMargin = tTop + (contador * tFont.GetHeight(e.Graphics))
+
+            If contador > 0 AndAlso topMargin + tFont.GetHeight(e.Graphics) > e.MarginBounds.Bottom Then
+                linhaImpressao = lvLinha.Index
+                e.HasMorePages = True
+                Exit For
+            End If
 
             ' Text of 14 or more characters, counted after trimming, is cut to its first 14
             ' characters plus "..."; the supplier column cuts at 13.
@@ -452,6 +470,7 @@ Public Class frmConciliacaoContratos
                 End If
             End If
         End If
+        rst.Close()
 
     End Sub
 
@@ -475,6 +494,7 @@ Public Class frmConciliacaoContratos
                 txtDescrCentroCusto.Text = rst.Fields("descricao").Value.ToString
             End If
         End If
+        rst.Close()
 
     End Sub
 
