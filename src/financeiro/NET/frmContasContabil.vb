@@ -18,9 +18,9 @@ Public Class frmContasContabil
 
         strSQL &= " LEFT JOIN " & strBD_Fornecedor & ".`fornecedor` fornec ON Pagar.Fornecedor = fornec.Id "
 
-        ' An untouched mask still returns its slashes, so they are stripped before the emptiness
-        ' test. The period filter applies only when both dates are filled.
-        If Len(Trim((Replace(txtDt_inicio.Text, "/", "")))) > 0 And Len(Trim(Replace(txtDt_fim.Text, "/", ""))) > 0 Then
+        ' An untouched or partly typed mask is not a valid date. The period filter applies only
+        ' when both dates are filled.
+        If IsDate(txtDt_inicio.Text) And IsDate(txtDt_fim.Text) Then
             strSQL &= " Where Pagar.DataLancamento BETWEEN """ & Format(Convert.ToDateTime(txtDt_inicio.Text), "yyyy-MM-dd") & """ AND """ & Format(Convert.ToDateTime(txtDt_fim.Text), "yyyy-MM-dd") & """ "
         Else
             ' Without both dates the bare column still opens a Where clause, so the And conditions
@@ -161,6 +161,8 @@ Public Class frmContasContabil
         Dim strHistorico As String = ""
         Dim strFornecedor As String = ""
         Dim strNumeroDocumento As String = ""
+        Dim objFonteLinha As New Font("arial", 9, FontStyle.Regular)
+        Dim objFormatoLinha As New StringFormat
         For Each itmCurItem As ListViewItem In Me.lvListaContasContabil.Items
             ' Rows start at the top margin and step by the list font height. With Top 100 and a
             ' height of 15, the third row lands at 130.
@@ -186,14 +188,16 @@ Public Class frmContasContabil
                 strFornecedor = itmCurItem.SubItems(5).Text.Trim.Substring(0, 25) & "..."
             End If
 
-            e.Graphics.DrawString(itmCurItem.SubItems(0).Text, New Font("arial", 9, FontStyle.Regular), Brushes.Black, PLMargem_Left_avo, lngCtd, New StringFormat)
-            e.Graphics.DrawString(strNumeroDocumento, New Font("arial", 9, FontStyle.Regular), Brushes.Black, PLMargem_Left_avo + 85, lngCtd, New StringFormat)
-            e.Graphics.DrawString(itmCurItem.SubItems(2).Text, New Font("arial", 9, FontStyle.Regular), Brushes.Black, PLMargem_Left_avo + 205, lngCtd, New StringFormat)
-            e.Graphics.DrawString(strHistorico, New Font("arial", 9, FontStyle.Regular), Brushes.Black, PLMargem_Left_avo + 285, lngCtd, New StringFormat)
-            e.Graphics.DrawString(itmCurItem.SubItems(4).Text, New Font("arial", 9, FontStyle.Regular), Brushes.Black, PLMargem_Left_avo + 425, lngCtd, New StringFormat)
-            e.Graphics.DrawString(strFornecedor, New Font("arial", 9, FontStyle.Regular), Brushes.Black, PLMargem_Left_avo + 515, lngCtd, New StringFormat)
+            e.Graphics.DrawString(itmCurItem.SubItems(0).Text, objFonteLinha, Brushes.Black, PLMargem_Left_avo, lngCtd, objFormatoLinha)
+            e.Graphics.DrawString(strNumeroDocumento, objFonteLinha, Brushes.Black, PLMargem_Left_avo + 85, lngCtd, objFormatoLinha)
+            e.Graphics.DrawString(itmCurItem.SubItems(2).Text, objFonteLinha, Brushes.Black, PLMargem_Left_avo + 205, lngCtd, objFormatoLinha)
+            e.Graphics.DrawString(strHistorico, objFonteLinha, Brushes.Black, PLMargem_Left_avo + 285, lngCtd, objFormatoLinha)
+            e.Graphics.DrawString(itmCurItem.SubItems(4).Text, objFonteLinha, Brushes.Black, PLMargem_Left_avo + 425, lngCtd, objFormatoLinha)
+            e.Graphics.DrawString(strFornecedor, objFonteLinha, Brushes.Black, PLMargem_Left_avo + 515, lngCtd, objFormatoLinha)
             intAvolume += 1
         Next
+        objFonteLinha.Dispose()
+        objFormatoLinha.Dispose()
 
         f.Close()
 
@@ -233,6 +237,7 @@ Public Class frmContasContabil
             If rs.RecordCount > 0 Then
                 txtFornecedor.Text = rs.Fields("nome").Value.ToString
             End If
+            rs.Close()
         End If
     End Sub
 
