@@ -4,6 +4,7 @@ Imports Modulos
 Namespace Financeiro.NET
 Public Class frmContasPagar
     Private Lvw_Column_Sorter As ListViewColumnSorter
+    Private indiceImpressao As Integer = 0
 
     ''' <summary>
     ''' Doubles backslashes and single quotes so typed text stays inside a quoted SQL literal.
@@ -52,7 +53,7 @@ Public Class frmContasPagar
 
         ' Both bounds must be numeric, or the amount range is ignored entirely.
         If IsNumeric(txtValorDe.Text) And IsNumeric(txtValorAte.Text) Then
-            strSQL = strSQL & " And Vencimentos.ValorPagar BETWEEN " & CDbl(txtValorDe.Text) & " And " & CDbl(txtValorAte.Text)
+            strSQL = strSQL & " And Vencimentos.ValorPagar BETWEEN " & CDbl(txtValorDe.Text).ToString(System.Globalization.CultureInfo.InvariantCulture) & " And " & CDbl(txtValorAte.Text).ToString(System.Globalization.CultureInfo.InvariantCulture)
         End If
 
         If Trim(txtValorPag.Text) <> "" Then
@@ -365,12 +366,13 @@ Public Class frmContasPagar
     Private Sub btImprimir_Click(sender As System.Object, e As System.EventArgs) Handles btImprimir.Click
         If PrintDialog1.ShowDialog = Windows.Forms.DialogResult.OK Then
             ' impressão
+            indiceImpressao = 0
             PrintDocument1.Print()
         End If
     End Sub
 
     ''' <summary>
-    ''' Everything is drawn on one page, since HasMorePages is left unset.
+    ''' Rows that do not fit on a page continue on further pages through HasMorePages.
     ''' </summary>
     Private Sub PrintDocument1_PrintPage(sender As System.Object, e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDocument1.PrintPage
         ' formata a pagina
@@ -462,10 +464,21 @@ Public Class frmContasPagar
         Dim descricao As String = ""
         Dim fornecedor As String = ""
         Dim NumDocumento As String = ""
+        Dim fonteItem As New Font("arial", 8, FontStyle.Regular)
+        Dim indiceItem As Integer = 0
         ' percorre o ListView, "escrevendo" os valores de cada linha
         For Each item As ListViewItem In lvListaContasPagar.Items
+            If indiceItem < indiceImpressao Then
+                indiceItem = indiceItem + 1
+                Continue For
+            End If
             ' calcula a posição vertical da linha
             saltoLinha = y + (cont * fonte.GetHeight(e.Graphics))
+            If cont > 0 AndAlso saltoLinha + fonte.GetHeight(e.Graphics) > e.MarginBounds.Bottom Then
+                indiceImpressao = indiceItem
+                e.HasMorePages = True
+                Exit For
+            End If
 
             ' Length is measured on the trimmed text but cut from the untrimmed text. A
             ' 20-character document prints as its first 17 characters plus "...".
@@ -490,68 +503,73 @@ Public Class frmContasPagar
             End If
 
             e.Graphics.DrawString(item.SubItems(0).Text, _
-                                  New Font("arial", 8, FontStyle.Regular), _
+                                  fonteItem, _
                                   Brushes.Black, _
                                   x, saltoLinha, New StringFormat())
 
             e.Graphics.DrawString(item.SubItems(1).Text, _
-                                  New Font("arial", 8, FontStyle.Regular), _
+                                  fonteItem, _
                                   Brushes.Black, _
                                   x + 85, saltoLinha, New StringFormat())
 
             e.Graphics.DrawString(item.SubItems(2).Text, _
-                                  New Font("arial", 8, FontStyle.Regular), _
+                                  fonteItem, _
                                   Brushes.Black, _
                                   x + 170, saltoLinha, New StringFormat())
 
             e.Graphics.DrawString(NumDocumento, _
-                                  New Font("arial", 8, FontStyle.Regular), _
+                                  fonteItem, _
                                   Brushes.Black, _
                                   x + 255, saltoLinha, New StringFormat())
 
             e.Graphics.DrawString(descricao, _
-                                  New Font("arial", 8, FontStyle.Regular), _
+                                  fonteItem, _
                                   Brushes.Black, _
                                   x + 360, saltoLinha, New StringFormat())
 
             e.Graphics.DrawString(item.SubItems(5).Text, _
-                                  New Font("arial", 8, FontStyle.Regular), _
+                                  fonteItem, _
                                   Brushes.Black, _
                                   x + 480, saltoLinha, New StringFormat())
 
             e.Graphics.DrawString(fornecedor, _
-                                  New Font("arial", 8, FontStyle.Regular), _
+                                  fonteItem, _
                                   Brushes.Black, _
                                   x + 560, saltoLinha, New StringFormat())
 
             e.Graphics.DrawString(item.SubItems(7).Text, _
-                                  New Font("arial", 8, FontStyle.Regular), _
+                                  fonteItem, _
                                   Brushes.Black, _
                                   x + 668, saltoLinha, New StringFormat())
 
             e.Graphics.DrawString(item.SubItems(8).Text, _
-                               New Font("arial", 8, FontStyle.Regular), _
+                               fonteItem, _
                                Brushes.Black, _
                                x + 480, saltoLinha, New StringFormat())
 
             e.Graphics.DrawString(item.SubItems(9).Text, _
-                           New Font("arial", 8, FontStyle.Regular), _
+                           fonteItem, _
                            Brushes.Black, _
                            x + 480, saltoLinha, New StringFormat())
 
             e.Graphics.DrawString(item.SubItems(10).Text, _
-                           New Font("arial", 8, FontStyle.Regular), _
+                           fonteItem, _
                            Brushes.Black, _
                            x + 480, saltoLinha, New StringFormat())
 
 
             e.Graphics.DrawString(item.SubItems(11).Text, _
-                           New Font("arial", 8, FontStyle.Regular), _
+                           fonteItem, _
                            Brushes.Black, _
                            x + 480, saltoLinha, New StringFormat())
             cont = cont + 1
+            indiceItem = indiceItem + 1
 
         Next
+        If Not e.HasMorePages Then
+            indiceImpressao = 0
+        End If
+        fonteItem.Dispose()
         frm.Close()
     End Sub
 
@@ -598,6 +616,9 @@ Public Class frmContasPagar
             If rsDados.RecordCount > 0 Then
                 Me.txtFornecedor.Text = rsDados.Fields("nome").Value.ToString
             End If
+        End If
+        If rsDados.State = ObjectStateEnum.adStateOpen Then
+            rsDados.Close()
         End If
     End Sub
 
@@ -867,6 +888,8 @@ Public Class frmContasPagar
 
                             GravaRastreamento("LP " & item_excluir.SubItems.Item(0).Text & " Foi Excluido")
 
+                        Else
+                            Executar("ROLLBACK", True, True, 0)
                         End If
 
                     End If
