@@ -196,7 +196,7 @@ Public Class frmExportacaoContab
             btExportar.Enabled = False
         Else
             'Se existirem dados na ListView habilita Botão exportar
-            btExportar.Enabled = True
+            btExportar.Enabled = (usuario.perfil_menus <> (IdConsulta))
         End If
 
     End Sub
