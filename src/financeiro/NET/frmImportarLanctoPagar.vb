@@ -11,7 +11,7 @@ Public Class frmImportarLanctoPagar
     Private Sub btLocalizar_Click(sender As Object, e As System.EventArgs) Handles btLocalizar.Click
         ofd.ShowDialog(Me)
         txtCaminhoPlanilha.Text = ofd.FileName
-        If txtCaminhoPlanilha.Text <> "" Then
+        If txtCaminhoPlanilha.Text <> "" AndAlso classPrincipal.usuario.perfil_menus <> IdConsulta Then
             btProcessar.Enabled = True
         End If
     End Sub
@@ -65,7 +65,7 @@ Public Class frmImportarLanctoPagar
         Dim vId_Agencia As Double = 0
         Dim vId_Conta As Double = 0
 
-        If Microsoft.VisualBasic.Strings.Right(txtCaminhoPlanilha.Text, 1) = "x" Then
+        If UCase(Microsoft.VisualBasic.Strings.Right(txtCaminhoPlanilha.Text, 1)) = "X" Then
             oExcelFile.LoadXlsx(txtCaminhoPlanilha.Text, XlsxOptions.None)
         Else
             oExcelFile.LoadXls(txtCaminhoPlanilha.Text)
@@ -76,6 +76,8 @@ Public Class frmImportarLanctoPagar
         Try
             If oExcelFile.Worksheets("PAGAR_PAGO").Cells("A1").Value <> "Numero_Documento" Then
                 MsgBox("Planilha não esta no padrão de importação de Lacto, verifique!", MsgBoxStyle.Exclamation)
+                SQL = "ROLLBACK"
+                classMySQL.Executar(SQL, True, True, Nothing)
                 Exit Sub
             End If
 
@@ -103,7 +105,7 @@ Public Class frmImportarLanctoPagar
                 vId_Agencia = 0
                 vId_Conta = 0
 
-                If Not (oExcelFile.Worksheets("PAGAR_PAGO").Cells("A" & r).Value = "FIM") Or (oExcelFile.Worksheets("PAGAR_PAGO").Cells("A" & r).Value = "") Then
+                If Not ((oExcelFile.Worksheets("PAGAR_PAGO").Cells("A" & r).Value = "FIM") Or (oExcelFile.Worksheets("PAGAR_PAGO").Cells("A" & r).Value = "")) Then
 
                     Try
                         vNumero_Documento = oExcelFile.Worksheets("PAGAR_PAGO").Cells("A" & r).Value
@@ -291,7 +293,7 @@ Public Class frmImportarLanctoPagar
                             ' pegando o ID do pagamento inserido
                             SQL = ""
                             SQL = "SELECT MAX(COALESCE(IdVencimentos)) AS `novo_id` "
-                            SQL = SQL & "FROM recebimentos"
+                            SQL = SQL & "FROM recebimentos WHERE IdLancamentos = " & vIdLancto
                             If classMySQL.Consultar(SQL, rs, True, True) Then
                                 vIdVencimentos = rs.Fields("novo_id").Value
                             End If
@@ -402,7 +404,7 @@ Public Class frmImportarLanctoPagar
         Dim vId_Agencia As Double = 0
         Dim vId_Conta As Double = 0
 
-        If Microsoft.VisualBasic.Strings.Right(txtCaminhoPlanilha.Text, 1) = "x" Then
+        If UCase(Microsoft.VisualBasic.Strings.Right(txtCaminhoPlanilha.Text, 1)) = "X" Then
             oExcelFile.LoadXlsx(txtCaminhoPlanilha.Text, XlsxOptions.None)
         Else
             oExcelFile.LoadXls(txtCaminhoPlanilha.Text)
@@ -413,6 +415,8 @@ Public Class frmImportarLanctoPagar
         Try
             If oExcelFile.Worksheets("PAGAR_PAGO").Cells("A1").Value <> "Numero_Documento" Then
                 MsgBox("Planilha não esta no padrão de importação de Lacto, verifique!", MsgBoxStyle.Exclamation)
+                SQL = "ROLLBACK"
+                classMySQL.Executar(SQL, True, True, Nothing)
                 Exit Sub
             End If
 
@@ -440,7 +444,7 @@ Public Class frmImportarLanctoPagar
                 vId_Agencia = 0
                 vId_Conta = 0
 
-                If Not (oExcelFile.Worksheets("PAGAR_PAGO").Cells("A" & r).Value = Nothing) Or (oExcelFile.Worksheets("PAGAR_PAGO").Cells("A" & r).Value = "") Then
+                If Not ((oExcelFile.Worksheets("PAGAR_PAGO").Cells("A" & r).Value = Nothing) Or (oExcelFile.Worksheets("PAGAR_PAGO").Cells("A" & r).Value = "")) Then
 
                     Try
                         vNumero_Documento = oExcelFile.Worksheets("PAGAR_PAGO").Cells("A" & r).Value
@@ -629,7 +633,7 @@ Public Class frmImportarLanctoPagar
                             ' pegando o ID do pagamento inserido
                             SQL = ""
                             SQL = "SELECT MAX(COALESCE(IdVencimentos)) AS `novo_id` "
-                            SQL = SQL & "FROM vencimentos"
+                            SQL = SQL & "FROM vencimentos WHERE IdLancamentos = " & vIdLancto
                             If classMySQL.Consultar(SQL, rs, True, True) Then
                                 vIdVencimentos = rs.Fields("novo_id").Value
                             End If
