@@ -45,8 +45,8 @@ Public Class frmImportarOrcamento
         Dim valor = ""
         Dim tipo = ""
 
-        ' Only a lowercase trailing "x" selects the xlsx reader. Every other path is read as xls.
-        If Microsoft.VisualBasic.Right(txtCaminhoPlanilha.Text, 1) = "x" Then
+        ' A trailing "x" in any case selects the xlsx reader. Every other path is read as xls.
+        If LCase(Microsoft.VisualBasic.Right(txtCaminhoPlanilha.Text, 1)) = "x" Then
 
             excelFile.LoadXlsx(txtCaminhoPlanilha.Text, XlsxOptions.None)
 
@@ -74,7 +74,7 @@ Public Class frmImportarOrcamento
 
                 ' Column B decides whether a row is handled. Skipped rows still advance the
                 ' progress bar and are counted as imported.
-                If Not excelFile.Worksheets(txtAbaLancto.Text).Cells("B" & i).Value = Nothing Or excelFile.Worksheets(txtAbaLancto.Text).Cells("B" & i).Value = 0 Then
+                If excelFile.Worksheets(txtAbaLancto.Text).Cells("B" & i).Value IsNot Nothing Then
 
                     Try
 
