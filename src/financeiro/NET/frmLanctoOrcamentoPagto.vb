@@ -159,7 +159,7 @@ Public Class frmLanctoOrcamentoPagto
 
         If e.KeyCode = Keys.Enter And txtCodigoFornecedor.Text.Length > 0 Then
 
-            Call LocalizarFavorecido(CDbl(txtCodigoFornecedor.Text))
+            If IsNumeric(txtCodigoFornecedor.Text) Then Call LocalizarFavorecido(CDbl(txtCodigoFornecedor.Text))
 
         ElseIf e.KeyCode = Keys.F3 Then
 
@@ -187,6 +187,8 @@ Public Class frmLanctoOrcamentoPagto
                 txtDescricaoFornecedor.Text = Rst("nome").Value.ToString
 
             End If
+
+            Rst.Close()
 
         End If
 
@@ -241,6 +243,8 @@ Public Class frmLanctoOrcamentoPagto
 
             End If
 
+            Rst.Close()
+
         End If
 
     End Sub
@@ -263,6 +267,8 @@ Public Class frmLanctoOrcamentoPagto
 
             End If
 
+            Rst.Close()
+
         End If
 
     End Sub
@@ -277,7 +283,7 @@ Public Class frmLanctoOrcamentoPagto
                 LocalizarOrcamento(CDbl(txtCodigo.Text))
             End If
 
-        ElseIf e.KeyCode = Keys.Enter Then
+        ElseIf e.KeyCode = Keys.Enter And Not Me.KeyPreview Then
 
             ' Enter on an empty code just moves focus on to the next control.
             SelectNextControl(Me.ActiveControl, True, True, True, True)
@@ -380,6 +386,8 @@ Public Class frmLanctoOrcamentoPagto
 
             End If
 
+            Rst.Close()
+
         End If
 
     End Sub
@@ -391,7 +399,10 @@ Public Class frmLanctoOrcamentoPagto
             If MsgBox("Tem certeza que deseja excluir o Orçamento " & Format(Convert.ToDouble(txtCodigo.Text), "00000") & " ?", MsgBoxStyle.YesNo Or MsgBoxStyle.Question) = MsgBoxResult.Yes Then
 
                 Executar("START TRANSACTION", True, True, 0)
-                Executar("Delete from `orcamento` where IdOrc = '" & EscaparSql(txtCodigo.Text) & "'", True, True, 0)
+                If Not Executar("Delete from `orcamento` where IdOrc = '" & EscaparSql(txtCodigo.Text) & "'", True, True, 0) Then
+                    Executar("ROLLBACK", True, True, 0)
+                    Return
+                End If
                 Executar("COMMIT", True, True, 0)
 
                 Call GravaRastreamento("Excluiu a Previsao " & txtCodigo.Text)
@@ -471,6 +482,7 @@ Public Class frmLanctoOrcamentoPagto
     Private Sub btNovo_Click(sender As Object, e As EventArgs) Handles btNovo.Click
 
         Call LimparForm(Me)
+        txtValor.Text = "0,00"
 
     End Sub
 
