@@ -118,7 +118,7 @@ Partial Public Class frmLanctoReceber
                 If Not String.IsNullOrEmpty(adorst.Fields("DataLancamento").Value.ToString) Then
                     dtpDataLancamento.Value = (adorst.Fields("DataLancamento").Value.ToString)
                 End If
-                If Not String.IsNullOrEmpty(adorst.Fields("Fornecedor").Value) Then
+                If Not String.IsNullOrEmpty(adorst.Fields("Fornecedor").Value.ToString) Then
                     Dim strFornecedor As String
                     strFornecedor = "select id, nome, conta_ctb, associado from " & strBD_Fornecedor & ".fornecedor where id=" & adorst.Fields("Fornecedor").Value & ""
                     Dim adoFor As New Recordset
