@@ -245,16 +245,22 @@ Partial Public Class frmLanctoReceber
             End If
             ' File.Copy without overwrite fails when the target exists, so the old file must be
             ' deleted first. Declining the deletion cancels the attach.
-            If System.IO.File.Exists(pasta & "\" & openFile.SafeFileName) Then
-                If MsgBox("Já existe um arquivo (" & openFile.SafeFileName & ") na pasta! Deseja exclui-lo?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Confirmação de exclusão") = MsgBoxResult.Yes Then
-                    System.IO.File.Delete(pasta & "\" & openFile.SafeFileName)
-                Else
-                    Exit Sub
+            For Each arquivo As String In openFile.FileNames
+                Dim nomeArquivo As String = System.IO.Path.GetFileName(arquivo)
+                Dim destino As String = pasta & "\" & nomeArquivo
+                ' A file picked from the posting folder itself is already attached.
+                If String.Compare(System.IO.Path.GetFullPath(arquivo), System.IO.Path.GetFullPath(destino), True) = 0 Then Continue For
+                If System.IO.File.Exists(destino) Then
+                    If MsgBox("Já existe um arquivo (" & nomeArquivo & ") na pasta! Deseja exclui-lo?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Confirmação de exclusão") = MsgBoxResult.Yes Then
+                        System.IO.File.Delete(destino)
+                    Else
+                        Exit Sub
+                    End If
                 End If
-            End If
-            If resultado = Windows.Forms.DialogResult.OK Then
-                System.IO.File.Copy(openFile.FileName, pasta & "\" & openFile.SafeFileName)
-            End If
+                If resultado = Windows.Forms.DialogResult.OK Then
+                    System.IO.File.Copy(arquivo, destino)
+                End If
+            Next
             AdicionarArquivo(pasta)
             MsgBox("Arquivo anexado com sucesso.", MsgBoxStyle.Information, "Concluído")
         Catch ex As Exception
