@@ -130,7 +130,10 @@ Public Class frmListOrcamentosSintetico
         fAguarde.Show(Me)
 
         Dim strArquivo As String = ""
-        fbd.ShowDialog(Me)
+        If fbd.ShowDialog(Me) <> System.Windows.Forms.DialogResult.OK Then
+            fAguarde.Close()
+            Exit Sub
+        End If
         strArquivo = fbd.SelectedPath
 
         ' An empty path stops the export before any query runs.
