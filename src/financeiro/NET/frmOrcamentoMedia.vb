@@ -113,7 +113,7 @@ Public Class frmOrcamentoMedia
 
     Private Sub chkExcluirPeriodo_CheckedChanged(sender As Object, e As EventArgs) Handles chkExcluirPeriodo.CheckedChanged
         If chkExcluirPeriodo.Checked Then
-            btExcluir.Enabled = True
+            btExcluir.Enabled = (classPrincipal.usuario.perfil_menus <> IdConsulta)
         Else
             btExcluir.Enabled = False
         End If
