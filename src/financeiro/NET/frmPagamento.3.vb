@@ -15,13 +15,14 @@ Partial Public Class frmPagamento
         Dim QtdValorTotalPagamento As Double = 0, ValorTotalVencimento As Double = 0
         Dim MDataLanc As String = ""
         Dim Query_Agencia As Integer
+        Dim MSucesso As Boolean = True
         Executar("START TRANSACTION", True, True, 0)
 
         If (Trim(txtCodigoBanco.Text) <> "" And Trim(txtAgencia.Text) <> "" And Trim(txtContaCorrente.Text) <> "") Then
             strSQL = "SELECT * FROM `Conta_Corrente`"
-            strSQL = strSQL & " WHERE Id_Banco = '" & Trim(txtCodigoBanco.Text) & "'"
-            strSQL = strSQL & " And Agencia = '" & Trim(txtAgencia.Text) & "' "
-            strSQL = strSQL & " And conta_corrente = '" & Trim(txtContaCorrente.Text) & "' "
+            strSQL = strSQL & " WHERE Id_Banco = '" & TextoSql(Trim(txtCodigoBanco.Text)) & "'"
+            strSQL = strSQL & " And Agencia = '" & TextoSql(Trim(txtAgencia.Text)) & "' "
+            strSQL = strSQL & " And conta_corrente = '" & TextoSql(Trim(txtContaCorrente.Text)) & "' "
 
             If Consultar(strSQL, rs, True, True) Then
                 If rs.RecordCount > 0 Then
@@ -34,6 +35,8 @@ Partial Public Class frmPagamento
                 Else
                     MsgBox("Banco/Agência/Conta não cadastrada.", MsgBoxStyle.Critical, "Erro")
                     txtCodigoBanco.Focus()
+                    rs.Close()
+                    Executar("ROLLBACK", True, True, 0)
                     Return
                 End If
             End If
@@ -59,14 +62,14 @@ Partial Public Class frmPagamento
 
                 strSQL = "INSERT INTO outros (IdTipoPagamentos, NumCheque, Documento, Data, CBData, IdBanco, IdAgencia, "
                 strSQL += "IdConta, Favorecido, IdDesp, ValorTotal, ValorExtenso, Finalizado, Simples, Observacoes, IdUsuario, DataInclusao) VALUES "
-                strSQL = strSQL & "(" & Mid(cmbTipoPagamento.Text, 1, 3) & ", '" & Trim(txtNDocTipoPgto.Text) & "', '" & Trim(txtNChequeDoc.Text) & "', '" & Format(dtpData.Value, "yyyy-MM-dd HH:mm:ss") & "', '" & Format(dtpData.Value, "yyyy-MM-dd HH:mm:ss") & "',"
+                strSQL = strSQL & "(" & Mid(cmbTipoPagamento.Text, 1, 3) & ", '" & TextoSql(Trim(txtNDocTipoPgto.Text)) & "', '" & TextoSql(Trim(txtNChequeDoc.Text)) & "', '" & Format(dtpData.Value, "yyyy-MM-dd HH:mm:ss") & "', '" & Format(dtpData.Value, "yyyy-MM-dd HH:mm:ss") & "',"
                 strSQL = strSQL & Trim(MIdBanco) & "," & Trim(MIdAgencia) & ", " & Trim(MIdConta) & ","
                 strSQL = strSQL & Trim(txtCodFavorecido.Text) & ","
                 strSQL = strSQL & "0" & ", '" & SetDoubleMySql(Trim(MValorCus)) & "',"
                 strSQL = strSQL & "'" & ValorPorExtenso(Trim(txtValorTotPagto.Text)) & "','" & "S" & "', '" & "N" & "', '" & UCase(Trim(MTipoOperacao)) & "', "
                 strSQL = strSQL & usuario.id & ", NOW())"
 
-                Executar(strSQL, True, True, 0)
+                MSucesso = Executar(strSQL, True, True, 0) And MSucesso
                 If (txtCodigoPrincipal.Text.Length = 0) Then
                     txtCodigoPrincipal.Text = Format(classPrincipal.GetLastInsertID("outros"), "00000")
                 End If
@@ -74,7 +77,7 @@ Partial Public Class frmPagamento
                 strSQL = " DELETE FROM vencimentosbaixa "
                 strSQL = strSQL & " WHERE IdOutros = " & Trim(txtCodigoPrincipal.Text)
 
-                Executar(strSQL, True, True, 0)
+                MSucesso = Executar(strSQL, True, True, 0) And MSucesso
 
                 For i As Integer = 0 To lvItem.Items.Count - 1
                     QtdValorTotalPagamento += 1
@@ -90,12 +93,12 @@ Partial Public Class frmPagamento
                         strSQL = strSQL & "     Pago = " & "'" & "S" & "'"
                         strSQL = strSQL & " WHERE  IdLancamentos = " & lvItem.Items(i).SubItems(0).Text
                         strSQL = strSQL & " AND  IdVencimentos = " & lvItem.Items(i).SubItems(1).Text
-                        Executar(strSQL, True, True, 0)
+                        MSucesso = Executar(strSQL, True, True, 0) And MSucesso
 
                         strSQL = " UPDATE Pagar "
                         strSQL = strSQL & " SET Finalizado = " & "'" & "S" & "' "
                         strSQL = strSQL & " WHERE  IdLancamento = " & lvItem.Items(i).SubItems(0).Text
-                        Executar(strSQL, True, True, 0)
+                        MSucesso = Executar(strSQL, True, True, 0) And MSucesso
 
                     Else
                         strSQL = " UPDATE Vencimentos "
@@ -107,20 +110,20 @@ Partial Public Class frmPagamento
                         strSQL = strSQL & "     ValorSemAcres = '" & SetDoubleMySql(CDbl(lvItem.Items(i).SubItems(5).Text)) & "'"
                         strSQL = strSQL & " WHERE  IdLancamentos = " & lvItem.Items(i).SubItems(0).Text
                         strSQL = strSQL & " AND  IdVencimentos = " & lvItem.Items(i).SubItems(1).Text
-                        Executar(strSQL, True, True, 0)
+                        MSucesso = Executar(strSQL, True, True, 0) And MSucesso
 
                         strSQL = "INSERT INTO Vencimentos (IdLancamentos, DataVencimento, Documento, ValorDocumento, Tipo, "
                         strSQL += "ValorTotal, ValorPagar, IdUsuario, DataInclusao, Status) VALUES "
                         strSQL = strSQL & "('" & lvItem.Items(i).SubItems(0).Text & "', '" & Format(dtpData.Value, "yyyy-MM-dd") & "', '" & lvItem.Items(i).SubItems(3).Text & "', "
                         strSQL = strSQL & "'" & SetDoubleMySql(ValorLiquidoPagar) & "', 31 , '" & SetDoubleMySql(ValorLiquidoPagar) & "', '" & SetDoubleMySql(ValorLiquidoPagar) & "', " & usuario.id & ", NOW(), '" & "Aprovado" & "')"
-                        Executar(strSQL, True, True, 0)
+                        MSucesso = Executar(strSQL, True, True, 0) And MSucesso
                     End If
 
                     strSQL = "INSERT INTO vencimentosbaixa (IdLancamentos, IdVencimentos, ValorBaixa, DataBaixa, TipoPagamento, IdOutros, Tipo, Finalizado, IdUsuario, DataInclusao, Descricao) VALUES "
                     strSQL = strSQL & "(" & lvItem.Items(i).SubItems(0).Text & ", " & lvItem.Items(i).SubItems(1).Text & ", '" & SetDoubleMySql(CDbl(Trim(lvItem.Items(i).SubItems(5).Text))) & "', '" & Format(dtpData.Value, "yyyy-MM-dd") & "'," & Mid(cmbTipoPagamento.Text, 1, 3) & ","
                     strSQL = strSQL & txtCodigoPrincipal.Text & ", 5, '" & "S" & "',"
                     strSQL = strSQL & usuario.id & ", NOW(), '" & lvItem.Items(i).SubItems(4).Text & "')"
-                    Executar(strSQL, True, True, 0)
+                    MSucesso = Executar(strSQL, True, True, 0) And MSucesso
 
                     strSQL = "SELECT IdLancamento, tipodocumento FROM `Pagar`"
                     strSQL = strSQL & " Where IdLancamento = " & lvItem.Items(i).SubItems(0).Text
@@ -133,7 +136,7 @@ Partial Public Class frmPagamento
                             strSQL = strSQL & "     Pago = " & "'" & "S" & "',"
                             strSQL = strSQL & "     Observacoes = '" & UCase(Trim(MTipoOperacao)) & "'"
                             strSQL = strSQL & " WHERE Id = " & lvItem.Items(i).SubItems(0).Text
-                            Executar(strSQL, True, True, 0)
+                            MSucesso = Executar(strSQL, True, True, 0) And MSucesso
                         End If
                     End If
                     RsVenc.Close()
@@ -182,8 +185,8 @@ Partial Public Class frmPagamento
             Else
                 strSQL = "UPDATE Outros "
                 strSQL = strSQL & " SET IdTipoPagamentos = " & Mid(cmbTipoPagamento.Text, 1, 3) & ", "
-                strSQL = strSQL & " NumCheque = '" & Trim(txtNDocTipoPgto.Text) & "', "
-                strSQL = strSQL & " Documento = '" & Trim(txtNChequeDoc.Text) & "', "
+                strSQL = strSQL & " NumCheque = '" & TextoSql(Trim(txtNDocTipoPgto.Text)) & "', "
+                strSQL = strSQL & " Documento = '" & TextoSql(Trim(txtNChequeDoc.Text)) & "', "
                 strSQL = strSQL & " Data = '" & Format(dtpData.Value, "yyyy-MM-dd HH:mm:ss") & "', "
                 strSQL = strSQL & " CBData = '" & Format(dtpData.Value, "yyyy-MM-dd HH:mm:ss") & "', "
                 strSQL = strSQL & " IdBanco = " & Trim(MIdBanco) & ", "
@@ -199,11 +202,11 @@ Partial Public Class frmPagamento
                 strSQL = strSQL & " DataInclusao = NOW() "
                 strSQL = strSQL & " WHERE IdOutro = " & Trim(txtCodigoPrincipal.Text)
 
-                Executar(strSQL, True, True, 0)
+                MSucesso = Executar(strSQL, True, True, 0) And MSucesso
 
                 strSQL = " DELETE FROM vencimentosbaixa "
                 strSQL = strSQL & " WHERE IdOutros = " & Trim(txtCodigoPrincipal.Text)
-                Executar(strSQL, True, True, 0)
+                MSucesso = Executar(strSQL, True, True, 0) And MSucesso
 
                 For i As Integer = 0 To lvItem.Items.Count - 1
                     Query_Agencia = lvItem.Items(i).SubItems(0).Text
@@ -211,18 +214,19 @@ Partial Public Class frmPagamento
                     strSQL = strSQL & " SET Finalizado = " & "'" & "S" & "', "
                     strSQL = strSQL & "     Pago = " & "'" & "S" & "'"
                     strSQL = strSQL & " WHERE  IdLancamentos = " & lvItem.Items(i).SubItems(0).Text
-                    Executar(strSQL, True, True, 0)
+                    strSQL = strSQL & " AND  IdVencimentos = " & lvItem.Items(i).SubItems(1).Text
+                    MSucesso = Executar(strSQL, True, True, 0) And MSucesso
 
                     strSQL = " UPDATE Pagar "
                     strSQL = strSQL & " SET Finalizado = " & "'" & "S" & "' "
                     strSQL = strSQL & " WHERE  IdLancamento = " & lvItem.Items(i).SubItems(0).Text
-                    Executar(strSQL, True, True, 0)
+                    MSucesso = Executar(strSQL, True, True, 0) And MSucesso
 
                     strSQL = "INSERT INTO vencimentosbaixa (IdLancamentos, IdVencimentos, ValorBaixa, DataBaixa, TipoPagamento, IdOutros, Tipo, Finalizado, IdUsuario, DataInclusao, Descricao) VALUES "
                     strSQL = strSQL & "(" & lvItem.Items(i).SubItems(0).Text & ", " & lvItem.Items(i).SubItems(1).Text & ", '" & SetDoubleMySql(CDbl(Trim(lvItem.Items(i).SubItems(5).Text))) & "', '" & Format(dtpData.Value, "yyyy-MM-dd") & "','" & Mid(cmbTipoPagamento.Text, 1, 3) & "',"
                     strSQL = strSQL & "'" & txtCodigoPrincipal.Text & "', '5', '" & "S" & "',"
                     strSQL = strSQL & usuario.id & ", NOW(), '" & lvItem.Items(i).SubItems(4).Text & "')"
-                    Executar(strSQL, True, True, 0)
+                    MSucesso = Executar(strSQL, True, True, 0) And MSucesso
 
                     strSQL = "SELECT * FROM `Pagar`"
                     strSQL = strSQL & " Where IdLancamento = " & lvItem.Items(i).SubItems(0).Text
@@ -235,7 +239,7 @@ Partial Public Class frmPagamento
                             strSQL = strSQL & "     Pago = " & "'" & "S" & "',"
                             strSQL = strSQL & "     Observacoes = '" & UCase(Trim(MTipoOperacao)) & "'"
                             strSQL = strSQL & " WHERE Id = " & lvItem.Items(i).SubItems(0).Text
-                            Executar(strSQL, True, True, 0)
+                            MSucesso = Executar(strSQL, True, True, 0) And MSucesso
                         End If
                     End If
                     RsVenc.Close()
@@ -286,9 +290,11 @@ Partial Public Class frmPagamento
 
         rs.Close()
 
-        If Err.Number <> 0 Then
+        If Err.Number <> 0 Or Not MSucesso Then
             MsgBox("Não foi possível completar: Mensagem N°: " & Err.Number & " (" & Err.Description & ")", MsgBoxStyle.Critical, "Erro")
             Executar("ROLLBACK", True, True, 0)
+            ' The id of a payment just inserted is rolled back with it.
+            If MTipo = "INSERT" Then txtCodigoPrincipal.Text = ""
         Else
             Executar("COMMIT", True, True, 0)
 
