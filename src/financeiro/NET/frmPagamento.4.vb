@@ -155,6 +155,7 @@ Partial Public Class frmPagamento
                 jdt = juro
 
                 'Pegar a conta contabil vinculada a juros de fornecedores
+                idContaJuros = 0 : contaJuros = "" : descricaoJuros = ""
                 strSQL = "Select id, conta_impressao, descricao, ativo from " & strBD_PlanoContas & ".`plano_contas` where conta_impressao ='" & TextoSql(contaObs) & "'"
                 strSQL += " AND ativo = 1"
                 If Consultar(strSQL, rsContas, True, True) Then
@@ -194,6 +195,7 @@ Partial Public Class frmPagamento
                 jdt = desconto
 
                 'Pegar a conta contabil vinculada a desconto de fornecedores
+                idContaJuros = 0 : contaJuros = "" : descricaoJuros = ""
                 strSQL = "Select id, conta_impressao, descricao, ativo from " & strBD_PlanoContas & ".`plano_contas` where conta_impressao ='" & TextoSql(contaObs) & "'"
                 strSQL += " AND ativo = 1"
                 If Consultar(strSQL, rsContas, True, True) Then
@@ -233,6 +235,7 @@ Partial Public Class frmPagamento
                 jdt = taxa
 
                 'Pegar a conta contabil vinculada a taxa de fornecedores
+                idContaJuros = 0 : contaJuros = "" : descricaoJuros = ""
                 strSQL = "Select id, conta_impressao, descricao, ativo from " & strBD_PlanoContas & ".`plano_contas` where conta_impressao ='" & TextoSql(contaObs) & "'"
                 strSQL += " AND ativo = 1"
                 If Consultar(strSQL, rsContas, True, True) Then
@@ -398,6 +401,8 @@ Partial Public Class frmPagamento
                     GravaRastreamento("P " & txtCodigoPrincipal.Text & " Foi Excluido")
                     MsgBox("Registros Excluidos com sucesso.", MsgBoxStyle.Information)
                     BttNovo.PerformClick()
+                Else
+                    Executar("ROLLBACK", True, True)
                 End If
             End If
         End If
@@ -425,6 +430,7 @@ Partial Public Class frmPagamento
                 End While
             End If
         End If
+        rs.Close()
 
     End Sub
 
