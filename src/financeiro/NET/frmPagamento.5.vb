@@ -38,7 +38,7 @@ Partial Public Class frmPagamento
             Else
                 MsgBox("Nenhum registro anterior.", MsgBoxStyle.Information, "Primeiro registro")
             End If
-
+            rs.Close()
         End If
     End Sub
 
@@ -66,7 +66,7 @@ Partial Public Class frmPagamento
             Else
                 MsgBox("Nenhum registro posterior.", MsgBoxStyle.Information, "Último registro")
             End If
-
+            rs.Close()
         End If
     End Sub
 
