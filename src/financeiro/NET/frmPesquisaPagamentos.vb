@@ -5,6 +5,8 @@ Imports Modulos.classMySQL
 Namespace Financeiro.NET
 Public Class frmPesquisaPagamentos
 
+    Private intItemImpressao As Integer = 0
+
     Private Sub btFechar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btFechar.Click
 
         Me.Close()
@@ -44,6 +46,7 @@ Public Class frmPesquisaPagamentos
     Private Sub btImprimir_Click(sender As System.Object, e As System.EventArgs) Handles btImprimir.Click
 
         If PrintDialog1.ShowDialog = System.Windows.Forms.DialogResult.OK Then
+            intItemImpressao = 0
             PrintDocument1.Print()
         End If
 
@@ -241,44 +244,60 @@ Public Class frmPesquisaPagamentos
         Dim strFavorecido As String = ""
         Dim strNumDoc As String = ""
 
+        Dim intIndice As Integer = 0
         For Each Item As ListViewItem In lvListaPagamentos.Items
 
+            If intIndice < intItemImpressao Then
+                intIndice = intIndice + 1
+                Continue For
+            End If
+
             ' Rows start at the top margin and move down one line of the list font per item.
-            ' Everything is drawn on this single page.
+            ' Rows that do not fit continue on the next page.
             intAltura = intQuebraCol + (z * fonte.GetHeight(e.Graphics))
+
+            If z > 0 AndAlso intAltura + fonte.GetHeight(e.Graphics) > e.MarginBounds.Bottom Then
+                e.HasMorePages = True
+                Exit For
+            End If
 
             ' Long texts are cut to a fixed width. For example, a 20-character value prints as its
             ' first 17 characters plus "...".
-            If Item.SubItems(1).Text.Trim.Length < 17 Then
-                strNumDoc = Item.SubItems(1).Text
+            If Item.SubItems(2).Text.Trim.Length < 17 Then
+                strNumDoc = Item.SubItems(2).Text
             Else
-                strNumDoc = Item.SubItems(1).Text.Substring(0, 17) & "..."
+                strNumDoc = Item.SubItems(2).Text.Substring(0, 17) & "..."
             End If
 
-            If Item.SubItems(2).Text.Trim.Length < 13 Then
-                strFavorecido = Item.SubItems(2).Text
+            If Item.SubItems(3).Text.Trim.Length < 13 Then
+                strFavorecido = Item.SubItems(3).Text
             Else
-                strFavorecido = Item.SubItems(2).Text.Substring(0, 13) & "..."
+                strFavorecido = Item.SubItems(3).Text.Substring(0, 13) & "..."
             End If
 
-            If Item.SubItems(7).Text.Trim.Length < 22 Then
-                strDescricao = Item.SubItems(7).Text
+            If Item.SubItems(8).Text.Trim.Length < 22 Then
+                strDescricao = Item.SubItems(8).Text
             Else
-                strDescricao = Item.SubItems(7).Text.Substring(0, 22) & "..."
+                strDescricao = Item.SubItems(8).Text.Substring(0, 22) & "..."
             End If
 
             '*** Preenche dados ***'
             e.Graphics.DrawString(Item.SubItems(0).Text, New System.Drawing.Font("arial", 8, FontStyle.Regular), Brushes.Black, sMargem, intAltura, New StringFormat)
             e.Graphics.DrawString(strNumDoc, New System.Drawing.Font("arial", 8, FontStyle.Regular), Brushes.Black, sMargem + 60, intAltura, New StringFormat)
             e.Graphics.DrawString(strFavorecido, New System.Drawing.Font("arial", 8, FontStyle.Regular), Brushes.Black, sMargem + 165, intAltura, New StringFormat)
-            e.Graphics.DrawString(Item.SubItems(3).Text, New System.Drawing.Font("arial", 8, FontStyle.Regular), Brushes.Black, sMargem + 260, intAltura, New StringFormat)
-            e.Graphics.DrawString(Item.SubItems(4).Text, New System.Drawing.Font("arial", 8, FontStyle.Regular), Brushes.Black, sMargem + 325, intAltura, New StringFormat)
-            e.Graphics.DrawString(Item.SubItems(5).Text, New System.Drawing.Font("arial", 8, FontStyle.Regular), Brushes.Black, sMargem + 410, intAltura, New StringFormat)
-            e.Graphics.DrawString(Item.SubItems(6).Text, New System.Drawing.Font("arial", 8, FontStyle.Regular), Brushes.Black, sMargem + 490, intAltura, New StringFormat)
+            e.Graphics.DrawString(Item.SubItems(4).Text, New System.Drawing.Font("arial", 8, FontStyle.Regular), Brushes.Black, sMargem + 260, intAltura, New StringFormat)
+            e.Graphics.DrawString(Item.SubItems(5).Text, New System.Drawing.Font("arial", 8, FontStyle.Regular), Brushes.Black, sMargem + 325, intAltura, New StringFormat)
+            e.Graphics.DrawString(Item.SubItems(6).Text, New System.Drawing.Font("arial", 8, FontStyle.Regular), Brushes.Black, sMargem + 410, intAltura, New StringFormat)
+            e.Graphics.DrawString(Item.SubItems(7).Text, New System.Drawing.Font("arial", 8, FontStyle.Regular), Brushes.Black, sMargem + 490, intAltura, New StringFormat)
             '*** descrição ***'
             e.Graphics.DrawString(strDescricao, New System.Drawing.Font("arial", 8, FontStyle.Regular), Brushes.Black, sMargem + 580, intAltura, New StringFormat)
             z = z + 1
+            intIndice = intIndice + 1
+            intItemImpressao = intIndice
         Next
+        If Not e.HasMorePages Then
+            intItemImpressao = 0
+        End If
         frmEspera.Close()
 
     End Sub
@@ -314,6 +333,9 @@ Public Class frmPesquisaPagamentos
             If rsFornec.RecordCount > 0 Then
                 txtFavorecido.Text = rsFornec.Fields("nome").Value.ToString
             End If
+        End If
+        If rsFornec.State = ObjectStateEnum.adStateOpen Then
+            rsFornec.Close()
         End If
     End Sub
 
