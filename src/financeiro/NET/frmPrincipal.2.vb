@@ -216,6 +216,7 @@ Partial Public Class frmPrincipal
                 rsConsulta.MoveNext()
             Loop
         End If
+        If rsConsulta.State <> ADODB.ObjectStateEnum.adStateClosed Then rsConsulta.Close()
 
     End Sub
 
