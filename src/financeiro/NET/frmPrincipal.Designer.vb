@@ -361,7 +361,7 @@ Partial Class frmPrincipal
         '
         Me.RecebimentoSimplificadoToolStripMenuItem.AccessibleDescription = "Recebimento Simples"
         Me.RecebimentoSimplificadoToolStripMenuItem.Name = "RecebimentoSimplificadoToolStripMenuItem"
-        Me.RecebimentoSimplificadoToolStripMenuItem.ShortcutKeys = System.Windows.Forms.Keys.F2
+        Me.RecebimentoSimplificadoToolStripMenuItem.ShortcutKeys = System.Windows.Forms.Keys.F5
         Me.RecebimentoSimplificadoToolStripMenuItem.Size = New System.Drawing.Size(254, 22)
         Me.RecebimentoSimplificadoToolStripMenuItem.Text = "Lançamento Simplificado (S)..."
         '
