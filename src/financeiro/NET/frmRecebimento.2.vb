@@ -147,7 +147,7 @@ Partial Public Class frmRecebimento
                 ' its current value.
                 If Not String.IsNullOrEmpty(rst.Fields("Databaixa").Value.ToString) Then Me.dtpData.Value = rst.Fields("Databaixa").Value.ToString
 
-                If Not String.IsNullOrEmpty(rst.Fields("favorecido").Value) Then
+                If Not String.IsNullOrEmpty(rst.Fields("favorecido").Value.ToString) Then
                     query = ""
                     'a tabela menu fica no banco financeiro, mas a tabela fornecedor fica em outro banco
                     query = "select id, nome, conta_ctb from " & strBD_Fornecedor & ".fornecedor where id=" & rst.Fields("favorecido").Value & ""
@@ -264,7 +264,7 @@ Partial Public Class frmRecebimento
                 If Not String.IsNullOrEmpty(rst.Fields("Documento").Value.ToString) Then Me.txtNChequeDoc.Text = rst.Fields("Documento").Value.ToString
                 If Not String.IsNullOrEmpty(rst.Fields("Databaixa").Value.ToString) Then Me.dtpData.Value = rst.Fields("Databaixa").Value.ToString
 
-                If Not String.IsNullOrEmpty(rst.Fields("favorecido").Value) Then
+                If Not String.IsNullOrEmpty(rst.Fields("favorecido").Value.ToString) Then
                     query = ""
                     'a tabela menu fica no banco financeiro, mas a tabela fornecedor fica em outro banco
                     query = "select id, nome, conta_ctb from " & strBD_Fornecedor & ".fornecedor where id=" & rst.Fields("favorecido").Value & ""
