@@ -39,6 +39,7 @@ Partial Public Class frmRecebimento
         txtCodigoBanco.Text = ""
         txtContaCorrente.Text = ""
         txtAgencia.Text = ""
+        txtContaContabilBanco.Text = ""
 
         If classMySQL.Consultar(strSQL, rdConta, True, True) Then
             If rdConta.RecordCount > 0 Then
@@ -275,6 +276,7 @@ Partial Public Class frmRecebimento
                 TotalizarPagto()
                 txtIdLan.Text = ""
                 txtIdVenc.Text = ""
+                txtVenc.Text = ""
                 txtDoc.Text = ""
                 txtValorLanc.Text = "0,00"
                 txtValorPagto.Text = "0,00"
