@@ -202,7 +202,7 @@ Module modPesquisa
     Public p8_tipoCusto_colunasFiltro() As String = {"CONVERT(LPAD(`id`, 5, '0') USING utf8)", "`cod_tributo`", "`descricao`"}
 
     'Diario Completo
-    Public p6_diario_completo(,) As String = {{"Código", "E"}, {"P", "E"}, {"Lote", "E"}, {"Data", "C"}, {"Conta", "E"}, {"D/C", "E"}, {"Cód HP", "Descrição HP"}, {"Origem", "E"}, {"R", "E"}, {"S", "E"}, {"F", "E"}}
+    Public p6_diario_completo(,) As String = {{"Código", "E"}, {"P", "E"}, {"Lote", "E"}, {"Data", "C"}, {"Conta", "E"}, {"D/C", "E"}, {"Cód HP", "E"}, {"Descrição HP", "E"}, {"Origem", "E"}, {"R", "E"}, {"S", "E"}, {"F", "E"}}
     ''' <summary>
     ''' The id is qualified with `diario` because several joined tables may share a column named id.
     ''' It is padded to ten characters, so 7 shows as "0000000007".
@@ -790,8 +790,7 @@ Module modPesquisa
         fPesquisa.p1FormOrigem = pFormOrigem
         fPesquisa.p2MetodoOrigem = pMetodoOrigem
         fPesquisa.p3Tabela = "`pagar`"
-        fPesquisa.p4CriterioOpcional = "`Simples` = 'S' and `adiantamento` = 'N'"
-        fPesquisa.p4CriterioOpcional = pCriterioOpcional
+        fPesquisa.p4CriterioOpcional = "`Simples` = 'S' and `adiantamento` = 'N'" & IIf(pCriterioOpcional <> "", " and " & pCriterioOpcional, "")
         fPesquisa.p5OrdemListagem = "IdLancamento desc"
         fPesquisa.p6Colunas = p6_lancamento_pagarSimples_colunas
         fPesquisa.p7ColunasLista = p7_lancamento_pagarSimples_colunasLista
