@@ -570,6 +570,8 @@ Partial Public Class frmLanctoPagar
             openFile.Filter = "Todos (*.*)|*.*"
             If openFile.ShowDialog() <> DialogResult.OK Then Exit Sub
             Dim destino As String = pasta & "\" & openFile.SafeFileName
+            ' A file picked from the posting folder itself is already attached.
+            If String.Compare(System.IO.Path.GetFullPath(openFile.FileName), System.IO.Path.GetFullPath(destino), True) = 0 Then Exit Sub
             If System.IO.File.Exists(destino) Then
                 If MsgBox("Já existe um arquivo (" & openFile.SafeFileName & ") na pasta! Deseja exclui-lo?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Confirmação de exclusão") = MsgBoxResult.Yes Then
                     System.IO.File.Delete(destino)
