@@ -64,6 +64,7 @@ Partial Public Class frmPagamento
         txtCodigoBanco.Text = ""
         txtContaCorrente.Text = ""
         txtAgencia.Text = ""
+        txtContaContabilBanco.Text = ""
 
         If classMySQL.ConsultarParametros(strSQL, rdConta, id) Then
             If rdConta.RecordCount > 0 Then
@@ -321,6 +322,7 @@ Partial Public Class frmPagamento
                 TotalizarPagto()
                 txtIdLan.Text = ""
                 txtIdVenc.Text = ""
+                txtVenc.Text = ""
                 txtDoc.Text = ""
                 txtValorLanc.Text = "0,00"
                 txtValorPagto.Text = "0,00"
