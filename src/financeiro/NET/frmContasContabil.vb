@@ -5,6 +5,11 @@ Imports Modulos
 Namespace Financeiro.NET
 Public Class frmContasContabil
 
+    ''' <summary>
+    ''' Index of the list row the next printed page starts at.
+    ''' </summary>
+    Private intLinhaImpressao As Integer
+
     Private Sub PreencherListaContasContabil()
         Dim strSQL As String = ""
         Dim objRsContasContabil As New ADODB.Recordset
@@ -102,6 +107,7 @@ Public Class frmContasContabil
 
     Private Sub btImprimir_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btImprimir.Click
         If PrintDialog1.ShowDialog = System.Windows.Forms.DialogResult.OK Then
+            intLinhaImpressao = 0
             PrintDocument1.Print()
         End If
     End Sub
@@ -126,7 +132,7 @@ Public Class frmContasContabil
     End Sub
 
     ''' <summary>
-    ''' HasMorePages is never set, so every row is drawn on this one page. Header x offsets match
+    ''' Rows that pass MarginBounds.Bottom go on to the next page. Header x offsets match
     ''' the row offsets at 538 to 542.
     ''' </summary>
     Private Sub PrintDocument1_PrintPage(ByVal sender As System.Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDocument1.PrintPage
@@ -164,9 +170,15 @@ Public Class frmContasContabil
         Dim objFonteLinha As New Font("arial", 9, FontStyle.Regular)
         Dim objFormatoLinha As New StringFormat
         For Each itmCurItem As ListViewItem In Me.lvListaContasContabil.Items
+            If itmCurItem.Index < intLinhaImpressao Then Continue For
             ' Rows start at the top margin and step by the list font height. With Top 100 and a
             ' height of 15, the third row lands at 130.
             lngCtd = PLMargem_Top_avo + (intAvolume * objFont.GetHeight(e.Graphics))
+            If intAvolume > 0 AndAlso lngCtd + objFont.GetHeight(e.Graphics) > e.MarginBounds.Bottom Then
+                intLinhaImpressao = itmCurItem.Index
+                e.HasMorePages = True
+                Exit For
+            End If
 
             ' A document number of 17 or more characters is cut to 17 plus "...". Histórico is cut
             ' at 16 and Fornecedor at 25.

@@ -6,6 +6,11 @@ Public Class frmContasReceber
 
     Private dadosListBox As IO.StringReader
 
+    ''' <summary>
+    ''' Index of the list row the next printed page starts at.
+    ''' </summary>
+    Private linhaImpressao As Integer
+
     Private Sub frmContasReceber_Load(sender As Object, e As EventArgs) Handles Me.Load
         PreencherListaContasAReceber()
     End Sub
@@ -132,6 +137,7 @@ Public Class frmContasReceber
 
     Private Sub btImprimir_Click(sender As Object, e As EventArgs) Handles btImprimir.Click
         If Me.PrintDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
+            linhaImpressao = 0
             PrintDocument1.Print()
         End If
     End Sub
@@ -167,10 +173,17 @@ Public Class frmContasReceber
         Dim pLines As Font
         Dim desc As String = ""
         pLines = Me.lvListaContasReceber.Font
+        Dim fonteLinha As New Font("arial", 9, FontStyle.Regular)
         For Each item As ListViewItem In Me.lvListaContasReceber.Items
+            If item.Index < linhaImpressao Then Continue For
             ' Each row sits one list-font line height below the previous one, starting at the
-            ' page's top margin.
+            ' page's top margin; rows past the bottom margin go on to the next page.
             topMargin = YPosition + count * pLines.GetHeight(e.Graphics)
+            If count > 0 AndAlso topMargin + pLines.GetHeight(e.Graphics) > e.MarginBounds.Bottom Then
+                linhaImpressao = item.Index
+                e.HasMorePages = True
+                Exit For
+            End If
             ' The length is tested on the trimmed text, so 30 or more trimmed characters
             ' guarantees Substring(0, 30) has enough characters. Longer descriptions print as
             ' their first 30 characters plus "...".
@@ -181,22 +194,17 @@ Public Class frmContasReceber
             End If
 
 
-            e.Graphics.DrawString(item.SubItems.Item(0).Text, New Font("arial", 9, _
-                FontStyle.Regular), Brushes.Black, MARGIN, topMargin, New StringFormat())
-            e.Graphics.DrawString(item.SubItems.Item(1).Text, New Font("arial", 9, _
-             FontStyle.Regular), Brushes.Black, MARGIN + 85, topMargin, New StringFormat())
-            e.Graphics.DrawString(item.SubItems.Item(2).Text, New Font("arial", 9, _
-             FontStyle.Regular), Brushes.Black, MARGIN + 170, topMargin, New StringFormat())
-            e.Graphics.DrawString(item.SubItems.Item(3).Text, New Font("arial", 9, _
-             FontStyle.Regular), Brushes.Black, MARGIN + 255, topMargin, New StringFormat())
-            e.Graphics.DrawString(desc, New Font("arial", 9, _
-            FontStyle.Regular), Brushes.Black, MARGIN + 330, topMargin, New StringFormat())
-            e.Graphics.DrawString(item.SubItems.Item(5).Text, New Font("arial", 9, _
-              FontStyle.Regular), Brushes.Black, MARGIN + 560, topMargin, New StringFormat())
+            e.Graphics.DrawString(item.SubItems.Item(0).Text, fonteLinha, Brushes.Black, MARGIN, topMargin, New StringFormat())
+            e.Graphics.DrawString(item.SubItems.Item(1).Text, fonteLinha, Brushes.Black, MARGIN + 85, topMargin, New StringFormat())
+            e.Graphics.DrawString(item.SubItems.Item(2).Text, fonteLinha, Brushes.Black, MARGIN + 170, topMargin, New StringFormat())
+            e.Graphics.DrawString(item.SubItems.Item(3).Text, fonteLinha, Brushes.Black, MARGIN + 255, topMargin, New StringFormat())
+            e.Graphics.DrawString(desc, fonteLinha, Brushes.Black, MARGIN + 330, topMargin, New StringFormat())
+            e.Graphics.DrawString(item.SubItems.Item(5).Text, fonteLinha, Brushes.Black, MARGIN + 560, topMargin, New StringFormat())
 
             count = count + 1
 
         Next
+        fonteLinha.Dispose()
         frm.Close()
     End Sub
 
