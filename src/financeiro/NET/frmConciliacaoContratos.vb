@@ -385,6 +385,7 @@ Public Class frmConciliacaoContratos
         e.Graphics.DrawString("Contrato", New Font("arial", 9, FontStyle.Bold), Brushes.Black, leftMargin + 540, 80, New StringFormat)
         e.Graphics.DrawString("Cód. Centro Custo", New Font("arial", 9, FontStyle.Bold), Brushes.Black, leftMargin + 640, 80, New StringFormat)
 
+        Dim fonteLinha As New Font("arial", 8, FontStyle.Regular)
         For Each lvLinha As ListViewItem In lvListaConciliacaoContratos.Items
 
             If lvLinha.Index < linhaImpressao Then Continue For
@@ -417,18 +418,19 @@ Public Class frmConciliacaoContratos
                 strDocumento = lvLinha.SubItems(4).Text.Substring(0, 14) + "..."
             End If
 
-            e.Graphics.DrawString(lvLinha.SubItems(0).Text, New Font("arial", 8, FontStyle.Regular), Brushes.Black, tLeft, topMargin, New StringFormat)
-            e.Graphics.DrawString(lvLinha.SubItems(1).Text, New Font("arial", 8, FontStyle.Regular), Brushes.Black, tLeft + 75, topMargin, New StringFormat)
-            e.Graphics.DrawString(strHistorico, New Font("arial", 8, FontStyle.Regular), Brushes.Black, tLeft + 150, topMargin, New StringFormat)
-            e.Graphics.DrawString(strFornecedor, New Font("arial", 8, FontStyle.Regular), Brushes.Black, tLeft + 275, topMargin, New StringFormat)
-            e.Graphics.DrawString(strDocumento, New Font("arial", 8, FontStyle.Regular), Brushes.Black, tLeft + 370, topMargin, New StringFormat)
-            e.Graphics.DrawString(lvLinha.SubItems(5).Text, New Font("arial", 8, FontStyle.Regular), Brushes.Black, tLeft + 460, topMargin, New StringFormat)
-            e.Graphics.DrawString(lvLinha.SubItems(6).Text, New Font("arial", 8, FontStyle.Regular), Brushes.Black, tLeft + 540, topMargin, New StringFormat)
-            e.Graphics.DrawString(lvLinha.SubItems(7).Text, New Font("arial", 8, FontStyle.Regular), Brushes.Black, tLeft + 640, topMargin, New StringFormat)
+            e.Graphics.DrawString(lvLinha.SubItems(0).Text, fonteLinha, Brushes.Black, tLeft, topMargin, New StringFormat)
+            e.Graphics.DrawString(lvLinha.SubItems(1).Text, fonteLinha, Brushes.Black, tLeft + 75, topMargin, New StringFormat)
+            e.Graphics.DrawString(strHistorico, fonteLinha, Brushes.Black, tLeft + 150, topMargin, New StringFormat)
+            e.Graphics.DrawString(strFornecedor, fonteLinha, Brushes.Black, tLeft + 275, topMargin, New StringFormat)
+            e.Graphics.DrawString(strDocumento, fonteLinha, Brushes.Black, tLeft + 370, topMargin, New StringFormat)
+            e.Graphics.DrawString(lvLinha.SubItems(5).Text, fonteLinha, Brushes.Black, tLeft + 460, topMargin, New StringFormat)
+            e.Graphics.DrawString(lvLinha.SubItems(6).Text, fonteLinha, Brushes.Black, tLeft + 540, topMargin, New StringFormat)
+            e.Graphics.DrawString(lvLinha.SubItems(7).Text, fonteLinha, Brushes.Black, tLeft + 640, topMargin, New StringFormat)
 
             contador += 1
 
         Next
+        fonteLinha.Dispose()
 
         Aguarde.Close()
 

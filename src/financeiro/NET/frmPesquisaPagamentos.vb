@@ -245,6 +245,7 @@ Public Class frmPesquisaPagamentos
         Dim strNumDoc As String = ""
 
         Dim intIndice As Integer = 0
+        Dim fonteLinha As New System.Drawing.Font("arial", 8, FontStyle.Regular)
         For Each Item As ListViewItem In lvListaPagamentos.Items
 
             If intIndice < intItemImpressao Then
@@ -282,15 +283,15 @@ Public Class frmPesquisaPagamentos
             End If
 
             '*** Preenche dados ***'
-            e.Graphics.DrawString(Item.SubItems(0).Text, New System.Drawing.Font("arial", 8, FontStyle.Regular), Brushes.Black, sMargem, intAltura, New StringFormat)
-            e.Graphics.DrawString(strNumDoc, New System.Drawing.Font("arial", 8, FontStyle.Regular), Brushes.Black, sMargem + 60, intAltura, New StringFormat)
-            e.Graphics.DrawString(strFavorecido, New System.Drawing.Font("arial", 8, FontStyle.Regular), Brushes.Black, sMargem + 165, intAltura, New StringFormat)
-            e.Graphics.DrawString(Item.SubItems(4).Text, New System.Drawing.Font("arial", 8, FontStyle.Regular), Brushes.Black, sMargem + 260, intAltura, New StringFormat)
-            e.Graphics.DrawString(Item.SubItems(5).Text, New System.Drawing.Font("arial", 8, FontStyle.Regular), Brushes.Black, sMargem + 325, intAltura, New StringFormat)
-            e.Graphics.DrawString(Item.SubItems(6).Text, New System.Drawing.Font("arial", 8, FontStyle.Regular), Brushes.Black, sMargem + 410, intAltura, New StringFormat)
-            e.Graphics.DrawString(Item.SubItems(7).Text, New System.Drawing.Font("arial", 8, FontStyle.Regular), Brushes.Black, sMargem + 490, intAltura, New StringFormat)
+            e.Graphics.DrawString(Item.SubItems(0).Text, fonteLinha, Brushes.Black, sMargem, intAltura, New StringFormat)
+            e.Graphics.DrawString(strNumDoc, fonteLinha, Brushes.Black, sMargem + 60, intAltura, New StringFormat)
+            e.Graphics.DrawString(strFavorecido, fonteLinha, Brushes.Black, sMargem + 165, intAltura, New StringFormat)
+            e.Graphics.DrawString(Item.SubItems(4).Text, fonteLinha, Brushes.Black, sMargem + 260, intAltura, New StringFormat)
+            e.Graphics.DrawString(Item.SubItems(5).Text, fonteLinha, Brushes.Black, sMargem + 325, intAltura, New StringFormat)
+            e.Graphics.DrawString(Item.SubItems(6).Text, fonteLinha, Brushes.Black, sMargem + 410, intAltura, New StringFormat)
+            e.Graphics.DrawString(Item.SubItems(7).Text, fonteLinha, Brushes.Black, sMargem + 490, intAltura, New StringFormat)
             '*** descrição ***'
-            e.Graphics.DrawString(strDescricao, New System.Drawing.Font("arial", 8, FontStyle.Regular), Brushes.Black, sMargem + 580, intAltura, New StringFormat)
+            e.Graphics.DrawString(strDescricao, fonteLinha, Brushes.Black, sMargem + 580, intAltura, New StringFormat)
             z = z + 1
             intIndice = intIndice + 1
             intItemImpressao = intIndice
@@ -298,6 +299,7 @@ Public Class frmPesquisaPagamentos
         If Not e.HasMorePages Then
             intItemImpressao = 0
         End If
+        fonteLinha.Dispose()
         frmEspera.Close()
 
     End Sub
