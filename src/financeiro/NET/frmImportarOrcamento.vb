@@ -279,7 +279,7 @@ Public Class frmImportarOrcamento
         txtCaminhoPlanilha.Text = ofd.FileName
         ' Import becomes available only once a path is present. Cancelling the first dialog leaves
         ' the path blank.
-        If txtCaminhoPlanilha.Text <> "" Then btProcessar.Enabled = True
+        If txtCaminhoPlanilha.Text <> "" AndAlso classPrincipal.usuario.perfil_menus <> modLocal.IdConsulta Then btProcessar.Enabled = True
     End Sub
 
     Private Sub btProcessar_Click(sender As Object, e As EventArgs) Handles btProcessar.Click
