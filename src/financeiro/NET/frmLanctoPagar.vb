@@ -28,7 +28,7 @@ Partial Public Class frmLanctoPagar
                 If Not String.IsNullOrEmpty(rst!NumeroDocumento.Value.ToString) Then txtNumeroDocumento.Text = rst!NumeroDocumento.Value.ToString
                 If Not String.IsNullOrEmpty(rst!DataLancamento.Value.ToString) Then dtpDataLancamento.Value = rst!DataLancamento.Value.ToString
                 '-------------- busca fornecedor ----------------------
-                If Not String.IsNullOrEmpty(rst!Fornecedor.Value) Then
+                If Not String.IsNullOrEmpty(rst!Fornecedor.Value.ToString) Then
 
                     Dim sql1 As String = "select id, nome, conta_ctb from " & strBD_Fornecedor & ".fornecedor where id=" & rst!Fornecedor.Value & ""
                     Dim rstF As New ADODB.Recordset
