@@ -257,6 +257,8 @@ Partial Public Class frmLanctoPagar
 
                     MsgBox("Registros Excluidos com sucesso.", MsgBoxStyle.Information)
                     LimparCampos()
+                Else
+                    Executar("ROLLBACK", True, True, 0)
                 End If
             End If
         End If
