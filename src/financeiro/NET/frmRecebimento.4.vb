@@ -20,6 +20,7 @@ Partial Public Class frmRecebimento
         Dim MDataLanc As String = ""
         Dim Query_Agencia As Integer
         Dim idTipo As Double = Val(Mid(cmbTipoPagamento.Text, 1, 3))
+        Dim MSucesso As Boolean = True
         Executar("START TRANSACTION", True, True, 0)
 
         If (Trim(txtCodigoBanco.Text) <> "" And Trim(txtAgencia.Text) <> "" And Trim(txtContaCorrente.Text) <> "") Then
@@ -49,7 +50,7 @@ Partial Public Class frmRecebimento
 
         If ConsultarParametros("SELECT * FROM `Outras` Where IdOutra = ?", rs, Val(Trim(txtCodigo.Text))) Then
             If rs.RecordCount <= 0 Then
-                ExecutarParametros("INSERT INTO outras (IdTipoPagamentos, NumCheque, Documento, Data, CBData, IdBanco, IdAgencia, IdConta, Favorecido, IdDesp, ValorTotal, ValorExtenso, Finalizado, Simples, Observacoes, IdUsuario, DataInclusao) VALUES (?, ?, ?, ?, ?, ?, ?, ?, ?, 0, ?, ?, 'S', 'N', ?, ?, NOW())",
+                MSucesso = MSucesso And ExecutarParametros("INSERT INTO outras (IdTipoPagamentos, NumCheque, Documento, Data, CBData, IdBanco, IdAgencia, IdConta, Favorecido, IdDesp, ValorTotal, ValorExtenso, Finalizado, Simples, Observacoes, IdUsuario, DataInclusao) VALUES (?, ?, ?, ?, ?, ?, ?, ?, ?, 0, ?, ?, 'S', 'N', ?, ?, NOW())",
                                    idTipo, Trim(txtNDocTipoPgto.Text), Trim(txtNChequeDoc.Text), dtpData.Value, dtpData.Value,
                                    MIdBanco, MIdAgencia, MIdConta, Val(Trim(txtCodFavorecido.Text)), MValorCus,
                                    ValorPorExtenso(Trim(txtValorTotPagto.Text)), UCase(Trim(MTipoOperacao)), usuario.id)
@@ -57,7 +58,7 @@ Partial Public Class frmRecebimento
                     txtCodigoPrincipal.Text = Format(classPrincipal.GetLastInsertID("outras"), "00000")
                 End If
 
-                ExecutarParametros("DELETE FROM recebimentosbaixa WHERE IdOutros = ?", CDbl(txtCodigoPrincipal.Text))
+                MSucesso = MSucesso And ExecutarParametros("DELETE FROM recebimentosbaixa WHERE IdOutros = ?", CDbl(txtCodigoPrincipal.Text))
 
                 For i As Integer = 0 To lvItem.Items.Count - 1
                     Dim idLan As Double = CDbl(lvItem.Items(i).SubItems(0).Text)
@@ -67,37 +68,37 @@ Partial Public Class frmRecebimento
                     ValorLiquidoReceber = MValorVencido - valorRecebido
                     Query_Agencia = idLan
                     If MValorVencido = valorRecebido Then
-                        ExecutarParametros("UPDATE Recebimentos SET Finalizado = 'S', Pago = 'S' WHERE IdLancamentos = ? AND IdVencimentos = ?", idLan, idVenc)
-                        ExecutarParametros("UPDATE Receber SET Finalizado = 'S' WHERE IdLancamento = ?", idLan)
+                        MSucesso = MSucesso And ExecutarParametros("UPDATE Recebimentos SET Finalizado = 'S', Pago = 'S' WHERE IdLancamentos = ? AND IdVencimentos = ?", idLan, idVenc)
+                        MSucesso = MSucesso And ExecutarParametros("UPDATE Receber SET Finalizado = 'S' WHERE IdLancamento = ?", idLan)
                     Else
                         ' A partial receipt closes the instalment at the amount received and opens
                         ' a new one, due on the receipt date, for the rest.
-                        ExecutarParametros("UPDATE Recebimentos SET Finalizado = 'S', Pago = 'S', ValorDocumento = ?, ValorTotal = ?, ValorPagar = ?, ValorSemAcres = ? WHERE IdLancamentos = ? AND IdVencimentos = ?",
+                        MSucesso = MSucesso And ExecutarParametros("UPDATE Recebimentos SET Finalizado = 'S', Pago = 'S', ValorDocumento = ?, ValorTotal = ?, ValorPagar = ?, ValorSemAcres = ? WHERE IdLancamentos = ? AND IdVencimentos = ?",
                                            valorRecebido, valorRecebido, valorRecebido, valorRecebido, idLan, idVenc)
-                        ExecutarParametros("INSERT INTO Recebimentos (IdLancamentos, DataVencimento, Documento, ValorDocumento, Tipo, ValorTotal, ValorPagar, IdUsuario, DataInclusao, Status) VALUES (?, ?, ?, ?, 31, ?, ?, ?, NOW(), 'Aprovado')",
+                        MSucesso = MSucesso And ExecutarParametros("INSERT INTO Recebimentos (IdLancamentos, DataVencimento, Documento, ValorDocumento, Tipo, ValorTotal, ValorPagar, IdUsuario, DataInclusao, Status) VALUES (?, ?, ?, ?, 31, ?, ?, ?, NOW(), 'Aprovado')",
                                            idLan, dtpData.Value.Date, lvItem.Items(i).SubItems(3).Text, ValorLiquidoReceber, ValorLiquidoReceber, ValorLiquidoReceber, usuario.id)
                     End If
 
-                    ExecutarParametros("INSERT INTO recebimentosbaixa (IdLancamentos, IdVencimentos, ValorBaixa, DataBaixa, TipoPagamento, IdOutros, Tipo, Finalizado, IdUsuario, DataInclusao, Descricao) VALUES (?, ?, ?, ?, ?, ?, 6, 'S', ?, NOW(), ?)",
+                    MSucesso = MSucesso And ExecutarParametros("INSERT INTO recebimentosbaixa (IdLancamentos, IdVencimentos, ValorBaixa, DataBaixa, TipoPagamento, IdOutros, Tipo, Finalizado, IdUsuario, DataInclusao, Descricao) VALUES (?, ?, ?, ?, ?, ?, 6, 'S', ?, NOW(), ?)",
                                        idLan, idVenc, valorRecebido, dtpData.Value.Date, idTipo, CDbl(txtCodigoPrincipal.Text), usuario.id, lvItem.Items(i).SubItems(4).Text)
                     SalvarContabil(Query_Agencia)
                 Next i
 
                 MTipo = "INSERT"
             Else
-                ExecutarParametros("UPDATE Outras SET IdTipoPagamentos = ?, NumCheque = ?, Documento = ?, Data = ?, CBData = ?, IdBanco = ?, IdAgencia = ?, IdConta = ?, Favorecido = ?, ValorTotal = ?, ValorExtenso = ?, Finalizado = 'S', Simples = 'N', Observacoes = ?, IdUsuario = ?, DataInclusao = NOW() WHERE IdOutra = ?",
+                MSucesso = MSucesso And ExecutarParametros("UPDATE Outras SET IdTipoPagamentos = ?, NumCheque = ?, Documento = ?, Data = ?, CBData = ?, IdBanco = ?, IdAgencia = ?, IdConta = ?, Favorecido = ?, ValorTotal = ?, ValorExtenso = ?, Finalizado = 'S', Simples = 'N', Observacoes = ?, IdUsuario = ?, DataInclusao = NOW() WHERE IdOutra = ?",
                                    idTipo, Trim(txtNDocTipoPgto.Text), Trim(txtNChequeDoc.Text), dtpData.Value, dtpData.Value,
                                    MIdBanco, MIdAgencia, MIdConta, Val(Trim(txtCodFavorecido.Text)), CDbl(Trim(txtValorTotPagto.Text)),
                                    ValorPorExtenso(Trim(txtValorTotPagto.Text)), UCase(Trim(MTipoOperacao)), usuario.id, CDbl(txtCodigoPrincipal.Text))
 
-                ExecutarParametros("DELETE FROM recebimentosbaixa WHERE IdOutros = ?", CDbl(txtCodigoPrincipal.Text))
+                MSucesso = MSucesso And ExecutarParametros("DELETE FROM recebimentosbaixa WHERE IdOutros = ?", CDbl(txtCodigoPrincipal.Text))
 
                 For i As Integer = 0 To lvItem.Items.Count - 1
                     Dim idLan As Double = CDbl(lvItem.Items(i).SubItems(0).Text)
                     Query_Agencia = idLan
-                    ExecutarParametros("UPDATE Recebimentos SET Finalizado = 'S', Pago = 'S' WHERE IdLancamentos = ?", idLan)
-                    ExecutarParametros("UPDATE Receber SET Finalizado = 'S' WHERE IdLancamento = ?", idLan)
-                    ExecutarParametros("INSERT INTO recebimentosbaixa (IdLancamentos, IdVencimentos, ValorBaixa, DataBaixa, TipoPagamento, IdOutros, Tipo, Finalizado, IdUsuario, DataInclusao, Descricao) VALUES (?, ?, ?, ?, ?, ?, 6, 'S', ?, NOW(), ?)",
+                    MSucesso = MSucesso And ExecutarParametros("UPDATE Recebimentos SET Finalizado = 'S', Pago = 'S' WHERE IdLancamentos = ? AND IdVencimentos = ?", idLan, CDbl(lvItem.Items(i).SubItems(1).Text))
+                    MSucesso = MSucesso And ExecutarParametros("UPDATE Receber SET Finalizado = 'S' WHERE IdLancamento = ?", idLan)
+                    MSucesso = MSucesso And ExecutarParametros("INSERT INTO recebimentosbaixa (IdLancamentos, IdVencimentos, ValorBaixa, DataBaixa, TipoPagamento, IdOutros, Tipo, Finalizado, IdUsuario, DataInclusao, Descricao) VALUES (?, ?, ?, ?, ?, ?, 6, 'S', ?, NOW(), ?)",
                                        idLan, CDbl(lvItem.Items(i).SubItems(1).Text), CDbl(Trim(lvItem.Items(i).SubItems(5).Text)), dtpData.Value.Date, idTipo,
                                        CDbl(txtCodigoPrincipal.Text), usuario.id, lvItem.Items(i).SubItems(4).Text)
                     If intIdEmpresa <> 204 Then SalvarContabil(Query_Agencia)
@@ -113,9 +114,11 @@ Partial Public Class frmRecebimento
 
         rs.Close()
 
-        If Err.Number <> 0 Then
+        If Err.Number <> 0 Or Not MSucesso Then
             MsgBox("Não foi possível completar: Mensagem N°: " & Err.Number & " (" & Err.Description & ")", MsgBoxStyle.Critical, "Erro")
             Executar("ROLLBACK", True, True, 0)
+            ' The id of a receipt just inserted is rolled back with it.
+            If MTipo = "INSERT" Then txtCodigoPrincipal.Text = ""
         Else
             Executar("COMMIT", True, True, 0)
 
