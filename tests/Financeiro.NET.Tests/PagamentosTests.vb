@@ -88,6 +88,15 @@ Public Class PagamentosTests
         Next
     End Sub
 
+    ''' <summary>Saves the payment or receipt on screen once more and waits for its second "Salvo.".</summary>
+    Private Shared Sub SalvarDeNovo(c As ControleDoPrograma, tela As String)
+        c.Clicar(tela, "BttSalvar")
+        ProgramaDeTeste.Esperar(Function()
+                                    c.Responder()
+                                    Return c.Mensagens().Count(Function(m) m = "Salvo.") = 2
+                                End Function, tela & " não salvou de novo")
+    End Sub
+
     <Fact>
     Public Sub PagamentoDeParcelasBaixaAcheSeDeNovoEExcluirReabre()
         Dim a As Integer = NovoLancamento(False, {100, 0, 0}, {150, 0, 0})
@@ -125,6 +134,10 @@ Public Class PagamentosTests
             Assert.Equal("00001", c.Texto("frmPagamento", "txtCodFavorecido"))
             Assert.Equal("315,00", c.Texto("frmPagamento", "txtValorTotPagto"))
             Assert.Equal({Format(a, "00000"), Format(b, "00000")}, c.Itens("frmPagamento").Select(Function(i) i.Split("|"c)(0)).ToArray())
+            ' Saved again, the payment settles only the instalments it lists: a's second stays open.
+            SalvarDeNovo(c, "frmPagamento")
+            Assert.Equal({"S|S", "N|N", "S|S"}, Linhas("SELECT Pago, Finalizado FROM vencimentos WHERE IdLancamentos IN (?, ?) ORDER BY IdVencimentos", a, b))
+            c.Chamar("frmPagamento", "LocalizarPagto", idPagto)
 
             c.Clicar("frmPagamento", "BttExcluir")
             ProgramaDeTeste.Esperar(Function() c.ResponderSim(), "a exclusão não pediu confirmação")
@@ -163,6 +176,11 @@ Public Class PagamentosTests
             c.Tecla("frmRecebimento", "txtCodigoPesquisa", Keys.Enter)
             ProgramaDeTeste.Esperar(Function() c.Itens("frmRecebimento").Length = 2, "o recebimento não foi achado pelo código")
             Assert.Equal(Format(idReceb, "00000"), c.Texto("frmRecebimento", "txtCodigoPrincipal"))
+            SalvarDeNovo(c, "frmRecebimento")
+            Assert.Equal({"S|S", "N|N", "S|S"}, Linhas("SELECT Pago, Finalizado FROM recebimentos WHERE IdLancamentos IN (?, ?) ORDER BY IdVencimentos", a, b))
+            c.Digitar("frmRecebimento", "txtCodigoPesquisa", CStr(idReceb))
+            c.Tecla("frmRecebimento", "txtCodigoPesquisa", Keys.Enter)
+            ProgramaDeTeste.Esperar(Function() c.Itens("frmRecebimento").Length = 2, "o recebimento não foi achado de novo")
 
             c.Clicar("frmRecebimento", "BttExcluir")
             ProgramaDeTeste.Esperar(Function() c.ResponderSim(), "a exclusão não pediu confirmação")
