@@ -1,6 +1,6 @@
 ' Cadastros > Centro de Custos opened from frmPrincipal's menu: a centre ticked by its label for
 ' payables only is offered by Lançamento a Pagar's cost-centre search and not by Lançamento a
-' Receber's.
+' Receber's; and the read-only profile can save none.
 Imports Modulos
 
 <Collection("Programa")>
@@ -60,6 +60,27 @@ Public Class CentroCustoTests
 
             Assert.Equal("1", Oferecidos(l, telas, "menuMovimentacaoContasPagarLancamento", "frmLanctoPagar", descricao))
             Assert.Equal("0", Oferecidos(l, telas, "LançamentoToolStripMenuItem", "frmLanctoReceber", descricao))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub PerfilDeConsultaNaoSalvaNemExcluiDepoisDeNovoOuLocalizar()
+        ' The seeded configuracoes name profile 2 the read-only one.
+        Dim login As String = "consulta" & Guid.NewGuid().ToString("N").Substring(0, 8)
+        Assert.True(classMySQL.Conectar("127.0.0.1", 3307, "financeiro", "financeiro", "financeiro"))
+        Assert.True(classMySQL.ExecutarParametros("insert into selteza.usuarios (nome, login, senha, perfil_menus, ativo) values ('CONSULTA', ?, 'p', 2, 'S')", login))
+        classMySQL.Desconectar()
+        Dim form As String = "frmCadastroCentroCusto"
+        Using programa As New ProgramaDeTeste()
+            programa.EntrarEEsperar(login, "p")
+            Dim l = programa.Criar(Of ControleDosLancamentos)()
+            l.AbrirMenu("CentroDeCustosToolStripMenuItem")
+            ProgramaDeTeste.Esperar(Function() l.Aberta(form), form & " não abriu")
+            l.Clicar(form, "btNovo") : l.Sincronizar(form)
+            Assert.False(l.Habilitado(form, "btSalvar") OrElse l.Habilitado(form, "btExcluir"), "Novo reabriu Salvar ou Excluir")
+            l.Chamar(form, "Localizar", 1) : l.Sincronizar(form)
+            Assert.Equal("00001", l.Texto(form, "txtCodigo"))
+            Assert.False(l.Habilitado(form, "btSalvar") OrElse l.Habilitado(form, "btExcluir"), "Localizar reabriu Salvar ou Excluir")
         End Using
     End Sub
 

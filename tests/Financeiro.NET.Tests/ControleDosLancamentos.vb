@@ -45,6 +45,16 @@ Public Class ControleDosLancamentos
                                                  End Function)))
     End Function
 
+    ''' <summary>Whether a button or field can be used (a disabled one still takes PerformClick under Mono).</summary>
+    Public Function Habilitado(form As String, controle As String) As Boolean
+        Dim f As Form = Achar(form)
+        Return CBool(f.Invoke(New Func(Of Boolean)(Function()
+                                                       Dim c As Object = Membro(f, controle)
+                                                       If TypeOf c Is ToolStripItem Then Return CType(c, ToolStripItem).Enabled
+                                                       Return CType(c, Control).Enabled
+                                                   End Function)))
+    End Function
+
     ''' <summary>The texts of a list view's rows, cells joined by "|".</summary>
     Public Function Linhas(form As String, lista As String) As String()
         Dim f As Form = Achar(form)
