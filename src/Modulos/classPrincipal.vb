@@ -34,7 +34,7 @@ Namespace Modulos
 
         Public pstrSistema As String = "Financeiro.NET"
 
-        ' The key the screens' DECODE reads the audit trail with (frmPagamento.4.vb, frmRecebimento.3.vb, frmRastreamento).
+        ' The key the screens' DECODE reads the audit trail with (frmPagamento.Contabil.vb, frmRecebimento.Parcelas.vb, frmRastreamento).
         Friend Const CHAVE_RASTREAMENTO As String = "CHAVE_RASTREAMENTO"
 
         ''' <summary>

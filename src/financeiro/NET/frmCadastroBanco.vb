@@ -5,8 +5,8 @@ Imports Modulos.classPrincipal
 Namespace Financeiro.NET
 ''' <summary>
 ''' The banks (banco). A new bank takes its number as its id: the payment screens look the
-''' current accounts up by id_banco with the bank number they show (frmPagamento.3.vb,
-''' frmRecebimento.2.vb), so the two must agree.
+''' current accounts up by id_banco with the bank number they show (frmPagamento.SalvarPagamento.vb,
+''' frmRecebimento.Localizar.vb), so the two must agree.
 ''' </summary>
 Public Class frmCadastroBanco
 

@@ -7,7 +7,7 @@ Namespace Financeiro.NET
 Partial Public Class frmRecebimento
     Inherits System.Windows.Forms.Form
 
-    ' The handlers and routines below mirror frmPagamento (.3.vb/.4.vb/.5.vb) with the receiving
+    ' The handlers and routines below mirror frmPagamento (SalvarPagamento, Contabil, Navegacao) with the receiving
     ' side's tables: Outras/RecebimentosBaixa/Recebimentos/Receber, Contabilidade Tabela 6 and the
     ' rastreamento prefix "R ".
 

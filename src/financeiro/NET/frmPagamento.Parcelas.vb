@@ -7,7 +7,7 @@ Namespace Financeiro.NET
 Partial Public Class frmPagamento
     Inherits System.Windows.Forms.Form
 
-    ' The handlers and lookups below mirror frmRecebimento (.2.vb/.3.vb); the payment side reads
+    ' The handlers and lookups below mirror frmRecebimento (Localizar, Parcelas); the payment side reads
     ' Outros/VencimentosBaixa/Vencimentos/Pagar where the receipt reads Outras/RecebimentosBaixa/
     ' Recebimentos/Receber.
 
