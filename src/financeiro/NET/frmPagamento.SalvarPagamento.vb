@@ -12,9 +12,9 @@ Partial Public Class frmPagamento
         Dim QtdCusto As Double = 0
         Dim MTipo As String = ""
         Dim MValorCus As Double = 0, MValorVencido As Double = 0, ValorLiquidoPagar As Double = 0
-        Dim QtdValorTotalPagamento As Double = 0, ValorTotalVencimento As Double = 0
+        Dim IdPagamentoSalvo As Double = 0
         Dim MDataLanc As String = ""
-        Dim Query_Agencia As Integer
+        Dim IdLancamentoItem As Integer
         Dim MSucesso As Boolean = True
         Executar("START TRANSACTION", True, True, 0)
 
@@ -80,13 +80,9 @@ Partial Public Class frmPagamento
                 MSucesso = Executar(strSQL, True, True, 0) And MSucesso
 
                 For i As Integer = 0 To lvItem.Items.Count - 1
-                    QtdValorTotalPagamento += 1
-                Next i
-
-                For i As Integer = 0 To lvItem.Items.Count - 1
                     MValorVencido = lvItem.Items(i).SubItems(6).Text
                     ValorLiquidoPagar = MValorVencido - lvItem.Items(i).SubItems(5).Text
-                    Query_Agencia = lvItem.Items(i).SubItems(0).Text
+                    IdLancamentoItem = lvItem.Items(i).SubItems(0).Text
                     If MValorVencido = lvItem.Items(i).SubItems(5).Text Then
                         strSQL = " UPDATE Vencimentos "
                         strSQL = strSQL & " SET Finalizado = " & "'" & "S" & "', "
@@ -178,7 +174,7 @@ Partial Public Class frmPagamento
                             RsVenc.Close()
                         End If
                     End If
-                    SalvarContabil(Query_Agencia)
+                    SalvarContabil(IdLancamentoItem)
                 Next i
 
                 MTipo = "INSERT"
@@ -209,7 +205,7 @@ Partial Public Class frmPagamento
                 MSucesso = Executar(strSQL, True, True, 0) And MSucesso
 
                 For i As Integer = 0 To lvItem.Items.Count - 1
-                    Query_Agencia = lvItem.Items(i).SubItems(0).Text
+                    IdLancamentoItem = lvItem.Items(i).SubItems(0).Text
                     strSQL = " UPDATE Vencimentos "
                     strSQL = strSQL & " SET Finalizado = " & "'" & "S" & "', "
                     strSQL = strSQL & "     Pago = " & "'" & "S" & "'"
@@ -277,7 +273,7 @@ Partial Public Class frmPagamento
                         End If
                         RsVenc.Close()
                     End If
-                    If intIdEmpresa <> 204 Then SalvarContabil(Query_Agencia)
+                    If intIdEmpresa <> 204 Then SalvarContabil(IdLancamentoItem)
                 Next i
                 MTipo = "UPDATE"
             End If
@@ -303,13 +299,13 @@ Partial Public Class frmPagamento
             Else
                 classPrincipal.GravaRastreamento("P " & txtCodigoPrincipal.Text & " Foi Alterado")
             End If
-            ValorTotalVencimento = txtCodigoPrincipal.Text
+            IdPagamentoSalvo = txtCodigoPrincipal.Text
             MDataLanc = dtpData.Value
             LimparForm(Me)
             MsgBox("Dados salvos com sucesso.", MsgBoxStyle.Information, "Salvo.")
 
-            If (ValorTotalVencimento > 0) Then
-                frmContabilizacao.txtCodigoPrincipal.Text = ValorTotalVencimento
+            If (IdPagamentoSalvo > 0) Then
+                frmContabilizacao.txtCodigoPrincipal.Text = IdPagamentoSalvo
                 frmContabilizacao.txtValorCusto.Text = MValorCus
                 frmContabilizacao.dtDataLancamento.Value = MDataLanc
                 frmContabilizacao.LblStatus.Text = LblStatus.Text

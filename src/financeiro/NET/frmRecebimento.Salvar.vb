@@ -16,9 +16,9 @@ Partial Public Class frmRecebimento
         Dim MTipoOperacao As String = ""
         Dim MTipo As String = ""
         Dim MValorCus As Double = 0, MValorVencido As Double = 0, ValorLiquidoReceber As Double = 0
-        Dim ValorTotalVencimento As Double = 0
+        Dim IdPagamentoSalvo As Double = 0
         Dim MDataLanc As String = ""
-        Dim Query_Agencia As Integer
+        Dim IdLancamentoItem As Integer
         Dim idTipo As Double = Val(Mid(cmbTipoPagamento.Text, 1, 3))
         Dim MSucesso As Boolean = True
         Executar("START TRANSACTION", True, True, 0)
@@ -66,7 +66,7 @@ Partial Public Class frmRecebimento
                     Dim valorRecebido As Double = CDbl(lvItem.Items(i).SubItems(5).Text)
                     MValorVencido = lvItem.Items(i).SubItems(6).Text
                     ValorLiquidoReceber = MValorVencido - valorRecebido
-                    Query_Agencia = idLan
+                    IdLancamentoItem = idLan
                     If MValorVencido = valorRecebido Then
                         MSucesso = MSucesso And ExecutarParametros("UPDATE Recebimentos SET Finalizado = 'S', Pago = 'S' WHERE IdLancamentos = ? AND IdVencimentos = ?", idLan, idVenc)
                         MSucesso = MSucesso And ExecutarParametros("UPDATE Receber SET Finalizado = 'S' WHERE IdLancamento = ?", idLan)
@@ -81,7 +81,7 @@ Partial Public Class frmRecebimento
 
                     MSucesso = MSucesso And ExecutarParametros("INSERT INTO recebimentosbaixa (IdLancamentos, IdVencimentos, ValorBaixa, DataBaixa, TipoPagamento, IdOutros, Tipo, Finalizado, IdUsuario, DataInclusao, Descricao) VALUES (?, ?, ?, ?, ?, ?, 6, 'S', ?, NOW(), ?)",
                                        idLan, idVenc, valorRecebido, dtpData.Value.Date, idTipo, CDbl(txtCodigoPrincipal.Text), usuario.id, lvItem.Items(i).SubItems(4).Text)
-                    SalvarContabil(Query_Agencia)
+                    SalvarContabil(IdLancamentoItem)
                 Next i
 
                 MTipo = "INSERT"
@@ -95,13 +95,13 @@ Partial Public Class frmRecebimento
 
                 For i As Integer = 0 To lvItem.Items.Count - 1
                     Dim idLan As Double = CDbl(lvItem.Items(i).SubItems(0).Text)
-                    Query_Agencia = idLan
+                    IdLancamentoItem = idLan
                     MSucesso = MSucesso And ExecutarParametros("UPDATE Recebimentos SET Finalizado = 'S', Pago = 'S' WHERE IdLancamentos = ? AND IdVencimentos = ?", idLan, CDbl(lvItem.Items(i).SubItems(1).Text))
                     MSucesso = MSucesso And ExecutarParametros("UPDATE Receber SET Finalizado = 'S' WHERE IdLancamento = ?", idLan)
                     MSucesso = MSucesso And ExecutarParametros("INSERT INTO recebimentosbaixa (IdLancamentos, IdVencimentos, ValorBaixa, DataBaixa, TipoPagamento, IdOutros, Tipo, Finalizado, IdUsuario, DataInclusao, Descricao) VALUES (?, ?, ?, ?, ?, ?, 6, 'S', ?, NOW(), ?)",
                                        idLan, CDbl(lvItem.Items(i).SubItems(1).Text), CDbl(Trim(lvItem.Items(i).SubItems(5).Text)), dtpData.Value.Date, idTipo,
                                        CDbl(txtCodigoPrincipal.Text), usuario.id, lvItem.Items(i).SubItems(4).Text)
-                    If intIdEmpresa <> 204 Then SalvarContabil(Query_Agencia)
+                    If intIdEmpresa <> 204 Then SalvarContabil(IdLancamentoItem)
                 Next i
                 MTipo = "UPDATE"
             End If
@@ -127,13 +127,13 @@ Partial Public Class frmRecebimento
             Else
                 classPrincipal.GravaRastreamento("R " & txtCodigoPrincipal.Text & " Foi Alterado")
             End If
-            ValorTotalVencimento = txtCodigoPrincipal.Text
+            IdPagamentoSalvo = txtCodigoPrincipal.Text
             MDataLanc = dtpData.Value
             LimparForm(Me)
             MsgBox("Dados salvos com sucesso.", MsgBoxStyle.Information, "Salvo.")
 
-            If (ValorTotalVencimento > 0) Then
-                frmContabilizacao.txtCodigoPrincipal.Text = ValorTotalVencimento
+            If (IdPagamentoSalvo > 0) Then
+                frmContabilizacao.txtCodigoPrincipal.Text = IdPagamentoSalvo
                 frmContabilizacao.txtValorCusto.Text = MValorCus
                 frmContabilizacao.dtDataLancamento.Value = MDataLanc
                 frmContabilizacao.LblStatus.Text = LblStatus.Text
