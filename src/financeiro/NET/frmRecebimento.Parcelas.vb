@@ -80,7 +80,7 @@ Partial Public Class frmRecebimento
         Me.Close()
     End Sub
 
-    Private Sub frmPagamento_KeyDown(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
+    Private Sub frmRecebimento_KeyDown(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         Select Case e.KeyCode
             ' Enter moves focus to the next control, like Tab.
             Case Keys.Enter
