@@ -77,7 +77,7 @@ Partial Public Class frmPagamento
         ' With the INNER JOIN, a payable without a matching entrada row returns nothing, and the
         ' default supplier account is kept.
         strSQL += "INNER JOIN " & strBD_Almox & ".entrada e on (e.id = p.id_origem) " & vbNewLine
-        strSQL += " WHERE p.IdLancamento = " & CType(idLancamento, String)
+        strSQL += " WHERE p.IdLancamento = " & idLancamento
         If Consultar(strSQL, rsLancamento, True, True) Then
             If rsLancamento.RecordCount > 0 Then
                 ' A null flag counts as 0. Only a flag of exactly 1 switches to the entry's
@@ -171,7 +171,7 @@ Partial Public Class frmPagamento
                 strSQL = "insert into contabilidade Set "
                 strSQL += "Tabela= 5,"
                 strSQL += "IdTabela=" & idPagamento & ","
-                strSQL += "IdContabil=" & CType(idContaJuros, String) & ","
+                strSQL += "IdContabil=" & idContaJuros & ","
                 strSQL += "ContaContabil='" & TextoSql(contaJuros) & "',"
                 strSQL += "Descricao='" & TextoSql(Trim(descricaoJuros)) & "',"
                 strSQL += "IdChave= 1,"
@@ -211,7 +211,7 @@ Partial Public Class frmPagamento
                 strSQL = "insert into contabilidade Set "
                 strSQL += "Tabela= 5,"
                 strSQL += "IdTabela=" & idPagamento & ","
-                strSQL += "IdContabil=" & CType(idContaJuros, String) & ","
+                strSQL += "IdContabil=" & idContaJuros & ","
                 strSQL += "ContaContabil='" & TextoSql(contaJuros) & "',"
                 strSQL += "Descricao='" & TextoSql(Trim(descricaoJuros)) & "',"
                 strSQL += "IdChave= 1,"
@@ -251,7 +251,7 @@ Partial Public Class frmPagamento
                 strSQL = "insert into contabilidade Set "
                 strSQL += "Tabela= 5,"
                 strSQL += "IdTabela=" & idPagamento & ","
-                strSQL += "IdContabil=" & CType(idContaJuros, String) & ","
+                strSQL += "IdContabil=" & idContaJuros & ","
                 strSQL += "ContaContabil='" & TextoSql(contaJuros) & "',"
                 strSQL += "Descricao='" & TextoSql(Trim(descricaoJuros)) & "',"
                 strSQL += "IdChave= 1,"
@@ -269,7 +269,7 @@ Partial Public Class frmPagamento
             strSQL = "insert into contabilidade Set "
             strSQL += "Tabela= 5,"
             strSQL += "IdTabela=" & idPagamento & ","
-            strSQL += "IdContabil=" & CType(idContaForn, String) & ","
+            strSQL += "IdContabil=" & idContaForn & ","
             strSQL += "ContaContabil='" & TextoSql(contaForn) & "',"
             strSQL += "Descricao='" & TextoSql(Trim(descricaoForn)) & "',"
             strSQL += "IdChave= 1,"
@@ -286,7 +286,7 @@ Partial Public Class frmPagamento
             strSQL = "insert into contabilidade Set "
             strSQL += "Tabela= 5,"
             strSQL += "IdTabela=" & idPagamento & ","
-            strSQL += "IdContabil=" & CType(idContaBanco, String) & ","
+            strSQL += "IdContabil=" & idContaBanco & ","
             strSQL += "ContaContabil='" & TextoSql(contaBanco) & "',"
             strSQL += "Descricao='" & TextoSql(Trim(descricaoBanco)) & "',"
             strSQL += "IdChave= 1,"
@@ -492,7 +492,7 @@ Partial Public Class frmPagamento
     ''' zero-padded to five digits, for example 42 as 00042, with the description upper-cased.
     ''' </summary>
     Public Sub LocalizarHistorico(ByVal id As Double)
-        Dim strSQL As String = "Select descricao from " & strBD_Contab & ".historico_padrao where id=" & CType(id, String) & " And ativo=1"
+        Dim strSQL As String = "Select descricao from " & strBD_Contab & ".historico_padrao where id=" & id & " And ativo=1"
         Dim rs As New Recordset
         txtCodigoHistorico.Text = ""
         txtHistorico.Text = ""
