@@ -63,7 +63,7 @@ Public Class frmContasContabil
                     item.SubItems.Add(Format((objRsContasContabil.Fields("DataLancamento").Value), "dd/MM/yyyy"))
                     item.SubItems.Add(objRsContasContabil.Fields("Descricao").Value.ToString())
                     ' The value is shown with two decimals and group separators.
-                    item.SubItems.Add(Format(CType(objRsContasContabil.Fields("ValorDocumento").Value.ToString(), Object), "Standard"))
+                    item.SubItems.Add(Format(objRsContasContabil.Fields("ValorDocumento").Value.ToString(), "Standard"))
                     If Not IsDBNull(objRsContasContabil.Fields("NomeFornecedor").Value.ToString()) Then
                         item.SubItems.Add(objRsContasContabil.Fields("NomeFornecedor").Value.ToString())
                     Else
