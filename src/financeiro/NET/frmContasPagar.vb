@@ -465,17 +465,13 @@ Public Class frmContasPagar
         Dim fornecedor As String = ""
         Dim NumDocumento As String = ""
         Dim fonteItem As New Font("arial", 8, FontStyle.Regular)
-        Dim indiceItem As Integer = 0
         ' percorre o ListView, "escrevendo" os valores de cada linha
         For Each item As ListViewItem In lvListaContasPagar.Items
-            If indiceItem < indiceImpressao Then
-                indiceItem = indiceItem + 1
-                Continue For
-            End If
+            If item.Index < indiceImpressao Then Continue For
             ' calcula a posição vertical da linha
             saltoLinha = y + (cont * fonte.GetHeight(e.Graphics))
             If cont > 0 AndAlso saltoLinha + fonte.GetHeight(e.Graphics) > e.MarginBounds.Bottom Then
-                indiceImpressao = indiceItem
+                indiceImpressao = item.Index
                 e.HasMorePages = True
                 Exit For
             End If
@@ -563,12 +559,8 @@ Public Class frmContasPagar
                            Brushes.Black, _
                            x + 480, saltoLinha, New StringFormat())
             cont = cont + 1
-            indiceItem = indiceItem + 1
 
         Next
-        If Not e.HasMorePages Then
-            indiceImpressao = 0
-        End If
         fonteItem.Dispose()
         frm.Close()
     End Sub

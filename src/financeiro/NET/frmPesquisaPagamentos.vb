@@ -244,20 +244,17 @@ Public Class frmPesquisaPagamentos
         Dim strFavorecido As String = ""
         Dim strNumDoc As String = ""
 
-        Dim intIndice As Integer = 0
         Dim fonteLinha As New System.Drawing.Font("arial", 8, FontStyle.Regular)
         For Each Item As ListViewItem In lvListaPagamentos.Items
 
-            If intIndice < intItemImpressao Then
-                intIndice = intIndice + 1
-                Continue For
-            End If
+            If Item.Index < intItemImpressao Then Continue For
 
             ' Rows start at the top margin and move down one line of the list font per item.
             ' Rows that do not fit continue on the next page.
             intAltura = intQuebraCol + (z * fonte.GetHeight(e.Graphics))
 
             If z > 0 AndAlso intAltura + fonte.GetHeight(e.Graphics) > e.MarginBounds.Bottom Then
+                intItemImpressao = Item.Index
                 e.HasMorePages = True
                 Exit For
             End If
@@ -293,12 +290,7 @@ Public Class frmPesquisaPagamentos
             '*** descrição ***'
             e.Graphics.DrawString(strDescricao, fonteLinha, Brushes.Black, sMargem + 580, intAltura, New StringFormat)
             z = z + 1
-            intIndice = intIndice + 1
-            intItemImpressao = intIndice
         Next
-        If Not e.HasMorePages Then
-            intItemImpressao = 0
-        End If
         fonteLinha.Dispose()
         frmEspera.Close()
 
