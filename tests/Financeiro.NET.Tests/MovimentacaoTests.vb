@@ -188,6 +188,8 @@ Public Class MovimentacaoTests
                 Assert.Equal("500.00|0.00|-500.00", Valor("select concat(credito, '|', debito, '|', saldo_atual) from saldo where anomes = ? and tipo = 'R' and id_conta = 3", CInt(aberto)))
                 Assert.Equal("3", Valor("select count(distinct tipo) from saldo where anomes = ?", CInt(aberto)))
                 Assert.Equal("500.00", Valor("select credito from saldo_diario where anomes = ? and id_conta = 3 and data = ?", CInt(aberto), ultimoDia))
+                ' Each day holds only that day's postings: the month's daily credits add up to the journal's.
+                Assert.Equal(Valor("select sum(t.valor) from diario_det t join diario d on d.id = t.id_diario where t.id_conta = 3 and t.deb_cred = 'C' and d.data between ? and ?", inicio, ultimoDia), Valor("select sum(credito) from saldo_diario where anomes = ? and id_conta = 3", CInt(aberto)))
             End Using
 
             Using programa As New ProgramaDeTeste()

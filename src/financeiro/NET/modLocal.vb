@@ -347,8 +347,8 @@ Module modLocal
 
         If classMySQL.Consultar(pSql, rst, True, True) Then
             If rst.RecordCount > 0 Then
-                mes_contabil = rst.Fields("mes_contabil").Value
-                ano_contabil = rst.Fields("ano_contabil").Value
+                If Not IsDBNull(rst.Fields("mes_contabil").Value) Then mes_contabil = rst.Fields("mes_contabil").Value
+                If Not IsDBNull(rst.Fields("ano_contabil").Value) Then ano_contabil = rst.Fields("ano_contabil").Value
             End If
         End If
 
@@ -489,7 +489,7 @@ Module modLocal
         Do While dt_inicial <= dt_final
 
             pSql = "SELECT id_conta,conta_formatada,SUM(valor) AS valor,deb_cred, descricao_conta FROM diario_det, diario "
-            pSql = pSql & "WHERE diario.data BETWEEN '" & Format(dt_inicial, "yyyy-MM-dd") & "' AND '" & Format(dt_final, "yyyy-MM-dd") & "' AND diario.id=diario_det.id_diario "
+            pSql = pSql & "WHERE diario.data BETWEEN '" & Format(dt_inicial, "yyyy-MM-dd") & "' AND '" & Format(dt_inicial, "yyyy-MM-dd") & "' AND diario.id=diario_det.id_diario "
             pSql = pSql & " and id_conta>0 "
             pSql = pSql & "GROUP BY id_conta, deb_cred"
 
@@ -1492,6 +1492,9 @@ Module modLocal
                                 Try
                                     If pSql.Contains("{arquivamento_eletronico}") Then
                                         pSql = Replace(pSql, "{arquivamento_eletronico}", GetConfig("integracao.bd.arquivamento_eletronico", Nothing, "", ""))
+                                    End If
+                                    If pSql.Contains("{fatwin}") Then
+                                        pSql = Replace(pSql, "{fatwin}", GetConfig("integracao.bd.fatwin", Nothing, "", ""))
                                     End If
                                     If pSql.Contains("{medicao}") Then
                                         pSql = Replace(pSql, "{medicao}", GetConfig("integracao.bd.medicao", Nothing, "", ""))
