@@ -108,8 +108,23 @@ Public Class ListasTests
     End Sub
 
     <Fact>
-    Public Sub ListaAReceberMostraSoAsParcelasDaUltimaPesquisa()
+    Public Sub ListaAReceberMostraSoAsParcelasDaUltimaPesquisaEAvisaDaDataErrada()
         Lista("PesquisaLançÀReceberToolStripMenuItem", "frmContasReceber", "lvListaContasReceber", True, total:="lblTotalReceber")
+
+        ' A date that does not exist: the screen says so, and no error reaches the program.
+        Using programa As New ProgramaDeTeste()
+            Dim form As String = "frmContasReceber"
+            Dim l = Abrir(programa, "PesquisaLançÀReceberToolStripMenuItem", form)
+            l.Definir(form, "txtDt_inicio", "31/02/2026")
+            l.Definir(form, "txtDt_fim", "31/02/2026")
+            Dim ponto As String = programa.Criar(Of ControleDasTelas)().NaTela(form, "btPesquisar")
+            Process.Start("xdotool", "mousemove " & ponto & " click 1").WaitForExit()
+            ProgramaDeTeste.Esperar(Function()
+                                        l.Responder()
+                                        Return l.Mensagens().Length > 0 OrElse programa.Terminou()
+                                    End Function, "a data errada não foi avisada")
+            Assert.Equal({"App"}, l.Mensagens())
+        End Using
     End Sub
 
     <Fact>

@@ -40,9 +40,13 @@ Public Class frmContasReceber
         ' strBD_Fornecedor.
         strSql += " LEFT JOIN " & strBD_Fornecedor & ".`fornecedor` fornec ON receber.Fornecedor = fornec.Id "
         If Len(Trim(Replace(Me.txtDt_inicio.Text, "/", ""))) > 0 And Len(Trim(Replace(Me.txtDt_fim.Text, "/", ""))) > 0 Then
+            If Not IsDate(Me.txtDt_inicio.Text) Or Not IsDate(Me.txtDt_fim.Text) Then
+                MsgBox("Data inválida.", MsgBoxStyle.Exclamation)
+                Exit Sub
+            End If
             ' Convert.ToDateTime reads the masked dd/MM/yyyy text in the current culture. The
             ' yyyy-MM-dd output is what the database compares against. BETWEEN includes both end
-            ' dates, and an impossible date such as 31/02/2024 throws here.
+            ' dates.
             strSql += " Where Recebimentos.DataVencimento BETWEEN """ & Format(Convert.ToDateTime(Me.txtDt_inicio.Text), "yyyy-MM-dd") & """ AND """ & Format(Convert.ToDateTime(Me.txtDt_fim.Text), "yyyy-MM-dd") & """ "
         Else
             ' The bare column keeps a WHERE in place, so the And conditions below always have a
