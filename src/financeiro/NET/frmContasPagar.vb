@@ -367,6 +367,8 @@ Public Class frmContasPagar
         If PrintDialog1.ShowDialog = Windows.Forms.DialogResult.OK Then
             ' impressão
             indiceImpressao = 0
+            ' Landscape: the four last columns are printed after Status.
+            PrintDocument1.DefaultPageSettings.Landscape = True
             PrintDocument1.Print()
         End If
     End Sub
@@ -437,22 +439,22 @@ Public Class frmContasPagar
         e.Graphics.DrawString("Juro", _
                       New Font("arial", 9, FontStyle.Bold), _
                       Brushes.Black, _
-                      margemEsq + 480, 80, New StringFormat())
+                      margemEsq + 733, 80, New StringFormat())
 
         e.Graphics.DrawString("Desconto", _
                       New Font("arial", 9, FontStyle.Bold), _
                       Brushes.Black, _
-                      margemEsq + 480, 80, New StringFormat())
+                      margemEsq + 793, 80, New StringFormat())
 
         e.Graphics.DrawString("Taxa", _
                       New Font("arial", 9, FontStyle.Bold), _
                       Brushes.Black, _
-                      margemEsq + 480, 80, New StringFormat())
+                      margemEsq + 863, 80, New StringFormat())
 
         e.Graphics.DrawString("Valor Venc. R$", _
                       New Font("arial", 9, FontStyle.Bold), _
                       Brushes.Black, _
-                      margemEsq + 480, 80, New StringFormat())
+                      margemEsq + 923, 80, New StringFormat())
 
 
         ' variáveis auxiliares
@@ -541,23 +543,23 @@ Public Class frmContasPagar
             e.Graphics.DrawString(item.SubItems(8).Text, _
                                fonteItem, _
                                Brushes.Black, _
-                               x + 480, saltoLinha, New StringFormat())
+                               x + 733, saltoLinha, New StringFormat())
 
             e.Graphics.DrawString(item.SubItems(9).Text, _
                            fonteItem, _
                            Brushes.Black, _
-                           x + 480, saltoLinha, New StringFormat())
+                           x + 793, saltoLinha, New StringFormat())
 
             e.Graphics.DrawString(item.SubItems(10).Text, _
                            fonteItem, _
                            Brushes.Black, _
-                           x + 480, saltoLinha, New StringFormat())
+                           x + 863, saltoLinha, New StringFormat())
 
 
             e.Graphics.DrawString(item.SubItems(11).Text, _
                            fonteItem, _
                            Brushes.Black, _
-                           x + 480, saltoLinha, New StringFormat())
+                           x + 923, saltoLinha, New StringFormat())
             cont = cont + 1
 
         Next
