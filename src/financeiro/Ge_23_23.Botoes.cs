@@ -663,7 +663,7 @@ namespace financeiro
 
                                 PedidoComCupom = false;
 
-                                if (lblUso.Visible == false)
+                                if (lblUso.Visible == false && dts4.pedido.Rows.Count > 0)
                                 {
                                     if ((int)dts4.pedido.Rows[0]["pedido"] != 0)
                                     {
@@ -683,7 +683,7 @@ namespace financeiro
                         {
                             PedidoComCupom = false;
 
-                            if (lblUso.Visible == false)
+                            if (lblUso.Visible == false && dts4.pedido.Rows.Count > 0)
                             {
                                 if ((int)dts4.pedido.Rows[0]["pedido"] != 0)
                                 {
@@ -712,7 +712,7 @@ namespace financeiro
 
                                 PedidoComCupom = false;
 
-                                if (lblUso.Visible == false)
+                                if (lblUso.Visible == false && dts4.pedido.Rows.Count > 0)
                                 {
                                     if ((int)dts4.pedido.Rows[0]["pedido"] != 0)
                                     {
@@ -732,7 +732,7 @@ namespace financeiro
                         {
                             PedidoComCupom = false;
 
-                            if (lblUso.Visible == false)
+                            if (lblUso.Visible == false && dts4.pedido.Rows.Count > 0)
                             {
                                 if ((int)dts4.pedido.Rows[0]["pedido"] != 0)
                                 {
