@@ -152,7 +152,7 @@ namespace financeiro
                                 " true AS situacao_caixa, c.* " +
                                 "  FROM corrente c, caixa_movimento cx, titulos t, contas co, tabelasitens ti " +
                                 " WHERE c.empresa_id = " + Empresa_id + "" +
-                                "   " + filtro.Replace("c6.data","c.data") + filtros_titulares + 
+                                "   " + filtro.Replace("c6.data","c.data") + filtros_titulares + filtros +
                                 "   AND cx.empresa_id = c.empresa_id  " +
                                 "   AND t.record_id = c.titulo " +
                                 "   AND cx.empresa_id = c.empresa_id  " +

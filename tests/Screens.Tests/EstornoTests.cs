@@ -17,8 +17,10 @@ namespace Screens.Tests
         public void Fi_04_00_estorna_a_baixa_do_titulo_e_reabre_o_titulo()
         {
             // Title 5000 (record 1, 400,00) was settled into the bank by posting 13.
-            using (new Retrato(new string[0], "titulos WHERE record_id = 1", "corrente WHERE nrocomum = 13", "caixa_movimento WHERE numero = 13"))
+            // 5101 (record 101), settled in part by posting 103, is marked as imported (IMP.): a search for 5000 leaves it out.
+            using (new Retrato(new string[0], "titulos WHERE record_id IN (1, 101)", "corrente WHERE nrocomum = 13", "caixa_movimento WHERE numero = 13"))
             {
+                sql.RetornaUpdate("UPDATE titulos SET complemento = 'IMP. NF 310' WHERE record_id = 101");
                 Tela.LimpaMensagens();
                 var tela = (financeiro.Fi_04_00)Tela.Executa(() => Principal.Abre().AbrirPrograma("Fi_04_00"));
                 Tela.Processa();
