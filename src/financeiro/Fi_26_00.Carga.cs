@@ -577,8 +577,10 @@ namespace financeiro
 
             // Both sides are rounded to cents before comparing, so floating-point noise does not
             // reject an exact remainder. For example, with ValorPedido 100 and Saldo 40, the most
-            // allowed is 60.00, and entering 60.01 resets the field to 60.00.
-            if(Math.Round(Convert.ToDouble(txtValor.Text),2) > Math.Round(ValorPedido - Saldo, 2))
+            // allowed is 60.00, and entering 60.01 resets the field to 60.00; so does an amount that
+            // is not a number.
+            double valor_digitado;
+            if(!double.TryParse(txtValor.Text, out valor_digitado) || Math.Round(valor_digitado,2) > Math.Round(ValorPedido - Saldo, 2))
             {
                 MessageBox.Show("O valor não pode ser maior que a venda ou que a soma das formas de pagamento!", "Valor incorreto!", MessageBoxButtons.OK, MessageBoxIcon.Information);
                 txtValor.Text = ((ValorPedido - Saldo)).ToString("n2");

@@ -472,7 +472,9 @@ namespace financeiro
                 txtValor.Text = "0,00";
             }
 
-            GerarPix(txtChavePix.Text.Trim(), nome_pix, cidade_pix, Convert.ToDouble(txtValor.Text));
+            double valor;
+            if (double.TryParse(txtValor.Text, out valor))
+                GerarPix(txtChavePix.Text.Trim(), nome_pix, cidade_pix, valor);
         }
 
         private void btnChavesPIX_Click(object sender, EventArgs e)

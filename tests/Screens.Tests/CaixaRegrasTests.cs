@@ -123,6 +123,14 @@ namespace Screens.Tests
                     Tela.Chama(tela, "btnSalvar_Click", tela, EventArgs.Empty);
                 });
                 Assert.Equal("O valor não pode ser maior que a venda ou que a soma das formas de pagamento!", Tela.UltimaMensagem());
+                Tela.LimpaMensagens();
+                Tela.Executa(() =>
+                {
+                    tela.txtValor.Text = "abc";
+                    Tela.Chama(tela, "btnSalvar_Click", tela, EventArgs.Empty);
+                });
+                Assert.Equal(new[] { "O valor não pode ser maior que a venda ou que a soma das formas de pagamento!" }, Tela.Mensagens);
+                Assert.Equal("640,00", tela.txtValor.Text);
 
                 Tela.Executa(() =>
                 {
