@@ -157,6 +157,7 @@ namespace financeiro
                         dr["filho"] = 0;
                         ListaContas.Rows.Add(dr);
                         ListContas.Items.Add(dts1.contas.Rows[i]["descricao"].ToString().Trim());
+                        numeroContas++;
                     }
                 }
             }
@@ -404,13 +405,13 @@ namespace financeiro
             if (DialogResult.Yes == MessageBox.Show("Deseja limpar a lista ?", "Atenção...", MessageBoxButtons.YesNo, MessageBoxIcon.Information))
             {
                 // Clear empties ListaContas completely, including rows pending deletion.
-                // numeroContas is not reset here.
                 ListaContas.Clear();
                 auxiliares = "";
                 ListContas.Items.Clear(); btnLimparLista.Enabled = false;
                 btnPadrao.Enabled = false;
                 SubConta = false;
                 btnDelete.Enabled = false;
+                numeroContas = 0; comboContasAdd.Enabled = true;
             }
         }
 
@@ -1089,13 +1090,14 @@ namespace financeiro
                 }
                 // The interest and discount accounts from parameters 23 and 24 take this branch.
                 // It lists each entry with lines of the same nrocomum, titulo and historico_id,
-                // and ContraPartida is not reloaded here. The later relabelling loop still reads
-                // the previous ContraPartida and looks for columns such as "baixa" and "id".
+                // and ContraPartida is reloaded for the relabelling loop below, as for a plain
+                // account.
                 if (Convert.ToInt64(combo_conta.SelectedValue) == contaDesconto || Convert.ToInt64(combo_conta.SelectedValue) == contaJuro)
                 {
                     dts1.corrente.Clear();
                     DataTable Extrato = sql_.RetornaDataSet(" SELECT DISTINCT  c.record_id,c.nrocomum,tb.descricao,c.nome_conta AS conta,c1.data,c1.complemento,c1.historico_id,  c1.nome_conta,c1.auxiliar_conta,c.valor,c.baixa  From corrente c,corrente c1,tabelasitens tb  Where  c.empresa_id = " + Empresa + " AND  c.auxiliar_conta =" + Convert.ToInt64(combo_conta.SelectedValue).ToString() + " AND  c.situacao = true AND c.data BETWEEN " + dataInicial + " AND " + dataFinal + " AND  c1.empresa_id = c.empresa_id AND  c1.nrocomum = c.nrocomum AND  c1.situacao = true AND  c1.titulo = c.titulo AND  c1.historico_id = c.historico_id AND  tb.tabela_id = 31 AND  tb.item = c1.historico_id  ORDER BY c1.data ").Tables[0];
                     dts1.corrente.Merge(Extrato);
+                    ContraPartida.Clear(); ContraPartida = sql_.RetornaDataSet("SELECT tb.descricao,c.nome_conta ,c.valor,c.complemento,c.data,c.nrocomum, c.record_id AS id,c.contra,c.historico_id From corrente c,tabelasitens tb  Where c.empresa_id =  " + Empresa + " AND c.situacao = true  AND c.data BETWEEN " + dataInicial + " AND " + dataFinal + " AND tb.tabela_id = 31  AND tb.item = c.historico_id  order by c.nrocomum ").Tables[0];
 
                 }
                 else if ((bool)dts1.contas.Rows[combo_conta.SelectedIndex]["sub_conta"] == false)
@@ -1350,9 +1352,8 @@ namespace financeiro
                     }
                  
 
-                    // This uses combo_conta, the single-account combo, to choose the relabelling
-                    // mode. It does not use the list's SubConta flag.
-                    if ((bool)dts1.contas.Rows[combo_conta.SelectedIndex]["sub_conta"] == false)
+                    // The list's SubConta flag chooses the relabelling mode, as it chose the query.
+                    if (SubConta == false)
                     {
                         for (int a = 0; a < dts1.corrente.Rows.Count; a++)
                         {
@@ -1491,20 +1492,19 @@ namespace financeiro
         {
             double Valor = 0;
 
-            // numeroContas is raised by btnAdd_Click and btnAddAllContas_Click. It is reset to
-            // zero only when the list empties through btnDelete_Click. Defaults loaded by
-            // CarregaPadrao do not raise it, so with only the saved defaults in the list, no
-            // per-account totals are produced.
+            // numeroContas is raised by btnAdd_Click, btnAddAllContas_Click and CarregaPadrao. It
+            // is reset to zero when the list empties through btnDelete_Click or btnLimparLista_Click.
             if (numeroContas > 0)
             {
                 for (int i = 0; i < ListaContas.Rows.Count; i++)
                 {
                     Valor = 0;
-                    // Builds a DataTable.Select filter from the list row's "auxiliar". Rows
-                    // already marked Deleted by btnDelete_Click are not skipped here, so reading
-                    // the field of such a row throws. When "auxiliar" is empty, the filter becomes
-                    // "auxiliar_conta =" and Select fails to parse it.
-                    DataRow[] rows = dts1.corrente.Select("auxiliar_conta =" + ListaContas.Rows[i]["auxiliar"]?.ToString());
+                    // Builds a DataTable.Select filter from the list row's "auxiliar", or from its
+                    // client ("filho") in a sub-account list, whose rows carry the counterpart's
+                    // auxiliar_conta. Rows already marked Deleted by btnDelete_Click are not
+                    // skipped here, so reading the field of such a row throws. When "auxiliar" is
+                    // empty, the filter becomes "auxiliar_conta =" and Select fails to parse it.
+                    DataRow[] rows = dts1.corrente.Select(SubConta ? "diversos_id =" + ListaContas.Rows[i]["filho"]?.ToString() : "auxiliar_conta =" + ListaContas.Rows[i]["auxiliar"]?.ToString());
                     if (rows.Count() > 0)
                     {
                         for (int j = 0; j < rows.Count(); j++)
@@ -1528,17 +1528,19 @@ namespace financeiro
                             // The trailing "_" is added to conta_. Sorting on "conta_,data" then
                             // puts each account's TOTAL row right after that account's own
                             // entries. For example, "CAIXA  - 10_" sorts after every "CAIXA  - 10"
-                            // row.
-                            row["conta_"] = ListaContas.Rows[i]["descricao"]?.ToString() + "_";
+                            // row. A single-account statement has no conta_ column.
+                            if (dts1.corrente.Columns.Contains("conta_")) row["conta_"] = ListaContas.Rows[i]["descricao"]?.ToString() + "_";
                             row["nome_conta"] = ListaContas.Rows[i]["descricao"]?.ToString() + "_";
+                            // A client's total sorts after the client's rows, as those of "Selecionar todas".
+                            if (SubConta) { row["diversos_id"] = ListaContas.Rows[i]["filho"]; row["conta_"] = rows[0]["conta_"] + "_"; }
                             dts1.corrente.Rows.Add(row);
                         }
                     }
                 }
             }
 
-            // Per-client totals are only built when "Selecionar todas" is checked. Sub-accounts
-            // added one by one get only the per-account totals above.
+            // Per-client totals of every client are only built when "Selecionar todas" is checked.
+            // Sub-accounts added one by one get the totals of their list entries above.
             if (SubConta)
             {
 
@@ -1726,9 +1728,9 @@ namespace financeiro
                 // "valor" is the signed amount as seen from the client sub-account. Its sign and
                 // source (own value or counterpart value) depend on historico_id and on the contra
                 // flag; the counterpart row c1 comes from the same nrocomum with the opposite
-                // contra. Unlike the single-account query, historico_id 23 and 24 are not in the
-                // last group, so such rows get a null valor here.
-                Extrato = sql_.RetornaDataSet(" SELECT  c.diversos_id, c.record_id AS id,c.nrocomum,tb.descricao,c.nome_conta AS conta,c.data,c1.complemento,c1.historico_id,c1.nome_conta,  c1.auxiliar_conta,c1.valor AS valor_contra,c.valor AS valorsem_imposto,c.nrocomum,c.valor AS saldoInicial,d.nome AS conta_,  CASE WHEN  c.historico_id in (3,8,10,11,12,5,17) AND c.contra = false THEN  c.valor   WHEN c.historico_id in (3,8,10,11,12,5,17) AND c.contra = true THEN -c1.valor   WHEN  c.historico_id in (2) AND c.contra = false THEN  c.valor   WHEN c.historico_id in (2) AND c.contra = true THEN c1.valor   WHEN c.historico_id in (6,1) AND c.contra = false THEN - c1.valor  WHEN c.historico_id in (6,1) AND c.contra = true THEN c.valor END AS valor, tb2.descricao as forma_pagto  FROM corrente c, corrente c1, tabelasitens tb,diversos d,tabelasitens tb2  WHERE tb2.item = c.tipo AND tb2.tabela_id = 25 AND c.empresa_id =" + Empresa + " AND c1.empresa_id =c.empresa_id  AND c.auxiliar_conta in(" + listaAuxiliares + ") AND c.diversos_id in (" + listaSubContas + ") AND c.data Between " + dataInicial + " AND  " + dataFinal + " AND c1.nrocomum = c.nrocomum  AND c1.contra != c.contra  AND tb.tabela_id = 31    AND tb.item = c1.historico_id AND c.situacao = true  AND c1.situacao = true  AND d.record_id = c.diversos_id  ORDER BY c.data ").Tables[0];
+                // contra. As in the single-account query, historico_id 23 and 24 are in the last
+                // group.
+                Extrato = sql_.RetornaDataSet(" SELECT  c.diversos_id, c.record_id AS id,c.nrocomum,tb.descricao,c.nome_conta AS conta,c.data,c1.complemento,c1.historico_id,c1.nome_conta,  c1.auxiliar_conta,c1.valor AS valor_contra,c.valor AS valorsem_imposto,c.nrocomum,c.valor AS saldoInicial,d.nome AS conta_,  CASE WHEN  c.historico_id in (3,8,10,11,12,5,17) AND c.contra = false THEN  c.valor   WHEN c.historico_id in (3,8,10,11,12,5,17) AND c.contra = true THEN -c1.valor   WHEN  c.historico_id in (2) AND c.contra = false THEN  c.valor   WHEN c.historico_id in (2) AND c.contra = true THEN c1.valor   WHEN c.historico_id in (6,1,23,24) AND c.contra = false THEN - c1.valor  WHEN c.historico_id in (6,1,23,24) AND c.contra = true THEN c.valor END AS valor, tb2.descricao as forma_pagto  FROM corrente c, corrente c1, tabelasitens tb,diversos d,tabelasitens tb2  WHERE tb2.item = c.tipo AND tb2.tabela_id = 25 AND c.empresa_id =" + Empresa + " AND c1.empresa_id =c.empresa_id  AND c.auxiliar_conta in(" + listaAuxiliares + ") AND c.diversos_id in (" + listaSubContas + ") AND c.data Between " + dataInicial + " AND  " + dataFinal + " AND c1.nrocomum = c.nrocomum  AND c1.contra != c.contra  AND tb.tabela_id = 31    AND tb.item = c1.historico_id AND c.situacao = true  AND c1.situacao = true  AND d.record_id = c.diversos_id  ORDER BY c.data ").Tables[0];
                 dts1.corrente.Merge(Extrato, true, MissingSchemaAction.Add);
 
                 for (int i = 0; i < dts1.corrente.Rows.Count; i++)
