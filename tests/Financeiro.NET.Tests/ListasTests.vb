@@ -102,6 +102,19 @@ Public Class ListasTests
         End Using
     End Sub
 
+    ''' <summary>Types 31/02/2026 into both period boxes and clicks btPesquisar with the mouse, as the user does (an
+    ''' error then leaves the click's handler), until a message box is shown or the program ends.</summary>
+    Private Shared Sub PesquisarComDataErrada(programa As ProgramaDeTeste, l As ControleDosLancamentos, form As String)
+        l.Definir(form, "txtDt_inicio", "31/02/2026")
+        l.Definir(form, "txtDt_fim", "31/02/2026")
+        Dim ponto As String = programa.Criar(Of ControleDasTelas)().NaTela(form, "btPesquisar")
+        Process.Start("xdotool", "mousemove " & ponto & " click 1").WaitForExit()
+        ProgramaDeTeste.Esperar(Function()
+                                    l.Responder()
+                                    Return l.Mensagens().Length > 0 OrElse programa.Terminou()
+                                End Function, "a data errada não teve resposta")
+    End Sub
+
     <Fact>
     Public Sub ListaAPagarMostraSoAsParcelasDaUltimaPesquisa()
         Lista("PesquisaLançamentoToolStripMenuItem", "frmContasPagar", "lvListaContasPagar", True, total:="lblTotalPagar")
@@ -115,14 +128,7 @@ Public Class ListasTests
         Using programa As New ProgramaDeTeste()
             Dim form As String = "frmContasReceber"
             Dim l = Abrir(programa, "PesquisaLançÀReceberToolStripMenuItem", form)
-            l.Definir(form, "txtDt_inicio", "31/02/2026")
-            l.Definir(form, "txtDt_fim", "31/02/2026")
-            Dim ponto As String = programa.Criar(Of ControleDasTelas)().NaTela(form, "btPesquisar")
-            Process.Start("xdotool", "mousemove " & ponto & " click 1").WaitForExit()
-            ProgramaDeTeste.Esperar(Function()
-                                        l.Responder()
-                                        Return l.Mensagens().Length > 0 OrElse programa.Terminou()
-                                    End Function, "a data errada não foi avisada")
+            PesquisarComDataErrada(programa, l, form)
             Assert.Equal({"App"}, l.Mensagens())
         End Using
     End Sub
@@ -152,15 +158,7 @@ Public Class ListasTests
         Using programa As New ProgramaDeTeste()
             Dim form As String = "frmPesquisaPagamentos"
             Dim l = Abrir(programa, "PagasListagemToolStripMenuItem", form)
-            l.Definir(form, "txtDt_inicio", "31/02/2026")
-            l.Definir(form, "txtDt_fim", "31/02/2026")
-            ' Clicked with the mouse, as the user does: the error leaves the click's handler.
-            Dim ponto As String = programa.Criar(Of ControleDasTelas)().NaTela(form, "btPesquisar")
-            Process.Start("xdotool", "mousemove " & ponto & " click 1").WaitForExit()
-            ProgramaDeTeste.Esperar(Function()
-                                        l.Responder()
-                                        Return l.Mensagens().Length > 0 OrElse programa.Terminou()
-                                    End Function, "o erro não foi mostrado")
+            PesquisarComDataErrada(programa, l, form)
             Assert.False(programa.Terminou(), "o programa terminou com o erro")
             Assert.Equal({"Erro"}, l.Mensagens())
             Assert.True(l.Aberta("frmPrincipal"))
