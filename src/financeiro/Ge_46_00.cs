@@ -1528,11 +1528,12 @@ namespace financeiro
                             // The trailing "_" is added to conta_. Sorting on "conta_,data" then
                             // puts each account's TOTAL row right after that account's own
                             // entries. For example, "CAIXA  - 10_" sorts after every "CAIXA  - 10"
-                            // row. A single-account statement has no conta_ column.
-                            if (dts1.corrente.Columns.Contains("conta_")) row["conta_"] = ListaContas.Rows[i]["descricao"]?.ToString() + "_";
+                            // row. A client's total takes the client's name instead, so it sorts after the
+                            // client's rows, as those of "Selecionar todas". A single-account statement has
+                            // no conta_ column.
+                            if (dts1.corrente.Columns.Contains("conta_")) row["conta_"] = (SubConta ? rows[0]["conta_"]?.ToString() : ListaContas.Rows[i]["descricao"]?.ToString()) + "_";
                             row["nome_conta"] = ListaContas.Rows[i]["descricao"]?.ToString() + "_";
-                            // A client's total sorts after the client's rows, as those of "Selecionar todas".
-                            if (SubConta) { row["diversos_id"] = ListaContas.Rows[i]["filho"]; row["conta_"] = rows[0]["conta_"] + "_"; }
+                            if (SubConta) row["diversos_id"] = ListaContas.Rows[i]["filho"];
                             dts1.corrente.Rows.Add(row);
                         }
                     }

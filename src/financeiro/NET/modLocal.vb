@@ -489,7 +489,7 @@ Module modLocal
         Do While dt_inicial <= dt_final
 
             pSql = "SELECT id_conta,conta_formatada,SUM(valor) AS valor,deb_cred, descricao_conta FROM diario_det, diario "
-            pSql = pSql & "WHERE diario.data BETWEEN '" & Format(dt_inicial, "yyyy-MM-dd") & "' AND '" & Format(dt_inicial, "yyyy-MM-dd") & "' AND diario.id=diario_det.id_diario "
+            pSql = pSql & "WHERE diario.data = '" & Format(dt_inicial, "yyyy-MM-dd") & "' AND diario.id=diario_det.id_diario "
             pSql = pSql & " and id_conta>0 "
             pSql = pSql & "GROUP BY id_conta, deb_cred"
 
